@@ -85,10 +85,10 @@ Namespace FreeSCAN
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As State()
+        Public ReadOnly Property Result() As StateCD()
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),State())
+                Return CType(Me.results(0),StateCD())
             End Get
         End Property
     End Class
@@ -109,10 +109,10 @@ Namespace FreeSCAN
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As County()
+        Public ReadOnly Property Result() As CountyCD()
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),County())
+                Return CType(Me.results(0),CountyCD())
             End Get
         End Property
     End Class
@@ -192,7 +192,7 @@ Namespace FreeSCAN
     Public Delegate Sub getAgencyInfoCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getAgencyInfoCompletedEventArgs)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getCountiesByListCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getCountiesByListCompletedEventArgs)
+    Public Delegate Sub getCountiesByListCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getCountiesByListCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
     Public Delegate Sub getCountryInfoCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getCountryInfoCompletedEventArgs)
@@ -204,34 +204,34 @@ Namespace FreeSCAN
     Public Delegate Sub getCountyInfoCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getCountyInfoCompletedEventArgs)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getModeCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getModeCompletedEventArgs)
+    Public Delegate Sub getModeCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getModeCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
     Public Delegate Sub getStateInfoCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getStateInfoCompletedEventArgs)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getStatesByListCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getStatesByListCompletedEventArgs)
+    Public Delegate Sub getStatesByListCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getStatesByListCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
     Public Delegate Sub getSubcatFreqsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getSubcatFreqsCompletedEventArgs)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getTagCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTagCompletedEventArgs)
+    Public Delegate Sub getTagCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTagCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getTrsBySysidCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsBySysidCompletedEventArgs)
+    Public Delegate Sub getTrsBySysidCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsBySysidCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getTrsDetailsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsDetailsCompletedEventArgs)
+    Public Delegate Sub getTrsDetailsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsDetailsCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
     Public Delegate Sub getTrsFlavorCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsFlavorCompletedEventArgs)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getTrsSitesCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsSitesCompletedEventArgs)
+    Public Delegate Sub getTrsSitesCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsSitesCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
-    Public Delegate Sub getTrsTalkgroupCatsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsTalkgroupCatsCompletedEventArgs)
+    Public Delegate Sub getTrsTalkgroupCatsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsTalkgroupCatsCompletedEventArgsCD)
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42")>  _
     Public Delegate Sub getTrsTalkgroupsCompletedEventHandlerCD(ByVal sender As Object, ByVal e As getTrsTalkgroupsCompletedEventArgs)

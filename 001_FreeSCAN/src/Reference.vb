@@ -485,9 +485,9 @@ Namespace FreeSCAN
         
         Private notesField As String
         
-        Private locationsField() As fccLocation
+        Private locationsField() As fccLocationCD
         
-        Private frequenciesField() As fccFrequency
+        Private frequenciesField() As fccFrequencyCD
         
         Public Property licensee() As String
             Get
@@ -546,7 +546,7 @@ Namespace FreeSCAN
         ''' <summary>
         ''' Nothing when the element is absent, so check it before iterating.
         ''' </summary>
-        Public Property locations() As fccLocation()
+        Public Property locations() As fccLocationCD()
             Get
                 Return Me.locationsField
             End Get
@@ -559,7 +559,7 @@ Namespace FreeSCAN
         ''' May be Nothing, the same as locations. The two arrays are separate, and nothing here
         ''' ties their lengths or order together.
         ''' </summary>
-        Public Property frequencies() As fccFrequency()
+        Public Property frequencies() As fccFrequencyCD()
             Get
                 Return Me.frequenciesField
             End Get
@@ -1051,7 +1051,7 @@ Namespace FreeSCAN
         
         Private lastUpdatedField As Date
         
-        Private catsField() As cat
+        Private catsField() As catCD
         
         Public Property aid() As Integer
             Get
@@ -1138,7 +1138,7 @@ Namespace FreeSCAN
         ''' May be Nothing. Each entry can itself hold a further array of subcategories, and any
         ''' level can be empty.
         ''' </summary>
-        Public Property cats() As cat()
+        Public Property cats() As catCD()
             Get
                 Return Me.catsField
             End Get
@@ -1162,7 +1162,7 @@ Namespace FreeSCAN
         
         Private cNameField As String
         
-        Private subcatsField() As subcat
+        Private subcatsField() As subcatCD
         
         Public Property cid() As Integer
             Get
@@ -1185,7 +1185,7 @@ Namespace FreeSCAN
         ''' <summary>
         ''' May be Nothing, so check it before walking into it.
         ''' </summary>
-        Public Property subcats() As subcat()
+        Public Property subcats() As subcatCD()
             Get
                 Return Me.subcatsField
             End Get
@@ -1288,7 +1288,7 @@ Namespace FreeSCAN
         
         Private lastUpdatedField As Date
         
-        Private catsField() As cat
+        Private catsField() As catCD
         
         Private trsListField() As TrsListDef
         
@@ -1366,7 +1366,7 @@ Namespace FreeSCAN
             End Set
         End Property
         
-        Public Property cats() As cat()
+        Public Property cats() As catCD()
             Get
                 Return Me.catsField
             End Get
@@ -1693,7 +1693,7 @@ Namespace FreeSCAN
         
         Private sCityField As String
         
-        Private sCountyField() As ctid
+        Private sCountyField() As ctidCD
         
         Private sStateField() As stid
         
@@ -1761,7 +1761,7 @@ Namespace FreeSCAN
         ''' <summary>
         ''' May be Nothing or hold several entries; don't assume exactly one.
         ''' </summary>
-        Public Property sCounty() As ctid()
+        Public Property sCounty() As ctidCD()
             Get
                 Return Me.sCountyField
             End Get
@@ -2128,7 +2128,7 @@ Namespace FreeSCAN
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As TalkgroupCat()
+        Public ReadOnly Property Result() As TalkgroupCatCD()
             Get
                 ' Throws before the cast below can run, so that line only executes for a call that
                 ' finished normally. A set Error comes out wrapped in a TargetInvocationException,
@@ -2138,7 +2138,7 @@ Namespace FreeSCAN
                 ' InvalidCastException if that slot holds another type. A Nothing slot comes back
                 ' as Nothing, not as an empty array, so callers must check before iterating. If
                 ' results itself is Nothing, this line throws NullReferenceException.
-                Return CType(Me.results(0),TalkgroupCat())
+                Return CType(Me.results(0),TalkgroupCatCD())
             End Get
         End Property
     End Class
@@ -2161,13 +2161,13 @@ Namespace FreeSCAN
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As Trs
+        Public ReadOnly Property Result() As TrsCD
             Get
                 Me.RaiseExceptionIfNecessary
                 ' Same pattern as the talkgroup-category args: the checks in
                 ' RaiseExceptionIfNecessary come first, then the cast of slot 0. A Nothing slot
                 ' gives a Nothing Trs.
-                Return CType(Me.results(0),Trs)
+                Return CType(Me.results(0),TrsCD)
             End Get
         End Property
     End Class

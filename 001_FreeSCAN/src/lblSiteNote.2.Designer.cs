@@ -7,7 +7,6 @@ using Microsoft.VisualBasic.Compatibility.VB6;
 
 namespace FreeSCAN
 {
-	[DesignerGenerated()]
 	internal partial class lblSiteNote : System.Windows.Forms.Form
 	{
 

@@ -5,7 +5,6 @@ namespace FreeSCAN
 	using System.Runtime.CompilerServices;
 	using System.Windows.Forms;
 
-	[DesignerGenerated]
 	internal partial class lblSiteNote : Form
 	{
 		public virtual System.Windows.Forms.RadioButton _optConvTapeOut_1

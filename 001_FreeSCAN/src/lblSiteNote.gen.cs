@@ -10,7 +10,6 @@ namespace FreeSCAN
 {
     internal partial class lblSiteNote : System.Windows.Forms.Form
     {
-        private System.Windows.Forms.OpenFileDialog _OpenFileDialog1;
         internal virtual System.Windows.Forms.OpenFileDialog OpenFileDialog1
         {
             get
@@ -25,7 +24,6 @@ namespace FreeSCAN
             }
         }
 
-        private SaveFileDialog _ProfileFileSaveDlg;
         internal virtual SaveFileDialog ProfileFileSaveDlg
         {
             get
@@ -50,7 +48,6 @@ namespace FreeSCAN
             }
         }
 
-        private System.Windows.Forms.FontDialog _FontDialog1;
         internal virtual System.Windows.Forms.FontDialog FontDialog1
         {
             get
@@ -65,7 +62,6 @@ namespace FreeSCAN
             }
         }
 
-        private ContextMenuStrip _mnuPopUpCon;
         internal virtual ContextMenuStrip mnuPopUpCon
         {
             get
@@ -90,7 +86,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_ObjName;
         internal virtual ToolStripMenuItem mnuPopUpCon_ObjName
         {
             get
@@ -105,7 +100,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_NewSys;
         internal virtual ToolStripMenuItem mnuPopUpCon_NewSys
         {
             get
@@ -120,7 +114,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_NewSite;
         internal virtual ToolStripMenuItem mnuPopUpCon_NewSite
         {
             get
@@ -135,7 +128,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_NewGroup;
         internal virtual ToolStripMenuItem mnuPopUpCon_NewGroup
         {
             get
@@ -150,7 +142,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_Cut;
         internal virtual ToolStripMenuItem mnuPopUpCon_Cut
         {
             get
@@ -175,7 +166,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_Copy;
         internal virtual ToolStripMenuItem mnuPopUpCon_Copy
         {
             get
@@ -200,7 +190,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripSeparator _mnuPopUpCon_Sep1;
         internal virtual ToolStripSeparator mnuPopUpCon_Sep1
         {
             get
@@ -215,7 +204,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripSeparator _mnuPopUpCon_Sep2;
         internal virtual ToolStripSeparator mnuPopUpCon_Sep2
         {
             get
@@ -230,7 +218,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_Paste;
         internal virtual ToolStripMenuItem mnuPopUpCon_Paste
         {
             get
@@ -255,7 +242,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuPopUpCon_Delete;
         internal virtual ToolStripMenuItem mnuPopUpCon_Delete
         {
             get
@@ -280,7 +266,6 @@ namespace FreeSCAN
             }
         }
 
-        private Button _Button1;
         internal virtual Button Button1
         {
             get
@@ -305,7 +290,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridView _grdTGID;
         internal virtual DataGridView grdTGID
         {
             get
@@ -339,7 +323,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridView _grdConvChan;
         internal virtual DataGridView grdConvChan
         {
             get
@@ -367,7 +350,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkSimpleView;
         public virtual CheckBox chkSimpleView
         {
             get
@@ -392,7 +374,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkTGIDSimpleView;
         public virtual CheckBox chkTGIDSimpleView
         {
             get
@@ -417,7 +398,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridView _grdTrunkFreq;
         internal virtual DataGridView grdTrunkFreq
         {
             get
@@ -451,7 +431,6 @@ namespace FreeSCAN
             }
         }
 
-        private SaveFileDialog _ExportFileDlg;
         internal virtual SaveFileDialog ExportFileDlg
         {
             get
@@ -476,7 +455,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkTrnAGCD;
         internal virtual CheckBox chkTrnAGCD
         {
             get
@@ -501,7 +479,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkTrnAGCA;
         internal virtual CheckBox chkTrnAGCA
         {
             get
@@ -526,7 +503,6 @@ namespace FreeSCAN
             }
         }
 
-        private TextBox _txtTrnNumTag;
         internal virtual TextBox txtTrnNumTag
         {
             get
@@ -551,7 +527,6 @@ namespace FreeSCAN
             }
         }
 
-        private TextBox _txtCnvNumTag;
         internal virtual TextBox txtCnvNumTag
         {
             get
@@ -576,7 +551,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkCnvAGCD;
         internal virtual CheckBox chkCnvAGCD
         {
             get
@@ -601,7 +575,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkCnvAGCA;
         internal virtual CheckBox chkCnvAGCA
         {
             get
@@ -626,7 +599,6 @@ namespace FreeSCAN
             }
         }
 
-        private ComboBox _cmbTrnAltCol;
         public virtual ComboBox cmbTrnAltCol
         {
             get
@@ -651,7 +623,6 @@ namespace FreeSCAN
             }
         }
 
-        private ComboBox _cmbTrnAltPat;
         public virtual ComboBox cmbTrnAltPat
         {
             get
@@ -676,7 +647,6 @@ namespace FreeSCAN
             }
         }
 
-        private ComboBox _cmbTrnP25Wait;
         public virtual ComboBox cmbTrnP25Wait
         {
             get
@@ -701,7 +671,6 @@ namespace FreeSCAN
             }
         }
 
-        private ComboBox _cmbCnvP25Wait;
         public virtual ComboBox cmbCnvP25Wait
         {
             get
@@ -726,7 +695,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridView _grdAPCO;
         internal virtual DataGridView grdAPCO
         {
             get
@@ -751,7 +719,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridViewTextBoxColumn _grdAPCO_Num;
         internal virtual DataGridViewTextBoxColumn grdAPCO_Num
         {
             get
@@ -766,7 +733,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridViewTextBoxColumn _grdAPCOFreq;
         internal virtual DataGridViewTextBoxColumn grdAPCOFreq
         {
             get
@@ -781,7 +747,6 @@ namespace FreeSCAN
             }
         }
 
-        private DataGridViewTextBoxColumn _grdAPCO_Step;
         internal virtual DataGridViewTextBoxColumn grdAPCO_Step
         {
             get
@@ -796,7 +761,6 @@ namespace FreeSCAN
             }
         }
 
-        private GroupBox _GroupBox3;
         public virtual GroupBox GroupBox3
         {
             get
@@ -811,7 +775,6 @@ namespace FreeSCAN
             }
         }
 
-        private Button _cmdTGIDGpsEdit;
         public virtual Button cmdTGIDGpsEdit
         {
             get
@@ -836,7 +799,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkTGIDGpsEnabled;
         public virtual CheckBox chkTGIDGpsEnabled
         {
             get
@@ -861,7 +823,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label7;
         public virtual Label Label7
         {
             get
@@ -876,7 +837,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label8;
         public virtual Label Label8
         {
             get
@@ -891,7 +851,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label9;
         public virtual Label Label9
         {
             get
@@ -906,7 +865,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblTGIDLong;
         public virtual Label lblTGIDLong
         {
             get
@@ -921,7 +879,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblTGIDLat;
         public virtual Label lblTGIDLat
         {
             get
@@ -936,7 +893,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblTGIDRange;
         public virtual Label lblTGIDRange
         {
             get
@@ -951,7 +907,6 @@ namespace FreeSCAN
             }
         }
 
-        private GroupBox _GroupBox4;
         public virtual GroupBox GroupBox4
         {
             get
@@ -966,7 +921,6 @@ namespace FreeSCAN
             }
         }
 
-        private Button _cmdCnvGrpGPSEdit;
         public virtual Button cmdCnvGrpGPSEdit
         {
             get
@@ -991,7 +945,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkCnvGrpGPS;
         public virtual CheckBox chkCnvGrpGPS
         {
             get
@@ -1016,7 +969,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label10;
         public virtual Label Label10
         {
             get
@@ -1031,7 +983,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label11;
         public virtual Label Label11
         {
             get
@@ -1046,7 +997,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _Label12;
         public virtual Label Label12
         {
             get
@@ -1061,7 +1011,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblCnvGrpLong;
         public virtual Label lblCnvGrpLong
         {
             get
@@ -1076,7 +1025,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblCnvGrpLat;
         public virtual Label lblCnvGrpLat
         {
             get
@@ -1091,7 +1039,6 @@ namespace FreeSCAN
             }
         }
 
-        private Label _lblCnvGrpRange;
         public virtual Label lblCnvGrpRange
         {
             get
@@ -1106,7 +1053,6 @@ namespace FreeSCAN
             }
         }
 
-        private ComboBox _cmbTrnSysQK;
         public virtual ComboBox cmbTrnSysQK
         {
             get
@@ -1131,7 +1077,6 @@ namespace FreeSCAN
             }
         }
 
-        private ContextMenuStrip _mnuCutCopy;
         internal virtual ContextMenuStrip mnuCutCopy
         {
             get
@@ -1146,7 +1091,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripSeparator _ToolStripSeparator1;
         internal virtual ToolStripSeparator ToolStripSeparator1
         {
             get
@@ -1161,7 +1105,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuMoveCut;
         internal virtual ToolStripMenuItem mnuMoveCut
         {
             get
@@ -1186,7 +1129,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuMoveCopy;
         internal virtual ToolStripMenuItem mnuMoveCopy
         {
             get
@@ -1211,7 +1153,6 @@ namespace FreeSCAN
             }
         }
 
-        private ToolStripMenuItem _mnuMoveCancel;
         internal virtual ToolStripMenuItem mnuMoveCancel
         {
             get
@@ -1226,7 +1167,6 @@ namespace FreeSCAN
             }
         }
 
-        private CheckBox _chkTrnSysProtect;
         internal virtual CheckBox chkTrnSysProtect
         {
             get

@@ -1,0 +1,8 @@
+using System.Windows.Forms;
+
+namespace FreeSCAN
+{
+	internal class frmImport : Form
+	{
+	}
+}
