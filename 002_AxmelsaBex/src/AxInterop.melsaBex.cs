@@ -831,7 +831,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_Font", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            return ((Font)(AxHost.GetFontFromIFont(this.ocx.Font)));
+            return ((Font)(AxHost.GetFontFromIFont(this.ocx.get_Font())));
         }
         
         /// <summary>
