@@ -146,7 +146,7 @@ namespace FreeSCAN
 			for (int i = 0; i < subs.Count; i++)
 			{
 				subcatCD sub = (subcatCD)subs[i].Tag;
-				string group = NewGroup(intSys, subs[i].Parent.Text + " " + sub.scName, "1", sub.lat, sub.lon, sub.range);
+				string group = NewGroup(intSys, sub.scName.StartsWith(subs[i].Parent.Text) ? sub.scName : subs[i].Parent.Text + " " + sub.scName, "1", sub.lat, sub.lon, sub.range);
 				foreach (freqCD f in group == "" ? new freqCD[0] : freqs[i])
 				{
 					int chan = Module1.InsertChan(ref group, true);

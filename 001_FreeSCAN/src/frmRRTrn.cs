@@ -34,7 +34,6 @@ namespace FreeSCAN
 			frmRRCon.AddLabel(this, "User", 10, 13);
 			frmRRCon.AddLabel(this, "Password", 210, 13);
 			frmRRCon.AddLabel(this, "System ID", 10, 43);
-			frmRRCon.AddLabel(this, "(RadioReference sid, or the system's hex ID)", 210, 43);
 			Controls.AddRange(new Control[] { txtUser, txtPass, txtSysID, cmdGet, treeSys, cmdImport, cmdClose, lblStatus });
 			cmdGet.Click += (s, e) => GetSystem();
 			cmdImport.Click += (s, e) => Import();
@@ -46,7 +45,7 @@ namespace FreeSCAN
 		{
 			txtUser.Text = Interaction.GetSetting("FreeSCAN", "Settings", "RRUser", "");
 			txtPass.Text = Interaction.GetSetting("FreeSCAN", "Settings", "RRPass", "");
-			lblStatus.Text = "Enter the trunked system's ID.";
+			lblStatus.Text = "Enter the RadioReference sid of the system, or its hex system ID.";
 		}
 
 		// Fetches the system (a number is the RadioReference sid, else the system ID) with its sites and talkgroup categories.
