@@ -1501,6 +1501,7 @@ namespace FreeSCAN
 			Name = "frmSystemEditor";
 			Activated += frmSystemEditor_Activated;
 			FormClosing += frmSystemEditor_FormClosing;
+			_cmdSaveFleetMap.Click += cmdSaveFleetMap_Click;
 			ResumeLayout(false);
 			PerformLayout();
 		}
