@@ -1525,6 +1525,7 @@ namespace FreeSCAN
 			Name = "frmSystemEditor";
 			Activated += frmSystemEditor_Activated;
 			FormClosing += frmSystemEditor_FormClosing;
+			_cmdSaveFleetMap.Click += cmdSaveFleetMap_Click;
 			ResumeLayout(false);
 			PerformLayout();
 			SplitContainer1.SplitterDistance = 260;
