@@ -19,6 +19,7 @@ namespace FreeSCAN
 			mnuHighlightTrunkSys.Checked = Setting("mnuHighlightTrunkSys");
 			mnuShowQK.Checked = Setting("mnuShowQK");
 			mnuShowSysType.Checked = Setting("ShowSysType");
+			WarnDelete = Conversions.ToBoolean(Interaction.GetSetting("FreeSCAN", "Settings", "WarnDelete", "True"));
 			chkSimpleView.Checked = Setting("ConvSimple");
 			chkTGIDSimpleView.Checked = Setting("TGIDSimple");
 			chkTGIDSimpleView_Click(chkTGIDSimpleView, EventArgs.Empty);
@@ -275,7 +276,7 @@ namespace FreeSCAN
 					grdAPCO.Rows.Clear();
 					for (int i = 0; i <= 7; i++)
 						grdAPCO.Rows.Add(Conversions.ToString(i), Module1.varSite[s, g, 0, 40 + i], Module1.varSite[s, g, 0, 48 + i]);
-					break;
+					goto case "REBAND";
 				case "REBAND":
 					grdReband.Rows.Clear();
 					foreach (string row in Strings.Split(Module1.varSite[s, g, 0, 56] ?? "", "|"))
