@@ -18,7 +18,7 @@ namespace FreeSCAN
 
 		public void mnuFind_Click(object eventSender, EventArgs eventArgs)
 		{
-			string text = Interaction.InputBox("Name, frequency or ID of the channel or talkgroup to find:", "Find");
+			string text = Interaction.InputBox("Name, frequency or ID to find:", "Find");
 			if (text != "" && !FindChannel(text))
 				Interaction.MsgBox("\"" + text + "\" was not found.");
 		}
