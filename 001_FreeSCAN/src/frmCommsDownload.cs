@@ -72,11 +72,12 @@ namespace FreeSCAN
 		}
 
 		// Fills system s from its SIN answer (type, fields, site head, group head, next) and returns the next system's index.
+		// The list heads and the next index close each answer.
 		static string ReadSystem(ScannerLink link, int s, string[] sin)
 		{
-			int n = ScannerLink.SysFields.Length;
+			int n = sin.Length - 5;
 			Module1.varSite[s, 0, 0, 3] = Array.IndexOf(ScannerLink.TypeCodes, sin[1]).ToString();
-			Fill(sin, 2, ScannerLink.SysFields, (f, v) => Module1.varSite[s, 0, 0, f] = v);
+			Fill(sin, 2, 3, ScannerLink.SysFields, (f, v) => Module1.varSite[s, 0, 0, f] = v);
 			Module1.varSite[s, 0, 0, 23] = Module1.CreateGroupID();
 			bool conv = sin[1] == "CNV";
 			int g = 0;
@@ -84,42 +85,43 @@ namespace FreeSCAN
 			{
 				string[] sif = link.Send("SIF", site);
 				string id = NewGroup(s, ++g, "3", sif, ScannerLink.SiteFields);
-				for (string tfq = sif[ScannerLink.SiteFields.Length + 1]; tfq != "-1"; )
+				for (string tfq = sif[sif.Length - 2]; tfq != "-1"; )
 				{
 					string[] rec = link.Send("TFQ", tfq);
 					int i = Module1.InsertTrunkFreq(ref id);
-					Fill(rec, 1, ScannerLink.FreqFields, (f, v) => Module1.strTrunkFreq[i, f] = f == 0 ? ScannerLink.FromScanFreq(v) : v);
-					tfq = rec[ScannerLink.FreqFields.Length + 1];
+					Fill(rec, 1, 1, ScannerLink.FreqFields, (f, v) => Module1.strTrunkFreq[i, f] = f == 0 ? ScannerLink.FromScanFreq(v) : v);
+					tfq = rec[rec.Length - 1];
 				}
-				site = sif[ScannerLink.SiteFields.Length + 2];
+				site = sif[sif.Length - 1];
 			}
 			for (string grp = sin[n + 3]; grp != "-1"; )
 			{
 				string[] gin = link.Send("GIN", grp);
 				string id = NewGroup(s, ++g, conv ? "1" : "2", gin, ScannerLink.GroupFields);
-				for (string chan = gin[ScannerLink.GroupFields.Length + 1]; chan != "-1"; )
+				for (string chan = gin[gin.Length - 2]; chan != "-1"; )
 				{
 					string[] rec = link.Send(conv ? "CIN" : "TIN", chan);
 					int c = Module1.InsertChan(ref id, conv);
-					Fill(rec, 1, ScannerLink.ChanFields, (f, v) => Module1.ChanInfo[c, f] = f == 1 && conv ? ScannerLink.FromScanFreq(v) : v);
-					chan = rec[ScannerLink.ChanFields.Length + 1];
+					Fill(rec, 1, 1, ScannerLink.ChanFields, (f, v) => Module1.ChanInfo[c, f] = f == 1 && conv ? ScannerLink.FromScanFreq(v) : v);
+					chan = rec[rec.Length - 1];
 				}
-				grp = gin[ScannerLink.GroupFields.Length + 2];
+				grp = gin[gin.Length - 1];
 			}
 			return sin[n + 4];
 		}
 
 		static string NewGroup(int s, int g, string strKind, string[] rec, int[] fields)
 		{
-			Fill(rec, 1, fields, (f, v) => Module1.varSite[s, g, 0, f] = v);
+			Fill(rec, 1, 2, fields, (f, v) => Module1.varSite[s, g, 0, f] = v);
 			Module1.varSite[s, g, 0, 5] = strKind;
 			return Module1.varSite[s, g, 0, 10] = Module1.CreateGroupID();
 		}
 
-		// The answer's fields from position start on, one to each listed field; an empty one stays Nothing.
-		static void Fill(string[] rec, int start, int[] fields, Action<int, string> set)
+		// The answer's fields from position start on (before its last `links` indexes), one to each listed field; an
+		// empty or missing one stays Nothing.
+		static void Fill(string[] rec, int start, int links, int[] fields, Action<int, string> set)
 		{
-			for (int i = 0; i < fields.Length; i++)
+			for (int i = 0; i < fields.Length && start + i < rec.Length - links; i++)
 			{
 				if (rec[start + i] != "")
 					set(fields[i], rec[start + i]);
