@@ -22,6 +22,7 @@ public class MainFormTests
 		Module1.ChanInfo[chan, 1] = "154.4300";
 		Module1.RadioSetting[20] = "1";
 		lblSiteNote form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
+		form.WarnDelete = false; // deletes without the confirm box
 		form.Show();
 		form.DrawSystemTree();
 		return form;

@@ -13,6 +13,7 @@ public class TreeTests
 		Module1.ClearAll();
 		Module1.ChanCopy = new string[1, 31];
 		lblSiteNote form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
+		form.WarnDelete = false; // deletes without the confirm box
 		form.Show();
 		form.DrawSystemTree();
 		return form;
