@@ -344,7 +344,7 @@ internal partial class lblSiteNote : Form
 									continue;
 								}
 
-								num2 = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref text3, TopSort: false) : Module1.InsertChan(ref text3, TopSort: true));
+								num2 = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: false) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: true));
 								if (num2 > 0)
 								{
 									num10 = 0;
@@ -447,7 +447,7 @@ internal partial class lblSiteNote : Form
 						continue;
 					}
 
-					num2 = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref text, TopSort: true) : Module1.InsertChan(ref text, TopSort: false));
+					num2 = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: true) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: false));
 					if (num2 > 0)
 					{
 						num22 = 0;
