@@ -17,7 +17,7 @@ public class RRStandIn : IDisposable
 		probe.Start();
 		int port = ((IPEndPoint)probe.LocalEndpoint).Port;
 		probe.Stop();
-		server = RRService.Server.Start(port, System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "rrdata.xml"));
+		server = RRService.Server.Start(port, System.IO.Path.Combine(System.IO.Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location), "rrdata.xml"));
 		Interaction.SaveSetting("FreeSCAN", "Settings", "RRServiceUrl", "http://127.0.0.1:" + port + "/soap2");
 	}
 
