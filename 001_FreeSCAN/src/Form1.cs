@@ -48,11 +48,8 @@ namespace FreeSCAN
 		public void LoadList()
 		{
 			lstSystems.Items.Clear();
-			for (int s = 1; s <= Module1.MaxSys; s++)
-			{
-				if (Conversion.Val(Module1.varSite[s, 0, 0, 3]) != 0.0)
-					lstSystems.Items.Add(new SysItem { Sys = s, Name = Module1.varSite[s, 0, 0, 1] }, true);
-			}
+			foreach (int s in Module1.UsedSystems())
+				lstSystems.Items.Add(new SysItem { Sys = s, Name = Module1.varSite[s, 0, 0, 1] }, true);
 		}
 
 		class SysItem

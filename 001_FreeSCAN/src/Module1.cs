@@ -1,4 +1,6 @@
 using System;
+using System.Collections.Generic;
+using System.Linq;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 
@@ -166,6 +168,20 @@ namespace FreeSCAN
 					ChanInfo[i, f] = ChanInfo[i + 1, f];
 			for (int f = 0; f <= 30; f++)
 				ChanInfo[count, f] = null;
+		}
+
+		// The numbers of the systems in use, in order.
+		public static IEnumerable<int> UsedSystems() => Enumerable.Range(1, MaxSys).Where(s => Conversion.Val(varSite[s, 0, 0, 3]) != 0.0);
+
+		// The first system number not in use, or 0 when all are.
+		public static int FreeSys()
+		{
+			for (int s = 1; s <= MaxSys; s++)
+			{
+				if (Conversion.Val(varSite[s, 0, 0, 3]) == 0.0)
+					return s;
+			}
+			return 0;
 		}
 
 		// A free trunk-frequency slot for the site, or -1 when all are used.

@@ -193,18 +193,15 @@ namespace FreeSCAN
 		// A new system of the type in the first free slot, or 0 when all are used.
 		internal static int NewSystem(string strName, string strType, decimal lat, decimal lon, decimal range)
 		{
-			for (int s = 1; s <= Module1.MaxSys; s++)
-			{
-				if (Conversion.Val(Module1.varSite[s, 0, 0, 3]) != 0.0)
-					continue;
-				Module1.varSite[s, 0, 0, 1] = Strings.Trim(Module1.MakeItKosher(ref strName));
-				Module1.varSite[s, 0, 0, 3] = strType;
-				Module1.varSite[s, 0, 0, 23] = Module1.CreateGroupID();
-				SetLocation(s, 0, lat, lon, range);
-				Module1.RadioSetting[20] = Conversions.ToString(Conversion.Val(Module1.RadioSetting[20]) + 1.0);
-				return s;
-			}
-			return 0;
+			int s = Module1.FreeSys();
+			if (s == 0)
+				return 0;
+			Module1.varSite[s, 0, 0, 1] = Strings.Trim(Module1.MakeItKosher(ref strName));
+			Module1.varSite[s, 0, 0, 3] = strType;
+			Module1.varSite[s, 0, 0, 23] = Module1.CreateGroupID();
+			SetLocation(s, 0, lat, lon, range);
+			Module1.RadioSetting[20] = Conversions.ToString(Conversion.Val(Module1.RadioSetting[20]) + 1.0);
+			return s;
 		}
 
 		// A new group or site (kind 1, 2 or 3) of the system; returns its group ID, or "" when the system is full.

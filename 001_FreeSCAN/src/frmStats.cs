@@ -22,10 +22,8 @@ namespace FreeSCAN
 		{
 			int systems = 0, sites = 0, groups = 0, channels = 0, talkgroups = 0, freqs = 0;
 			var kinds = new Dictionary<string, string>();
-			for (int s = 1; s <= Module1.MaxSys; s++)
+			foreach (int s in Module1.UsedSystems())
 			{
-				if (Conversion.Val(Module1.varSite[s, 0, 0, 3]) == 0.0)
-					continue;
 				systems++;
 				for (int g = 1; g <= Module1.MaxGroup; g++)
 				{

@@ -65,7 +65,7 @@ namespace FreeSCAN
 			treeSystems.Nodes.Clear();
 			TreeNode root = treeSystems.Nodes.Add("Root", Module1.RadioSetting[19] ?? "Scanner");
 			string order = Interaction.GetSetting("FreeSCAN", "Settings", "SortOrder", "3");
-			var systems = Enumerable.Range(1, Module1.MaxSys).Where(s => Conversion.Val(Module1.varSite[s, 0, 0, 3]) != 0.0);
+			var systems = Module1.UsedSystems();
 			if (order == "0")
 				systems = systems.OrderBy(s => Module1.varSite[s, 0, 0, 1], StringComparer.OrdinalIgnoreCase);
 			else if (order == "1")

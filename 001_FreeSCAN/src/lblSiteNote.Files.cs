@@ -149,7 +149,7 @@ namespace FreeSCAN
 
 		public void mnuExportAllSys_Click(object eventSender, EventArgs eventArgs)
 		{
-			ExportFromDialog(UsedSystems().ToArray());
+			ExportFromDialog(Module1.UsedSystems().ToArray());
 		}
 
 		public void mnuImportMEM_Click(object eventSender, EventArgs eventArgs)
@@ -164,7 +164,7 @@ namespace FreeSCAN
 
 		public void SaveMyFile(ref string strFileName)
 		{
-			if (string.IsNullOrEmpty(strFileName) || !WriteMyFile(strFileName, UsedSystems(), true))
+			if (string.IsNullOrEmpty(strFileName) || !WriteMyFile(strFileName, Module1.UsedSystems(), true))
 				return;
 			Module1.strCurrFile = strFileName;
 			Module1.blnChanged = false;
@@ -232,7 +232,6 @@ namespace FreeSCAN
 
 		static string Field(string[] row, int i) => i < row.Length && row[i] != "" ? row[i] : null;
 
-		static IEnumerable<int> UsedSystems() => Enumerable.Range(1, Module1.MaxSys).Where(s => Conversion.Val(Module1.varSite[s, 0, 0, 3]) != 0.0);
 
 		// Writes the systems with their groups, sites, channels and trunk frequencies; blnAll adds the settings and every channel and frequency.
 		static bool WriteMyFile(string strFileName, IEnumerable<int> systems, bool blnAll)
@@ -347,7 +346,7 @@ namespace FreeSCAN
 		{
 			List<string> lines = new List<string> { Module1.strCurrFile == "" ? "(untitled)" : Module1.strCurrFile, "" };
 			int count = Module1.ChanCount();
-			foreach (int s in UsedSystems())
+			foreach (int s in Module1.UsedSystems())
 			{
 				bool conv = Conversion.Val(Module1.varSite[s, 0, 0, 3]) == 1.0;
 				lines.Add(Module1.varSite[s, 0, 0, 1] + " (" + Module1.SysTypes[(int)Conversion.Val(Module1.varSite[s, 0, 0, 3])] + ")");
@@ -404,8 +403,6 @@ namespace FreeSCAN
 			return true;
 		}
 
-		static int FreeSystem() => Enumerable.Range(1, Module1.MaxSys).FirstOrDefault(s => Conversion.Val(Module1.varSite[s, 0, 0, 3]) == 0.0);
-
 		// Adds the chosen systems of a file's rows as new systems, with new IDs where the open file holds them already; the number added.
 		internal int ImportSystems(List<string[]> rows, ICollection<int> systems)
 		{
@@ -420,7 +417,7 @@ namespace FreeSCAN
 				int g = Conversions.ToInteger(row[2]);
 				if (!sysMap.TryGetValue(Conversions.ToInteger(row[1]), out int s))
 				{
-					if ((s = FreeSystem()) == 0)
+					if ((s = Module1.FreeSys()) == 0)
 					{
 						Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(700) + " system limit reached. No more systems can be created.");
 						break;
@@ -505,7 +502,7 @@ namespace FreeSCAN
 					case "SYSDATA":
 						int type = Array.IndexOf(MemTypes, Strings.UCase(p[1]));
 						g = 0;
-						s = type > 0 ? FreeSystem() : 0;
+						s = type > 0 ? Module1.FreeSys() : 0;
 						if (s == 0)
 							break;
 						Module1.varSite[s, 0, 0, 1] = Module1.MakeItKosher(ref p[2]);

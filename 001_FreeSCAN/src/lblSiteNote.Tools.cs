@@ -61,10 +61,8 @@ namespace FreeSCAN
 		internal static Dictionary<string, int[]> GroupMap()
 		{
 			var map = new Dictionary<string, int[]>();
-			for (int s = 1; s <= Module1.MaxSys; s++)
+			foreach (int s in Module1.UsedSystems())
 			{
-				if (Conversion.Val(Module1.varSite[s, 0, 0, 3]) == 0.0)
-					continue;
 				for (int g = 1; g <= Module1.MaxGroup; g++)
 				{
 					if (!string.IsNullOrEmpty(Module1.varSite[s, g, 0, 10]))

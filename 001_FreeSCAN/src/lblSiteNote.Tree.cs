@@ -153,10 +153,8 @@ namespace FreeSCAN
 		// A new system of a type of Module1.SysTypes (1 conventional, 2.. trunked), shown selected.
 		public void CreateNewSystem(int intType)
 		{
-			int s = 1;
-			while (s <= Module1.MaxSys && Conversion.Val(Module1.varSite[s, 0, 0, 3]) != 0.0)
-				s++;
-			if (s > Module1.MaxSys)
+			int s = Module1.FreeSys();
+			if (s == 0)
 			{
 				Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(Module1.MaxSys) + " system limit reached. No more systems can be created.");
 				return;
