@@ -16,7 +16,7 @@ namespace FreeSCAN
 		public static frmRemote Current;
 		public ScannerLink Link;
 		readonly Label lblDisplay = new Label { Dock = DockStyle.Fill, Font = new Font(FontFamily.GenericMonospace, 12f), BackColor = Color.Black, ForeColor = Color.Lime };
-		readonly Label lblStatus = new Label { Dock = DockStyle.Bottom, Height = 20 };
+		internal readonly Label lblStatus = new Label { Dock = DockStyle.Bottom, Height = 20 };
 		readonly Timer tmrPoll = new Timer { Interval = 500 };
 
 		public frmRemote()
@@ -61,6 +61,7 @@ namespace FreeSCAN
 			}
 			catch (Exception ex)
 			{
+				tmrPoll.Stop();
 				lblStatus.Text = ex.Message;
 			}
 		}

@@ -123,8 +123,15 @@ namespace FreeSCAN
 
 		public void mnuFilePrint_Click(object eventSender, EventArgs eventArgs)
 		{
-			using (PrintPreviewDialog dlg = new PrintPreviewDialog { Document = MakePrintDoc(), ClientSize = new Size(800, 600) })
-				dlg.ShowDialog(this);
+			PrintFile(MakePrintDoc());
+		}
+
+		// Asks for the printer and copies, then sends the document's pages there.
+		internal void PrintFile(PrintDocument doc)
+		{
+			using (PrintDialog dlg = new PrintDialog { Document = doc })
+				if (dlg.ShowDialog(this) == DialogResult.OK)
+					doc.Print();
 		}
 
 		public void PrintToolStripButton_Click(object eventSender, EventArgs eventArgs)

@@ -88,12 +88,12 @@ namespace FreeSCAN
 			DispStat(ref text);
 		}
 
-		// The scanner's GLG answer (through the remote control window's port when it is open), or Nothing after an error.
+		// The scanner's GLG answer (through the remote control window's port while it is connected), or Nothing after an error.
 		string[] ScannerReception()
 		{
 			try
 			{
-				if (frmRemote.Current != null)
+				if (frmRemote.Current != null && frmRemote.Current.Link != null)
 					return frmRemote.Current.Link.Send("GLG");
 				using (ScannerLink link = new ScannerLink(null))
 					return link.Send("GLG");

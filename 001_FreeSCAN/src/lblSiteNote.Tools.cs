@@ -289,7 +289,7 @@ namespace FreeSCAN
 		internal Form MakePrefs()
 		{
 			Form form = new Form { Text = "Preferences", FormBorderStyle = FormBorderStyle.FixedDialog, MaximizeBox = false, MinimizeBox = false, ShowInTaskbar = false, StartPosition = FormStartPosition.CenterParent, ClientSize = new Size(430, 215) };
-			CheckBox chkWarn = new CheckBox { Text = "Warn before deleting", Checked = Setting("WarnDelete"), Bounds = new Rectangle(8, 8, 200, 22) };
+			CheckBox chkWarn = new CheckBox { Text = "Warn before deleting", Checked = WarnDelete, Bounds = new Rectangle(8, 8, 200, 22) };
 			CheckBox chkBlind = new CheckBox { Text = "Show the Action menu", Checked = Conversion.Val(Interaction.GetSetting("FreeSCAN", "Settings", "Blind", "0")) == 1.0, Bounds = new Rectangle(8, 32, 200, 22) };
 			ComboBox cmbDraw = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = new Rectangle(110, 58, 120, 21) };
 			cmbDraw.Items.AddRange(new object[] { "Off", "On", "Auto" });

@@ -18,8 +18,8 @@ public class FilesTests
 		.Concat(from t in Enumerable.Range(0, 4) from f in Enumerable.Range(0, 6) select Module1.strTrunkFreq[t, f] ?? "")
 		.Concat(Module1.RadioSetting.Select(v => v ?? "")).ToArray();
 
-	// Closes the next modal dialog, as a user pressing Cancel.
-	static void CancelNextDialog()
+	// Answers the next modal dialog as a user would: OK presses its accept button, else it is closed (Cancel).
+	internal static void AnswerNextDialog(bool ok = false)
 	{
 		Timer timer = new Timer { Interval = 300 };
 		timer.Tick += (s, e) =>
@@ -28,7 +28,10 @@ public class FilesTests
 			if (dialog == null)
 				return;
 			timer.Stop();
-			dialog.Close();
+			if (ok)
+				((Button)dialog.AcceptButton).PerformClick();
+			else
+				dialog.Close();
 		};
 		timer.Start();
 	}
@@ -154,14 +157,18 @@ public class FilesTests
 	}
 
 	[Fact]
-	public void PrintShowsSystemsGroupsAndChannels()
+	public void PrintSendsSystemsGroupsAndChannelsToThePrinterChosen()
 	{
 		lblSiteNote form = MainFormTests.ShowFormWithSystem();
 		PrintDocument doc = form.MakePrintDoc();
-		PreviewPrintController preview = new PreviewPrintController();
-		doc.PrintController = preview;
-		doc.Print();
-		Assert.Single(preview.GetPreviewPageInfo());
+		PreviewPrintController printer = new PreviewPrintController();
+		doc.PrintController = printer;
+		AnswerNextDialog();
+		form.PrintFile(doc);
+		Assert.Empty(printer.GetPreviewPageInfo());
+		AnswerNextDialog(true);
+		form.PrintFile(doc);
+		Assert.Single(printer.GetPreviewPageInfo());
 		Assert.Contains(form.PrintLines(), l => l.Contains("Dispatch") && l.Contains("154.4300"));
 	}
 
@@ -183,12 +190,12 @@ public class FilesTests
 		string file = Temp("cancel.996");
 		File.Delete(file);
 		form.ExportFileDlg.FileName = file;
-		CancelNextDialog();
+		AnswerNextDialog();
 		form.mnuExportAllSys_Click(null, EventArgs.Empty);
 		Assert.False(File.Exists(file));
 
 		Module1.MarkChange();
-		CancelNextDialog();
+		AnswerNextDialog();
 		form.mnuFileSave_Click(null, EventArgs.Empty);
 		Assert.True(Module1.blnChanged);
 		Assert.Equal("", Module1.strCurrFile);

@@ -160,4 +160,23 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 		Assert.False(upload.Upload());
 		Assert.StartsWith("Upload failed: Could not open the scanner's port", upload.lblStatus.Text);
 	}
+
+	[Fact]
+	public void FailedReconnectStopsPollingAndGrabUsesItsOwnLink()
+	{
+		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		form.mnuToolsControl_Click(null, EventArgs.Empty);
+		frmRemote remote = frmRemote.Current;
+		Assert.StartsWith("Connected to", remote.lblStatus.Text);
+		Interaction.SaveSetting("FreeSCAN", "Settings", "ComPort", "/tmp/no-such-dir/ttyS99");
+		remote.Connect();
+		for (DateTime end = DateTime.Now.AddSeconds(1.2); DateTime.Now < end; )
+			Application.DoEvents();
+		Assert.StartsWith("Could not open the scanner's port", remote.lblStatus.Text);
+		Interaction.SaveSetting("FreeSCAN", "Settings", "ComPort", scanner.Port);
+		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0001G0001", true).Single();
+		form.cmdConvGrab.PerformClick();
+		Assert.Equal("155.1150", form.grdConvChan[1, 1].Value);
+		remote.Close();
+	}
 }

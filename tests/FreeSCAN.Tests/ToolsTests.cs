@@ -4,6 +4,7 @@ using System.Net;
 using System.Net.Sockets;
 using System.Windows.Forms;
 using FreeSCAN;
+using Microsoft.VisualBasic;
 using Xunit;
 
 public class ToolsTests
@@ -147,5 +148,18 @@ public class ToolsTests
 		server = UpdateServer.Server.Start(port, "0.8.3");
 		Assert.StartsWith("You have the latest version", form.CheckUpdate("http://127.0.0.1:" + port + "/version"));
 		server.Close();
+	}
+
+	[Fact]
+	public void PreferencesOkOnAFreshStoreKeepsDeletesAsking()
+	{
+		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		if (Interaction.GetSetting("FreeSCAN", "Settings", "WarnDelete") != "")
+			Interaction.DeleteSetting("FreeSCAN", "Settings", "WarnDelete");
+		form.WarnDelete = true; // as the program starts with no WarnDelete saved
+		FilesTests.AnswerNextDialog(true);
+		form.PreferencesToolStripMenuItem.PerformClick();
+		Assert.True(form.WarnDelete);
+		Assert.Equal("True", Interaction.GetSetting("FreeSCAN", "Settings", "WarnDelete"));
 	}
 }
