@@ -80,6 +80,12 @@ namespace FreeSCAN
 			NewChan(false);
 		}
 
+		// An empty frequency row for the user to fill in; its cell edits store it.
+		public void cmdNewTrunkFreq_Click(object eventSender, EventArgs eventArgs)
+		{
+			grdTrunkFreq.CurrentCell = grdTrunkFreq[0, grdTrunkFreq.Rows.Add()];
+		}
+
 		public void InsertChannelToolStripMenuItem_Click(object eventSender, EventArgs eventArgs)
 		{
 			NewChan(true);

@@ -468,7 +468,7 @@ namespace FreeSCAN
 			{
 				return;
 			}
-			Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 56] = string.Join("|", grdReband.Rows.Cast<DataGridViewRow>()
+			Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 56] = string.Join("|", grdReband.Rows.Cast<DataGridViewRow>().Where(row => !row.IsNewRow)
 				.Select(row => string.Join(";", row.Cells.Cast<DataGridViewCell>().Select(c => Strings.Trim(Convert.ToString(c.Value))))));
 			Module1.MarkChange();
 		}

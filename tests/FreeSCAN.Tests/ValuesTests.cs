@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using FreeSCAN;
@@ -35,6 +36,14 @@ public class ValuesTests
 		grid.BeginEdit(false);
 		grid.EditingControl.Text = text;
 		grid.EndEdit();
+	}
+
+	// Saves the open file and opens it again through the form's file code.
+	static void SaveAndReopen(lblSiteNote form)
+	{
+		string file = Path.Combine(Path.GetTempPath(), "valuestest_site.996");
+		form.SaveMyFile(ref file);
+		form.OpenMyFile(file);
 	}
 
 	[Fact]
@@ -168,5 +177,33 @@ public class ValuesTests
 		form.EditLocation(1, " 45.5 ", "-122.6", "10");
 		Assert.Equal(new[] { "45.5", "-122.6", "10" }, new[] { 18, 19, 20 }.Select(f => Module1.varSite[1, 1, 0, f]));
 		Assert.Equal("45.5", form.lblCnvGrpLat.Text);
+	}
+
+	[Fact]
+	public void FrequenciesTabNewAndDeleteAreSaved()
+	{
+		lblSiteNote form = ShowForm("S0002G0001");
+		form.tabTrunkSite.SelectedIndex = 1;
+		Button[] buttons = form.tabTrunkSite.TabPages[1].Controls.OfType<Button>().ToArray();
+		buttons.Single(b => b.Text == "New").PerformClick();
+		EditCell(form.grdTrunkFreq, 0, form.grdTrunkFreq.CurrentCell.RowIndex, "852.5");
+		form.grdTrunkFreq.CurrentCell = form.grdTrunkFreq[0, 0];
+		buttons.Single(b => b.Text == "Delete").PerformClick();
+		SaveAndReopen(form);
+		Assert.Equal(new[] { "852.5000" }, Enumerable.Range(1, Module1.MaxTrunkFreq).Where(i => Module1.strTrunkFreq[i, 2] != null).Select(i => Module1.strTrunkFreq[i, 0]));
+	}
+
+	[Fact]
+	public void RebandingRowTypedInIsSavedAndShownOnReopen()
+	{
+		lblSiteNote form = ShowForm("S0002G0001");
+		form.BandplanToolStripMenuItem_Click(null, EventArgs.Empty);
+		EditCell(form.grdReband, 0, 0, "851");
+		EditCell(form.grdReband, 3, 0, "0");
+		Assert.Equal("851;;;0", Module1.varSite[2, 1, 0, 56]);
+		SaveAndReopen(form);
+		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0002G0001", true)[0];
+		form.BandplanToolStripMenuItem_Click(null, EventArgs.Empty);
+		Assert.Equal(new object[] { "851", "0" }, new[] { 0, 3 }.Select(c => form.grdReband[c, 0].Value));
 	}
 }
