@@ -55,6 +55,10 @@ namespace FreeSCAN
 		
 		private void optTrnRecord_CheckedChanged(System.Object eventSender, System.EventArgs eventArgs)
 		{
+			if (blnBusy)
+			{
+				return;
+			}
 			if (Conversions.ToBoolean(NewLateBinding.LateGet(eventSender, null, "Checked", new object[] {}, null, null, null)))
 			{
 				short Index = this.optTrnRecord.GetIndex(((System.Windows.Forms.RadioButton) eventSender));

@@ -41,16 +41,41 @@ namespace FreeSCAN
 		// Adds the frequency the scanner shows now to the group's channels.
 		public void cmdConvGrab_Click(object eventSender, EventArgs eventArgs)
 		{
-			string[] glg = ScannerReception();
+			string[] glg = ScannerFreq();
+			if (glg != null)
+				GrabInto(ScannerLink.FromScanFreq(glg[1]), glg[6], glg[2], true);
+		}
+
+		// Adds the frequency the scanner shows now to the site's frequencies.
+		public void cmdEZGrabTrunk_Click(object eventSender, EventArgs eventArgs)
+		{
+			string[] glg = ScannerFreq();
 			if (glg == null)
 				return;
-			if (glg[1] == "")
+			string site = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			int i = Module1.InsertTrunkFreq(ref site);
+			string text = "Grab: no room for another frequency.";
+			if (i > 0)
+			{
+				text = "Grabbed " + (Module1.strTrunkFreq[i, 0] = ScannerLink.FromScanFreq(glg[1]));
+				string strSection = "TrunkFreq";
+				LoadData(ref strSection);
+				Module1.MarkChange();
+			}
+			DispStat(ref text);
+		}
+
+		// The scanner's GLG answer when it shows a frequency, or Nothing once the user is told why not.
+		string[] ScannerFreq()
+		{
+			string[] glg = ScannerReception();
+			if (glg != null && glg[1] == "")
 			{
 				string text = "Grab: the scanner shows no frequency.";
 				DispStat(ref text);
-				return;
+				return null;
 			}
-			GrabInto(ScannerLink.FromScanFreq(glg[1]), glg[6], glg[2], true);
+			return glg;
 		}
 
 		// Adds the talkgroup the scanner shows now to the group's talkgroups.

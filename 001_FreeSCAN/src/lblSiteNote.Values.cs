@@ -124,6 +124,36 @@ namespace FreeSCAN
 			StoreCheck(0, 9, chkSysGPSEnable);
 		}
 
+		public void chkSiteLockedOut_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(0, 2, _chkSiteLockedOut);
+		}
+
+		public void chkDataSkip_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(0, 15, _chkDataSkip);
+		}
+
+		public void chkTrnSiteLO_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(Module1.intCurrentGroup, 3, _chkTrnSiteLO);
+		}
+
+		public void chkTrnSiteAtt_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(Module1.intCurrentGroup, 6, _chkTrnSiteAtt);
+		}
+
+		public void chkTrnGPSEnable_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(Module1.intCurrentGroup, 9, _chkTrnGPSEnable);
+		}
+
+		public void chkControlChanOnly_CheckStateChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCheck(Module1.intCurrentGroup, 14, _chkControlChanOnly);
+		}
+
 		public void chkQGLCnv_CheckStateChanged(object eventSender, EventArgs eventArgs)
 		{
 			StoreQuickKeyLockouts(chkQGLCnv);
@@ -162,6 +192,31 @@ namespace FreeSCAN
 		public void cmbSiteState_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
 		{
 			StoreCombo(Module1.intCurrentGroup, 12, cmbSiteState);
+		}
+
+		public void cmbSiteQK_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCombo(Module1.intCurrentGroup, 2, _cmbSiteQK, true);
+		}
+
+		public void cmbTrnModMode_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCombo(Module1.intCurrentGroup, 4, _cmbTrnModMode);
+		}
+
+		public void cmbTrnSiteHoldTime_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCombo(Module1.intCurrentGroup, 7, _cmbTrnSiteHoldTime);
+		}
+
+		public void cmbTrnSiteStartupKey_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCombo(Module1.intCurrentGroup, 8, _cmbTrnSiteStartupKey);
+		}
+
+		public void cmbTrnSiteType_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
+		{
+			StoreCombo(Module1.intCurrentGroup, 13, _cmbTrnSiteType);
 		}
 
 		public void cmbTGIDGroupQuickkey_SelectedIndexChanged(object eventSender, EventArgs eventArgs)
@@ -280,7 +335,7 @@ namespace FreeSCAN
 			{
 				return;
 			}
-			string strAlign = Strings.UCase(Strings.Left(Interaction.InputBox("Justify all channel names of this group: L (left), C (centre) or R (right)", "Justify Channel Names", "L"), 1));
+			string strAlign = Strings.UCase(Strings.Left(Interaction.InputBox("L (left), C (centre) or R (right):", "Justify Channel Names", "L"), 1));
 			if (strAlign != "")
 			{
 				JustifyChannels(strAlign);
@@ -321,6 +376,11 @@ namespace FreeSCAN
 			AskLocation(Module1.intCurrentGroup);
 		}
 
+		public void cmdTrnSiteEditGPS_Click(object eventSender, EventArgs eventArgs)
+		{
+			AskLocation(Module1.intCurrentGroup);
+		}
+
 		void AskLocation(int intGroup)
 		{
 			string[] strValue = new string[3];
@@ -351,6 +411,7 @@ namespace FreeSCAN
 			{
 				LoadLocation(s, intGroup, lblCnvGrpLat, lblCnvGrpLong, lblCnvGrpRange);
 				LoadLocation(s, intGroup, lblTGIDLat, lblTGIDLong, lblTGIDRange);
+				LoadLocation(s, intGroup, _lblTrnLat, _lblTrnLong, _lblTrnRange);
 			}
 			Module1.MarkChange();
 		}

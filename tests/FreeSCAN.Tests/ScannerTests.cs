@@ -160,4 +160,15 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 		Assert.False(upload.Upload());
 		Assert.StartsWith("Upload failed: Could not open the scanner's port", upload.lblStatus.Text);
 	}
+
+	[Fact]
+	public void SiteGrabAddsTheScannersFrequencyToTheSite()
+	{
+		lblSiteNote form = ShowFormWithTwoSystems();
+		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0002G0001", true).Single();
+		form.tabTrunkSite.SelectedIndex = 1;
+		form.tabTrunkSite.TabPages[1].Controls.OfType<Button>().Single(b => b.Text == "Grab").PerformClick();
+		Assert.Equal(new object[] { "851.0125", "155.1150" }, form.grdTrunkFreq.Rows.Cast<DataGridViewRow>().Select(r => r.Cells[0].Value));
+		Assert.True(Module1.blnChanged);
+	}
 }

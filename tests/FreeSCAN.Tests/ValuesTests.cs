@@ -7,7 +7,7 @@ using Xunit;
 public class ValuesTests
 {
 	// System 1 conventional (MainFormTests), system 2 Motorola with site 1 and talkgroup group 2 holding "Patrol".
-	static lblSiteNote ShowForm(string key)
+	internal static lblSiteNote ShowForm(string key)
 	{
 		lblSiteNote form = MainFormTests.ShowFormWithSystem();
 		Module1.varSite[2, 0, 0, 1] = "Metro";
