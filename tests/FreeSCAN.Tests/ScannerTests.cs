@@ -179,4 +179,15 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 		Assert.Equal("155.1150", form.grdConvChan[1, 1].Value);
 		remote.Close();
 	}
+
+	[Fact]
+	public void SiteGrabAddsTheScannersFrequencyToTheSite()
+	{
+		lblSiteNote form = ShowFormWithTwoSystems();
+		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0002G0001", true).Single();
+		form.tabTrunkSite.SelectedIndex = 1;
+		form.tabTrunkSite.TabPages[1].Controls.OfType<Button>().Single(b => b.Text == "Grab").PerformClick();
+		Assert.Equal(new object[] { "851.0125", "155.1150" }, form.grdTrunkFreq.Rows.Cast<DataGridViewRow>().Select(r => r.Cells[0].Value));
+		Assert.True(Module1.blnChanged);
+	}
 }

@@ -1,5 +1,4 @@
 using System;
-using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using FreeSCAN;
@@ -8,7 +7,7 @@ using Xunit;
 public class ValuesTests
 {
 	// System 1 conventional (MainFormTests), system 2 Motorola with site 1 and talkgroup group 2 holding "Patrol".
-	static lblSiteNote ShowForm(string key)
+	internal static lblSiteNote ShowForm(string key)
 	{
 		lblSiteNote form = MainFormTests.ShowFormWithSystem();
 		Module1.varSite[2, 0, 0, 1] = "Metro";
@@ -36,14 +35,6 @@ public class ValuesTests
 		grid.BeginEdit(false);
 		grid.EditingControl.Text = text;
 		grid.EndEdit();
-	}
-
-	// Saves the open file and opens it again through the form's file code.
-	static void SaveAndReopen(lblSiteNote form)
-	{
-		string file = Path.Combine(Path.GetTempPath(), "valuestest_site.996");
-		form.SaveMyFile(ref file);
-		form.OpenMyFile(file);
 	}
 
 	[Fact]
@@ -189,7 +180,7 @@ public class ValuesTests
 		EditCell(form.grdTrunkFreq, 0, form.grdTrunkFreq.CurrentCell.RowIndex, "852.5");
 		form.grdTrunkFreq.CurrentCell = form.grdTrunkFreq[0, 0];
 		buttons.Single(b => b.Text == "Delete").PerformClick();
-		SaveAndReopen(form);
+		MainFormTests.SaveAndReopen(form);
 		Assert.Equal(new[] { "852.5000" }, Enumerable.Range(1, Module1.MaxTrunkFreq).Where(i => Module1.strTrunkFreq[i, 2] != null).Select(i => Module1.strTrunkFreq[i, 0]));
 	}
 
@@ -201,8 +192,7 @@ public class ValuesTests
 		EditCell(form.grdReband, 0, 0, "851");
 		EditCell(form.grdReband, 3, 0, "0");
 		Assert.Equal("851;;;0", Module1.varSite[2, 1, 0, 56]);
-		SaveAndReopen(form);
-		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0002G0001", true)[0];
+		MainFormTests.SaveAndReopen(form, "S0002G0001");
 		form.BandplanToolStripMenuItem_Click(null, EventArgs.Empty);
 		Assert.Equal(new object[] { "851", "0" }, new[] { 0, 3 }.Select(c => form.grdReband[c, 0].Value));
 	}
