@@ -616,7 +616,7 @@ internal partial class lblSiteNote : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = checked(grdConvChan.RowCount - 1);
+			int num = grdConvChan.RowCount;
 			if (num > 1)
 			{
 				string text = "FREQ";
@@ -627,7 +627,7 @@ internal partial class lblSiteNote : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = checked(grdTGID.RowCount - 1);
+			int num2 = grdTGID.RowCount;
 			if (num2 > 1)
 			{
 				string text = "TGID";
@@ -642,7 +642,7 @@ internal partial class lblSiteNote : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = checked(grdConvChan.RowCount - 1);
+			int num = grdConvChan.RowCount;
 			if (num > 1)
 			{
 				string text = "CONVNAME";
@@ -653,7 +653,7 @@ internal partial class lblSiteNote : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = checked(grdTGID.RowCount - 1);
+			int num2 = grdTGID.RowCount;
 			if (num2 > 1)
 			{
 				string text = "TGIDNAME";
@@ -668,7 +668,7 @@ internal partial class lblSiteNote : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = checked(grdConvChan.RowCount - 1);
+			int num = grdConvChan.RowCount;
 			if (num > 1)
 			{
 				string text = "CONVNAME";
@@ -679,7 +679,7 @@ internal partial class lblSiteNote : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = checked(grdTGID.RowCount - 1);
+			int num2 = grdTGID.RowCount;
 			if (num2 > 1)
 			{
 				string text = "TGIDNAME";

@@ -91,6 +91,10 @@ namespace FreeSCAN
 			bool Cancel = eventArgs.CancelEdit;
 			
 			string strLabel = eventArgs.Label;
+			if (strLabel == null)
+			{
+				return;
+			}
 			
 			string strSel = treeSystems.SelectedNode.Name;
             switch (strSel)
@@ -202,6 +206,7 @@ namespace FreeSCAN
 		
 		private void treeSystems_ItemDrag(System.Object sender, System.Windows.Forms.ItemDragEventArgs e)
 		{
+			blnDragRightClick = e.Button == MouseButtons.Right;
 			this.DoDragDrop(e.Item, DragDropEffects.Move);
 		}
 		

@@ -711,6 +711,7 @@ namespace FreeSCAN
 			ControlScannerToolStripButton6.Text = "Control";
 			ControlScannerToolStripButton6.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text;
 			_mnuEditSelectAll.Text = "Select All";
+			_mnuEditSelectAll.Click += mnuEditSelectAll_Click;
 			_LetsDoItToolStripMenuItem.Text = "Let's Do It";
 			CopyToolStripButton.Visible = false;
 			CutToolStripButton.Visible = false;

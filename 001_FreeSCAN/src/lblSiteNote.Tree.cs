@@ -120,6 +120,13 @@ namespace FreeSCAN
 			}
 		}
 
+		// Every row of the shown channel or talkgroup grid, focused so that the Cut/Copy that follow take the rows.
+		public void mnuEditSelectAll_Click(object eventSender, EventArgs eventArgs)
+		{
+			ChanGrid.Focus();
+			ChanGrid.SelectAll();
+		}
+
 		public void CutToolStripButton1_Click(object eventSender, EventArgs eventArgs)
 		{
 			mnuCutChannel_Click(eventSender, eventArgs);
@@ -192,7 +199,6 @@ namespace FreeSCAN
 				return;
 			intDraggedSysNum = Conversions.ToInteger(Strings.Mid(key, 2, 4));
 			intDraggedSiteNum = key.Length == 10 ? Conversions.ToInteger(Strings.Right(key, 4)) : 0;
-			blnDragRightClick = (e.KeyState & 2) == 2;
 		}
 
 		// Reorders the current group's channels within the slots they hold: FREQ/TGID by value, CONVNAME/TGIDNAME by name.

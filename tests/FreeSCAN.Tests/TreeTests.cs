@@ -46,6 +46,20 @@ public class TreeTests
 			grid[0, r].Selected = true;
 	}
 
+	// Group 1 of a conventional system with channels A, B, C, group 2 with D; group 1 shown.
+	static lblSiteNote TwoConvGroups()
+	{
+		lblSiteNote form = EmptyForm();
+		form.CreateNewSystem(1);
+		form.mnuCreateGroup_Click();
+		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "A", "B", "C");
+		Select(form, "S0001");
+		form.mnuCreateGroup_Click();
+		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "D");
+		Select(form, "S0001G0001");
+		return form;
+	}
+
 	[Fact]
 	public void CreatesEachKindSelected()
 	{
@@ -158,14 +172,7 @@ public class TreeTests
 	[Fact]
 	public void CutAndPasteMovesChannelsInOrder()
 	{
-		lblSiteNote form = EmptyForm();
-		form.CreateNewSystem(1);
-		form.mnuCreateGroup_Click();
-		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "A", "B", "C");
-		Select(form, "S0001");
-		form.mnuCreateGroup_Click();
-		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "D");
-		Select(form, "S0001G0001");
+		lblSiteNote form = TwoConvGroups();
 		SelectRows(form.grdConvChan, 1, 2);
 		form.grdConvChan.Focus();
 		form.mnuCutChannel.PerformClick();
@@ -237,14 +244,7 @@ public class TreeTests
 	public void DraggingAGroupMovesItToTheTargetSystem()
 	{
 		lblSiteNote form = EmptyForm();
-		form.CreateNewSystem(2);
-		form.mnuCreateGroup_Click();
-		AddChans(form, form.cmdNewTGID, form.grdTGID, "A");
-		form.CreateNewSystem(2);
-		TreeNode dragged = form.treeSystems.Nodes.Find("S0001G0001", true).Single();
-		TreeNode target = form.treeSystems.Nodes.Find("S0002", true).Single();
-		var p = form.treeSystems.PointToScreen(new System.Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2));
-		var args = new DragEventArgs(new DataObject(dragged), 1, p.X, p.Y, DragDropEffects.Move, DragDropEffects.None);
+		DragEventArgs args = GroupOverSecondSystem(form);
 		Raise(form.treeSystems, "OnDragEnter", args);
 		Assert.Equal(DragDropEffects.Move, args.Effect);
 		Raise(form.treeSystems, "OnDragDrop", args);
@@ -254,7 +254,20 @@ public class TreeTests
 		Assert.Equal(1, Module1.ChanCount());
 	}
 
-	static void Raise(Control control, string method, DragEventArgs args) =>
+	// Two trunked systems, the first with a group of one talkgroup; that group dragged over the second system.
+	static DragEventArgs GroupOverSecondSystem(lblSiteNote form)
+	{
+		form.CreateNewSystem(2);
+		form.mnuCreateGroup_Click();
+		AddChans(form, form.cmdNewTGID, form.grdTGID, "A");
+		form.CreateNewSystem(2);
+		TreeNode dragged = form.treeSystems.Nodes.Find("S0001G0001", true).Single();
+		TreeNode target = form.treeSystems.Nodes.Find("S0002", true).Single();
+		var p = form.treeSystems.PointToScreen(new System.Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2));
+		return new DragEventArgs(new DataObject(dragged), 1, p.X, p.Y, DragDropEffects.Move, DragDropEffects.None);
+	}
+
+	static void Raise(Control control, string method, EventArgs args) =>
 		typeof(Control).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(control, new object[] { args });
 
 	[Fact]
@@ -289,5 +302,64 @@ public class TreeTests
 		form.PasteToolStripButton1.PerformClick();
 		Assert.Equal("Please select a system first.", Status(form));
 		Assert.Null(Module1.varSite[0, 1, 0, 10]);
+	}
+
+	[Fact]
+	public void SelectAllThenCopyPastesEveryRow()
+	{
+		lblSiteNote form = TwoConvGroups();
+		form.treeSystems.Focus();
+		form.mnuProgramming.DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "Select All").PerformClick();
+		form.mnuCopyChannel.PerformClick();
+		Select(form, "S0001G0002");
+		form.mnuPasteChannel.PerformClick();
+		Assert.Equal(new[] { "A", "B", "C", "D" }, Names(form.grdConvChan));
+	}
+
+	[Fact]
+	public void RightDraggingAGroupOffersCopyHere()
+	{
+		lblSiteNote form = EmptyForm();
+		DragEventArgs args = GroupOverSecondSystem(form);
+		// The right button's release (WM_RBUTTONUP), queued to end Mono's drag loop that ItemDrag starts; the drop follows.
+		Type xplat = typeof(Control).Assembly.GetType("System.Windows.Forms.XplatUI");
+		xplat.GetMethod("PostMessage", BindingFlags.NonPublic | BindingFlags.Static, null, new[] { typeof(IntPtr), typeof(Control).Assembly.GetType("System.Windows.Forms.Msg"), typeof(IntPtr), typeof(IntPtr) }, null)
+			.Invoke(null, new object[] { form.treeSystems.Handle, 0x205, IntPtr.Zero, IntPtr.Zero });
+		typeof(TreeView).GetMethod("OnItemDrag", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form.treeSystems, new object[] { new ItemDragEventArgs(MouseButtons.Right, args.Data.GetData(typeof(TreeNode))) });
+		Raise(form.treeSystems, "OnDragEnter", args);
+		Raise(form.treeSystems, "OnDragDrop", args);
+		Assert.Equal(1, Module1.ChanCount());
+		Assert.True(form.mnuCutCopy.Visible);
+		form.mnuMoveCopy.PerformClick();
+		Assert.Equal("2", Module1.varSite[1, 1, 0, 5]);
+		Assert.Equal("2", Module1.varSite[2, 1, 0, 5]);
+		Assert.Equal(2, Module1.ChanCount());
+	}
+
+	[Fact]
+	public void CancelledRenameKeepsTheName()
+	{
+		lblSiteNote form = EmptyForm();
+		form.CreateNewSystem(1);
+		form.mnuCreateGroup_Click();
+		form.treeSystems.SelectedNode.BeginEdit();
+		Raise(form.treeSystems.Controls.OfType<TextBox>().Single(), "OnKeyDown", new KeyEventArgs(Keys.Escape));
+		Assert.Equal("New Group", Module1.varSite[1, 1, 0, 1]);
+		Assert.Equal("New Group", form.txtConvGroupName.Text);
+	}
+
+	[Fact]
+	public void SortMenusOrderTwoChannels()
+	{
+		lblSiteNote form = EmptyForm();
+		form.CreateNewSystem(1);
+		form.mnuCreateGroup_Click();
+		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "b", "a");
+		form.mnuSortByNameAscending.PerformClick();
+		Assert.Equal(new[] { "a", "b" }, Names(form.grdConvChan));
+		form.mnuSortByNameDescending.PerformClick();
+		Assert.Equal(new[] { "b", "a" }, Names(form.grdConvChan));
+		form.mnuSortByFreqDescending.PerformClick();
+		Assert.Equal(new[] { "a", "b" }, Names(form.grdConvChan));
 	}
 }
