@@ -106,6 +106,7 @@ namespace FreeSCAN
                 case "Root":
                     {
                         treeSystems.SelectedNode.Text = Module1.RadioSetting[19];
+                        eventArgs.CancelEdit = true;
                         Interaction.MsgBox("This paramater cannot be changed.", MsgBoxStyle.OkOnly, null);
                         break;
                     }
