@@ -104,8 +104,8 @@ namespace melsaBex
         etvwPlusMinusText = 2,
         etvwPlusMinusPictureText = 3,
         etvwTreelinesText = 4,
-        etvwTreelinesPlusMinusText = 5,
-        etvwTreelinesPictureText = 6,
+        etvwTreelinesPlusMinusText = 6,
+        etvwTreelinesPictureText = 5,
         etvwTreelinesPlusMinusPictureText = 7,
     }
 
