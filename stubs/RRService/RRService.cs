@@ -1,5 +1,5 @@
 // Stand-in for the RadioReference SOAP web service (encoded SOAP 1.1, RPC style), which can't be reached from here.
-// Serves on http://127.0.0.1:PORT/ the calls of the client in 001_FreeSCAN/src (RRWsdlCD): getUserData, getStatesByList,
+// Serves on http://127.0.0.1:PORT/ the calls of the client in FreeSCAN (RRWsdlCD): getUserData, getStatesByList,
 // getCountiesByList, getCountyInfo, getSubcatFreqs, getTrsBySysid, getTrsDetails, getTrsSites, getTrsTalkgroupCats,
 // getTrsTalkgroups, getTag, getMode. Each answer is computed from the request over rrdata.xml, whose element names are
 // the client's encoded type names and whose attributes are their members (attributes starting with '_' are keys only).
