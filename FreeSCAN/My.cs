@@ -9,7 +9,7 @@ namespace FreeSCAN.My
 
 		internal sealed class MyForms
 		{
-			lblSiteNote m_frmSystemEditor;
+			frmSystemEditor m_frmSystemEditor;
 			frmSplash m_frmSplash;
 			frmJust m_frmJust;
 			frmImport m_frmImport;
@@ -19,7 +19,7 @@ namespace FreeSCAN.My
 			frmLockout m_frmLockout;
 			frmCommsDownload m_frmCommsDownload;
 			frmRadioPref246 m_frmRadioPref246;
-			Form1 m_Form1;
+			frmCommsUpload m_frmCommsUpload;
 
 			static T Get<T>(ref T instance) where T : Form, new()
 			{
@@ -28,7 +28,7 @@ namespace FreeSCAN.My
 				return instance;
 			}
 
-			public lblSiteNote frmSystemEditor { get => Get(ref m_frmSystemEditor); set => m_frmSystemEditor = value; }
+			public frmSystemEditor frmSystemEditor { get => Get(ref m_frmSystemEditor); set => m_frmSystemEditor = value; }
 			public frmSplash frmSplash { get => Get(ref m_frmSplash); set => m_frmSplash = value; }
 			public frmJust frmJust { get => Get(ref m_frmJust); set => m_frmJust = value; }
 			public frmImport frmImport { get => Get(ref m_frmImport); set => m_frmImport = value; }
@@ -38,7 +38,7 @@ namespace FreeSCAN.My
 			public frmLockout frmLockout { get => Get(ref m_frmLockout); set => m_frmLockout = value; }
 			public frmCommsDownload frmCommsDownload { get => Get(ref m_frmCommsDownload); set => m_frmCommsDownload = value; }
 			public frmRadioPref246 frmRadioPref246 { get => Get(ref m_frmRadioPref246); set => m_frmRadioPref246 = value; }
-			public Form1 Form1 { get => Get(ref m_Form1); set => m_Form1 = value; }
+			public frmCommsUpload frmCommsUpload { get => Get(ref m_frmCommsUpload); set => m_frmCommsUpload = value; }
 		}
 	}
 }

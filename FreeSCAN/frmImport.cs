@@ -50,7 +50,7 @@ namespace FreeSCAN
 		// Lists the systems of a file, all checked.
 		public bool LoadFile(string strFileName)
 		{
-			rows = lblSiteNote.ReadMyFile(strFileName);
+			rows = frmSystemEditor.ReadMyFile(strFileName);
 			lstSystems.Items.Clear();
 			sysNums.Clear();
 			lblFile.Text = rows == null ? "" : strFileName;

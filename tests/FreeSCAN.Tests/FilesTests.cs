@@ -36,7 +36,7 @@ public class FilesTests
 		timer.Start();
 	}
 
-	static void Save(lblSiteNote form, string file)
+	static void Save(frmSystemEditor form, string file)
 	{
 		form.SaveMyFile(ref file);
 	}
@@ -44,7 +44,7 @@ public class FilesTests
 	[Fact]
 	public void SaveThenOpenGivesTheSameModel()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Module1.varSite[2, 0, 0, 1] = "Metro";
 		Module1.varSite[2, 0, 0, 3] = "2";
 		Module1.varSite[2, 1, 0, 1] = "North";
@@ -77,7 +77,7 @@ public class FilesTests
 	[Fact]
 	public void RecentFilesListTheLastOpenedFirst()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		string a = Temp("a.996"), b = Temp("b.996");
 		Save(form, a);
 		Save(form, b);
@@ -91,7 +91,7 @@ public class FilesTests
 	public void FavouritesAddAndOpen()
 	{
 		Interaction.SaveSetting("FreeSCAN", "Settings", "Favorites", "");
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		string a = Temp("fa.996"), b = Temp("fb.996");
 		Save(form, a);
 		form.mnuFavAdd_Click(null, EventArgs.Empty);
@@ -108,7 +108,7 @@ public class FilesTests
 	[Fact]
 	public void ExportThenImportAddsTheSystem()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		string file = Temp("export.996");
 		Assert.True(form.ExportSystems(file, new[] { 1 }));
 		form.mnuImportFreeSCAN_Click(null, EventArgs.Empty);
@@ -132,7 +132,7 @@ public class FilesTests
 	[Fact]
 	public void MemFileGivesItsSystemsAndChannels()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Assert.Equal(2, form.ImportScannerFile(Data("sample.mem"), false));
 		Assert.Equal(new[] { "County Fire", "1", "City Trunk", "2" }, new[] { Module1.varSite[2, 0, 0, 1], Module1.varSite[2, 0, 0, 3], Module1.varSite[3, 0, 0, 1], Module1.varSite[3, 0, 0, 3] });
 		string fire = Module1.varSite[2, 1, 0, 10];
@@ -148,7 +148,7 @@ public class FilesTests
 	[Fact]
 	public void UasdFileGivesItsChannelsWithTones()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Assert.Equal(1, form.ImportScannerFile(Data("sample.usd"), true));
 		Assert.Equal("Marine", Module1.varSite[2, 0, 0, 1]);
 		string harbor = Module1.varSite[2, 1, 0, 10];
@@ -159,7 +159,7 @@ public class FilesTests
 	[Fact]
 	public void PrintSendsSystemsGroupsAndChannelsToThePrinterChosen()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		PrintDocument doc = form.MakePrintDoc();
 		PreviewPrintController printer = new PreviewPrintController();
 		doc.PrintController = printer;
@@ -175,7 +175,7 @@ public class FilesTests
 	[Fact]
 	public void EmptyFileNameSavesAndOpensNothing()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Module1.MarkChange();
 		Save(form, "");
 		Assert.True(Module1.blnChanged);
@@ -186,7 +186,7 @@ public class FilesTests
 	[Fact]
 	public void CancelledDialogsChangeNothing()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		string file = Temp("cancel.996");
 		File.Delete(file);
 		form.ExportFileDlg.FileName = file;

@@ -10,7 +10,7 @@ using Xunit;
 public class MainFormTests
 {
 	// A conventional system with one group and channel, drawn by the form as Main starts it.
-	internal static lblSiteNote ShowFormWithSystem()
+	internal static frmSystemEditor ShowFormWithSystem()
 	{
 		Module1.ClearAll();
 		Module1.varSite[1, 0, 0, 1] = "County";
@@ -23,7 +23,7 @@ public class MainFormTests
 		Module1.ChanInfo[chan, 0] = "Dispatch";
 		Module1.ChanInfo[chan, 1] = "154.4300";
 		Module1.RadioSetting[20] = "1";
-		lblSiteNote form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
+		frmSystemEditor form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
 		form.WarnDelete = false; // deletes without the confirm box
 		form.Show();
 		form.DrawSystemTree();
@@ -33,7 +33,7 @@ public class MainFormTests
 	[Fact]
 	public void SelectingAGroupShowsItsChannels()
 	{
-		lblSiteNote form = ShowFormWithSystem();
+		frmSystemEditor form = ShowFormWithSystem();
 		TreeNode sys = form.treeSystems.Nodes.Find("S0001", true).Single();
 		Assert.Equal("County", sys.Text);
 		form.treeSystems.SelectedNode = sys;
@@ -50,13 +50,13 @@ public class MainFormTests
 	}
 
 	// A control of a panel as the user finds it: by its caption or its tooltip.
-	static T Field<T>(lblSiteNote form, Control panel, string text) where T : Control =>
+	static T Field<T>(frmSystemEditor form, Control panel, string text) where T : Control =>
 		All(panel).OfType<T>().Single(c => c.Text == text || form.ToolTip1.GetToolTip(c) == text);
 
 	static IEnumerable<Control> All(Control parent) => parent.Controls.Cast<Control>().SelectMany(c => All(c).Prepend(c));
 
 	// Leaves the node, File > Save, File > New, reopens the file from the recent files and selects the nodes in turn.
-	internal static void SaveAndReopen(lblSiteNote form, params string[] keys)
+	internal static void SaveAndReopen(frmSystemEditor form, params string[] keys)
 	{
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes[0];
 		Module1.strCurrFile = Path.Combine(Path.GetTempPath(), "mainform.996");
@@ -70,7 +70,7 @@ public class MainFormTests
 	[Fact]
 	public void SiteFieldsAreSavedAndShownAgain()
 	{
-		lblSiteNote form = ValuesTests.ShowForm("S0002G0001");
+		frmSystemEditor form = ValuesTests.ShowForm("S0002G0001");
 		Module1.varSite[2, 0, 0, 24] = "1"; // Record: Audio, which selecting the system after reopening shows
 		form.tabTrunkSite.SelectedIndex = 0;
 		string[] combos = { "Site QK", "Trn Mod Mode", "Trn Site Hold Time", "Trn Site Startup Key", "Trn Site Type" };
@@ -89,7 +89,7 @@ public class MainFormTests
 	[Fact]
 	public void ConvSystemLockoutAndDataSkipAreSavedAndShownAgain()
 	{
-		lblSiteNote form = ShowFormWithSystem();
+		frmSystemEditor form = ShowFormWithSystem();
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0001", true).Single();
 		string[] checks = { "Site Locked Out", "Data Skip" };
 		foreach (string check in checks)

@@ -43,9 +43,9 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	}
 
 	// A conventional system (two channels) and a trunked one (a site with a frequency, a group with a talkgroup).
-	static lblSiteNote ShowFormWithTwoSystems()
+	static frmSystemEditor ShowFormWithTwoSystems()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		string group = Module1.varSite[1, 1, 0, 10];
 		int chan = Module1.InsertChan(ref group, true);
 		Module1.ChanInfo[chan, 0] = "Tac 2";
@@ -94,10 +94,10 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void UploadThenDownloadGivesTheSameSystems()
 	{
-		lblSiteNote form = ShowFormWithTwoSystems();
+		frmSystemEditor form = ShowFormWithTwoSystems();
 		string expected = Dump();
 		form.mnuToolsUL_Click(null, EventArgs.Empty);
-		Form1 upload = FreeSCAN.My.MyProject.Forms.Form1;
+		frmCommsUpload upload = FreeSCAN.My.MyProject.Forms.frmCommsUpload;
 		Assert.True(upload.optWriteMode[1].Checked);
 		Assert.Equal(2, upload.lstSystems.CheckedItems.Count);
 		Assert.True(upload.Upload(), upload.lblStatus.Text);
@@ -122,7 +122,7 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void SettingWrittenInTheSettingsWindowReadsBack()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		form.mnuToolsSetup_Click(null, EventArgs.Empty);
 		frmRadioPref246 pref = FreeSCAN.My.MyProject.Forms.frmRadioPref246;
 		pref.txtSetting[7].Text = "12";
@@ -138,7 +138,7 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void GrabAddsTheScannersFrequencyToTheGroup()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0001G0001", true).Single();
 		form.cmdConvGrab.PerformClick();
 		Assert.Equal(2, form.grdConvChan.RowCount);
@@ -149,13 +149,13 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void MissingPortGivesTheErrorAndNoCrash()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Interaction.SaveSetting("FreeSCAN", "Settings", "ComPort", "/tmp/no-such-dir/ttyS99");
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0001G0001", true).Single();
 		form.cmdConvGrab.PerformClick();
 		Assert.Equal(1, form.grdConvChan.RowCount);
 		Assert.StartsWith("Grab: Could not open the scanner's port '/tmp/no-such-dir/ttyS99'", form.StatusBar.Items[0].Text);
-		Form1 upload = FreeSCAN.My.MyProject.Forms.Form1;
+		frmCommsUpload upload = FreeSCAN.My.MyProject.Forms.frmCommsUpload;
 		upload.LoadList();
 		Assert.False(upload.Upload());
 		Assert.StartsWith("Upload failed: Could not open the scanner's port", upload.lblStatus.Text);
@@ -164,7 +164,7 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void FailedReconnectStopsPollingAndGrabUsesItsOwnLink()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		form.mnuToolsControl_Click(null, EventArgs.Empty);
 		frmRemote remote = frmRemote.Current;
 		Assert.StartsWith("Connected to", remote.lblStatus.Text);
@@ -183,7 +183,7 @@ public class ScannerTests : IClassFixture<ScannerFixture>
 	[Fact]
 	public void SiteGrabAddsTheScannersFrequencyToTheSite()
 	{
-		lblSiteNote form = ShowFormWithTwoSystems();
+		frmSystemEditor form = ShowFormWithTwoSystems();
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0002G0001", true).Single();
 		form.tabTrunkSite.SelectedIndex = 1;
 		form.tabTrunkSite.TabPages[1].Controls.OfType<Button>().Single(b => b.Text == "Grab").PerformClick();

@@ -26,9 +26,9 @@ public class ToolsTests
 
 	// County (conventional): Fire {Dispatch 154.4300, Tac 154.43}; City (conventional): Ops {Ops 154.4300};
 	// Metro (Motorola): site North, Police {Patrol 100, Detectives 100}.
-	static lblSiteNote ShowForm()
+	static frmSystemEditor ShowForm()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		AddChan(Module1.varSite[1, 1, 0, 10], "Tac", "154.43");
 		Module1.varSite[2, 0, 0, 1] = "City";
 		Module1.varSite[2, 0, 0, 3] = "1";
@@ -45,14 +45,14 @@ public class ToolsTests
 		return form;
 	}
 
-	static void Select(lblSiteNote form, string key) => form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find(key, true).Single();
+	static void Select(frmSystemEditor form, string key) => form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find(key, true).Single();
 
-	static string ListText(lblSiteNote form) => form.frmToolList.Controls[0].Text;
+	static string ListText(frmSystemEditor form) => form.frmToolList.Controls[0].Text;
 
 	[Fact]
 	public void FindSelectsTheChannelInTreeAndGrid()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Assert.True(form.FindChannel("detect"));
 		Assert.Equal("S0003G0002", form.treeSystems.SelectedNode.Name);
 		Assert.Equal(1, form.grdTGID.CurrentRow.Index);
@@ -65,7 +65,7 @@ public class ToolsTests
 	[Fact]
 	public void DuplicatesAreListedByKindAndScope()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Select(form, "S0001");
 		form.mnuFindDupSystem_Click(null, EventArgs.Empty);
 		Assert.Equal("154.4300: County / Fire / Dispatch; County / Fire / Tac", ListText(form));
@@ -88,7 +88,7 @@ public class ToolsTests
 	[Fact]
 	public void LockoutListsAndUnlocks()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Module1.ChanInfo[5, 5] = "1";
 		form.mnuToolsChanLockout_Click(null, EventArgs.Empty);
 		frmLockout lockout = FreeSCAN.My.MyProject.Forms.frmLockout;
@@ -103,7 +103,7 @@ public class ToolsTests
 	[Fact]
 	public void FreqFillAddsChannelsByStep()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Select(form, "S0002G0001");
 		Assert.Null(form.FreqFill("462.55", "462.6", "25"));
 		Assert.Equal(new[] { "154.4300", "462.5500", "462.5750", "462.6000" }, form.grdConvChan.Rows.Cast<DataGridViewRow>().Select(r => (string)r.Cells[1].Value));
@@ -114,7 +114,7 @@ public class ToolsTests
 	[Fact]
 	public void FreeQuickKeySkipsKeysInUse()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Module1.varSite[2, 0, 0, 4] = "0";
 		Module1.varSite[3, 1, 0, 2] = "1";
 		Select(form, "S0001");
@@ -127,7 +127,7 @@ public class ToolsTests
 	[Fact]
 	public void AutoOptimiseGivesFreeQuickKeys()
 	{
-		lblSiteNote form = ShowForm();
+		frmSystemEditor form = ShowForm();
 		Module1.varSite[1, 0, 0, 4] = "0";
 		Assert.Equal(6, form.AutoOptimise());
 		Assert.Equal(new[] { "0", "1", "2", "3" }, new[] { Module1.varSite[1, 0, 0, 4], Module1.varSite[2, 0, 0, 4], Module1.varSite[3, 0, 0, 4], Module1.varSite[3, 1, 0, 2] });
@@ -137,7 +137,7 @@ public class ToolsTests
 	[Fact]
 	public void CheckUpdateComparesWithTheServedVersion()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		var probe = new TcpListener(IPAddress.Loopback, 0);
 		probe.Start();
 		int port = ((IPEndPoint)probe.LocalEndpoint).Port;
@@ -153,7 +153,7 @@ public class ToolsTests
 	[Fact]
 	public void PreferencesOkOnAFreshStoreKeepsDeletesAsking()
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		if (Interaction.GetSetting("FreeSCAN", "Settings", "WarnDelete") != "")
 			Interaction.DeleteSetting("FreeSCAN", "Settings", "WarnDelete");
 		form.WarnDelete = true; // as the program starts with no WarnDelete saved

@@ -8,23 +8,23 @@ using Xunit;
 public class TreeTests
 {
 	// The main form with an empty file, as Main starts it.
-	static lblSiteNote EmptyForm()
+	static frmSystemEditor EmptyForm()
 	{
 		Module1.ClearAll();
 		Module1.ChanCopy = new string[1, 31];
-		lblSiteNote form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
+		frmSystemEditor form = FreeSCAN.My.MyProject.Forms.frmSystemEditor;
 		form.WarnDelete = false; // deletes without the confirm box
 		form.Show();
 		form.DrawSystemTree();
 		return form;
 	}
 
-	static void Select(lblSiteNote form, string key) => form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find(key, true).Single();
+	static void Select(frmSystemEditor form, string key) => form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find(key, true).Single();
 
-	static string Status(lblSiteNote form) => form.StatusBar.Items[0].Text;
+	static string Status(frmSystemEditor form) => form.StatusBar.Items[0].Text;
 
 	// A group with channels named by the given names, made with the form's own jobs; its grid is shown.
-	static void AddChans(lblSiteNote form, Button cmdNew, DataGridView grid, params string[] names)
+	static void AddChans(frmSystemEditor form, Button cmdNew, DataGridView grid, params string[] names)
 	{
 		foreach (string name in names)
 		{
@@ -47,9 +47,9 @@ public class TreeTests
 	}
 
 	// Group 1 of a conventional system with channels A, B, C, group 2 with D; group 1 shown.
-	static lblSiteNote TwoConvGroups()
+	static frmSystemEditor TwoConvGroups()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		form.mnuCreateGroup_Click();
 		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "A", "B", "C");
@@ -63,7 +63,7 @@ public class TreeTests
 	[Fact]
 	public void CreatesEachKindSelected()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		Assert.Equal("S0001", form.treeSystems.SelectedNode.Name);
 		Assert.True(form.frmSiteOptConv[0].Visible);
@@ -90,7 +90,7 @@ public class TreeTests
 	[Fact]
 	public void NewSiteAndGroupNeedASuitableSystem()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.NewGroupToolStripMenuItem.PerformClick();
 		Assert.Equal("Please select a system first.", Status(form));
 		form.CreateNewSystem(1);
@@ -102,7 +102,7 @@ public class TreeTests
 	[Fact]
 	public void DeleteRemovesGroupOrSystemWithItsChannelsAndFrequencies()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(2);
 		form.CreateNewSite();
 		string site = Module1.varSite[1, 1, 0, 10];
@@ -131,7 +131,7 @@ public class TreeTests
 	[Fact]
 	public void NewInsertMoveAndDeleteChannels()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		form.mnuCreateGroup_Click();
 		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "A", "B", "C");
@@ -157,7 +157,7 @@ public class TreeTests
 	[Fact]
 	public void TalkgroupButtonsActOnTheTalkgroupGrid()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(2);
 		form.mnuCreateGroup_Click();
 		AddChans(form, form.cmdNewTGID, form.grdTGID, "A", "B");
@@ -172,7 +172,7 @@ public class TreeTests
 	[Fact]
 	public void CutAndPasteMovesChannelsInOrder()
 	{
-		lblSiteNote form = TwoConvGroups();
+		frmSystemEditor form = TwoConvGroups();
 		SelectRows(form.grdConvChan, 1, 2);
 		form.grdConvChan.Focus();
 		form.mnuCutChannel.PerformClick();
@@ -187,7 +187,7 @@ public class TreeTests
 	[Fact]
 	public void CopyAndPasteDuplicatesGroupsAndSystems()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(2);
 		form.CreateNewSite();
 		string site = Module1.varSite[1, 1, 0, 10];
@@ -218,7 +218,7 @@ public class TreeTests
 	[Fact]
 	public void CopyAndPasteTrunkFrequencies()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(2);
 		form.CreateNewSite();
 		string site = Module1.varSite[1, 1, 0, 10];
@@ -243,7 +243,7 @@ public class TreeTests
 	[Fact]
 	public void DraggingAGroupMovesItToTheTargetSystem()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		DragEventArgs args = GroupOverSecondSystem(form);
 		Raise(form.treeSystems, "OnDragEnter", args);
 		Assert.Equal(DragDropEffects.Move, args.Effect);
@@ -255,7 +255,7 @@ public class TreeTests
 	}
 
 	// Two trunked systems, the first with a group of one talkgroup; that group dragged over the second system.
-	static DragEventArgs GroupOverSecondSystem(lblSiteNote form)
+	static DragEventArgs GroupOverSecondSystem(frmSystemEditor form)
 	{
 		form.CreateNewSystem(2);
 		form.mnuCreateGroup_Click();
@@ -273,7 +273,7 @@ public class TreeTests
 	[Fact]
 	public void SortMenusOrderTheGroupByEachKey()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		form.mnuCreateGroup_Click();
 		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "b", "C", "a");
@@ -294,7 +294,7 @@ public class TreeTests
 	[Fact]
 	public void PasteWithNothingCopiedOrNothingSelected()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.PasteToolStripButton1.PerformClick();
 		Assert.Equal("Nothing in clipboard.", Status(form));
 		Module1.ChanCopy = new string[2, 31];
@@ -307,7 +307,7 @@ public class TreeTests
 	[Fact]
 	public void SelectAllThenCopyPastesEveryRow()
 	{
-		lblSiteNote form = TwoConvGroups();
+		frmSystemEditor form = TwoConvGroups();
 		form.treeSystems.Focus();
 		form.mnuProgramming.DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "Select All").PerformClick();
 		form.mnuCopyChannel.PerformClick();
@@ -319,7 +319,7 @@ public class TreeTests
 	[Fact]
 	public void RightDraggingAGroupOffersCopyHere()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		DragEventArgs args = GroupOverSecondSystem(form);
 		// The right button's release (WM_RBUTTONUP), queued to end Mono's drag loop that ItemDrag starts; the drop follows.
 		Type xplat = typeof(Control).Assembly.GetType("System.Windows.Forms.XplatUI");
@@ -339,7 +339,7 @@ public class TreeTests
 	[Fact]
 	public void CancelledRenameKeepsTheName()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		form.mnuCreateGroup_Click();
 		form.treeSystems.SelectedNode.BeginEdit();
@@ -351,7 +351,7 @@ public class TreeTests
 	[Fact]
 	public void SortMenusOrderTwoChannels()
 	{
-		lblSiteNote form = EmptyForm();
+		frmSystemEditor form = EmptyForm();
 		form.CreateNewSystem(1);
 		form.mnuCreateGroup_Click();
 		AddChans(form, form.cmdNewConvChannel, form.grdConvChan, "b", "a");

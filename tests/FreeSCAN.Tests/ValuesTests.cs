@@ -7,9 +7,9 @@ using Xunit;
 public class ValuesTests
 {
 	// System 1 conventional (MainFormTests), system 2 Motorola with site 1 and talkgroup group 2 holding "Patrol".
-	internal static lblSiteNote ShowForm(string key)
+	internal static frmSystemEditor ShowForm(string key)
 	{
-		lblSiteNote form = MainFormTests.ShowFormWithSystem();
+		frmSystemEditor form = MainFormTests.ShowFormWithSystem();
 		Module1.varSite[2, 0, 0, 1] = "Metro";
 		Module1.varSite[2, 0, 0, 3] = "2";
 		Module1.varSite[2, 1, 0, 1] = "Site A";
@@ -40,7 +40,7 @@ public class ValuesTests
 	[Fact]
 	public void ConvChannelCellEditsLandInModuleAndSurviveReload()
 	{
-		lblSiteNote form = ShowForm("S0001G0001");
+		frmSystemEditor form = ShowForm("S0001G0001");
 		DataGridView g = form.grdConvChan;
 		int chan = (int)g.Rows[0].Tag;
 		g[0, 0].Value = "Engine, 12";
@@ -58,7 +58,7 @@ public class ValuesTests
 	[Fact]
 	public void TalkgroupCellEditsLandInModuleAndSurviveReload()
 	{
-		lblSiteNote form = ShowForm("S0002G0002");
+		frmSystemEditor form = ShowForm("S0002G0002");
 		DataGridView g = form.grdTGID;
 		int chan = (int)g.Rows[0].Tag;
 		g[1, 0].Value = " 4321 ";
@@ -72,7 +72,7 @@ public class ValuesTests
 	[Fact]
 	public void CleanersRefuseBadFrequencyAndTrimNamesAndTags()
 	{
-		lblSiteNote form = ShowForm("S0001G0001");
+		frmSystemEditor form = ShowForm("S0001G0001");
 		DataGridView g = form.grdConvChan;
 		g[1, 0].Value = "2000";
 		Assert.Equal("154.4300", Module1.ChanInfo[1, 1]);
@@ -89,7 +89,7 @@ public class ValuesTests
 	[Fact]
 	public void SiteGridsStoreTrunkFrequenciesAndBandplan()
 	{
-		lblSiteNote form = ShowForm("S0002G0001");
+		frmSystemEditor form = ShowForm("S0002G0001");
 		form.tabTrunkSite.SelectedIndex = 1;
 		EditCell(form.grdTrunkFreq, 0, 0, "9999");
 		Assert.Equal("851.0125", form.grdTrunkFreq[0, 0].Value);
@@ -111,7 +111,7 @@ public class ValuesTests
 	[Fact]
 	public void FieldHandlersStoreSystemAndGroupValues()
 	{
-		lblSiteNote form = ShowForm("S0002");
+		frmSystemEditor form = ShowForm("S0002");
 		form.mnuShowQK.Checked = true;
 		form.chkICall.CheckState = CheckState.Checked;
 		form.chkQGLTrn[3].CheckState = CheckState.Checked;
@@ -133,7 +133,7 @@ public class ValuesTests
 	[Fact]
 	public void FleetMapIsEditedAndSaved()
 	{
-		lblSiteNote form = ShowForm("S0002");
+		frmSystemEditor form = ShowForm("S0002");
 		Module1.varSite[2, 0, 0, 16] = "2";
 		form.cmdEditFleetMap.PerformClick();
 		Assert.True(form.frmFleetMap.Visible);
@@ -149,7 +149,7 @@ public class ValuesTests
 	[Fact]
 	public void JustifyAlignsNamesLeftRightAndCentre()
 	{
-		lblSiteNote form = ShowForm("S0001");
+		frmSystemEditor form = ShowForm("S0001");
 		form.cmdJustCnvSys[1].PerformClick();
 		Assert.Equal("     County     ", Module1.varSite[1, 0, 0, 1]);
 		form.treeSystems.SelectedNode = form.treeSystems.Nodes.Find("S0001G0001", true)[0];
@@ -164,7 +164,7 @@ public class ValuesTests
 	[Fact]
 	public void LocationIsStoredAndShown()
 	{
-		lblSiteNote form = ShowForm("S0001G0001");
+		frmSystemEditor form = ShowForm("S0001G0001");
 		form.EditLocation(1, " 45.5 ", "-122.6", "10");
 		Assert.Equal(new[] { "45.5", "-122.6", "10" }, new[] { 18, 19, 20 }.Select(f => Module1.varSite[1, 1, 0, f]));
 		Assert.Equal("45.5", form.lblCnvGrpLat.Text);
@@ -173,7 +173,7 @@ public class ValuesTests
 	[Fact]
 	public void FrequenciesTabNewAndDeleteAreSaved()
 	{
-		lblSiteNote form = ShowForm("S0002G0001");
+		frmSystemEditor form = ShowForm("S0002G0001");
 		form.tabTrunkSite.SelectedIndex = 1;
 		Button[] buttons = form.tabTrunkSite.TabPages[1].Controls.OfType<Button>().ToArray();
 		buttons.Single(b => b.Text == "New").PerformClick();
@@ -187,7 +187,7 @@ public class ValuesTests
 	[Fact]
 	public void RebandingRowTypedInIsSavedAndShownOnReopen()
 	{
-		lblSiteNote form = ShowForm("S0002G0001");
+		frmSystemEditor form = ShowForm("S0002G0001");
 		form.BandplanToolStripMenuItem_Click(null, EventArgs.Empty);
 		EditCell(form.grdReband, 0, 0, "851");
 		EditCell(form.grdReband, 3, 0, "0");

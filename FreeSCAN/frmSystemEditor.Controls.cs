@@ -5,7 +5,7 @@ using System.Windows.Forms;
 namespace FreeSCAN
 {
 	// The controls the form's code uses that no other file gives a property.
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		public virtual TabControl tabTrunkSite
 		{

@@ -5,7 +5,7 @@ namespace FreeSCAN
 	using System.Runtime.CompilerServices;
 	using System.Windows.Forms;
 
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		public virtual System.Windows.Forms.RadioButton _optConvTapeOut_1
 		{

@@ -7,7 +7,7 @@ using Microsoft.VisualBasic.Compatibility.VB6;
 
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : System.Windows.Forms.Form
+	internal partial class frmSystemEditor : System.Windows.Forms.Form
 	{
 
 		public virtual ComboBox cmbTGIDGroupQuickkey {

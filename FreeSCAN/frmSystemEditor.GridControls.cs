@@ -8,7 +8,7 @@ using System.Runtime.CompilerServices;
 
 namespace FreeSCAN
 {
-    internal partial class lblSiteNote : System.Windows.Forms.Form
+    internal partial class frmSystemEditor : System.Windows.Forms.Form
     {
         internal virtual System.Windows.Forms.OpenFileDialog OpenFileDialog1
         {

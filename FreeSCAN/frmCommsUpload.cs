@@ -11,7 +11,7 @@ namespace FreeSCAN
 {
 	// Upload: writes the open file's systems (their sites, groups, channels, talkgroups) and settings to the scanner.
 	// optWriteMode 0 adds them to what the scanner holds, 1 replaces all of its systems.
-	internal class Form1 : Form
+	internal class frmCommsUpload : Form
 	{
 		readonly IContainer components = new Container();
 		public SerialPort msc = new SerialPort();
@@ -21,7 +21,7 @@ namespace FreeSCAN
 		public ProgressBar prgUpload = new ProgressBar { Bounds = new Rectangle(8, 250, 420, 18) };
 		readonly Button cmdUpload = new Button { Text = "Upload", Bounds = new Rectangle(280, 170, 70, 26) };
 
-		public Form1()
+		public frmCommsUpload()
 		{
 			optWriteMode = new RadioButtonArray(components);
 			for (short i = 0; i <= 1; i++)

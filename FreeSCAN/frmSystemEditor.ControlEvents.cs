@@ -9,7 +9,7 @@ using System.ComponentModel;
 
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : System.Windows.Forms.Form
+	internal partial class frmSystemEditor : System.Windows.Forms.Form
 	{
 		
 		private void optEDACSIDDec_CheckedChanged(System.Object eventSender, System.EventArgs eventArgs)

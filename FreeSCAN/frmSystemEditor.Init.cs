@@ -1,6 +1,6 @@
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : System.Windows.Forms.Form
+	internal partial class frmSystemEditor : System.Windows.Forms.Form
 	{
 		// Creates every control the form's files declare, plainly laid out.
 		private void InitializeComponent()

@@ -5,7 +5,7 @@
 namespace FreeSCAN
 {
     [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
-    partial class lblSiteNote : System.Windows.Forms.Form
+    partial class frmSystemEditor : System.Windows.Forms.Form
     {
 
         //Required by the Windows Form Designer

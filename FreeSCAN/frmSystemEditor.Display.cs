@@ -9,9 +9,9 @@ using Microsoft.VisualBasic.CompilerServices;
 namespace FreeSCAN
 {
 	// What the main window shows: the systems tree, the panel of the selected node and its grids.
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
-		public lblSiteNote()
+		public frmSystemEditor()
 		{
 			InitializeComponent();
 			mnuHighlightSite.Checked = Setting("mnuHighlightSite");

@@ -8,7 +8,7 @@ using Microsoft.VisualBasic.CompilerServices;
 namespace FreeSCAN
 {
 	// Editing the tree: new systems, sites and groups, delete, channels and talkgroups, cut/copy/paste, drag and sort.
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		public void NewSystemToolStripMenuItem_Click(object eventSender, EventArgs eventArgs)
 		{

@@ -5,7 +5,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace FreeSCAN
 {
-    internal partial class lblSiteNote : System.Windows.Forms.Form
+    internal partial class frmSystemEditor : System.Windows.Forms.Form
     {
         private void cmdJustTGID_Click(System.Object eventSender, System.EventArgs eventArgs)
         {

@@ -19,7 +19,7 @@ namespace FreeSCAN
 	//   C <field 0..30>                   a channel (ChanInfo), in their order
 	//   F <index> <field 0..5>            a trunk frequency (strTrunkFreq)
 	// An export is the same without R lines, holding just its systems with their channels and trunk frequencies.
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		const string FileHead = "996";
 		static readonly string[] MemTypes = { "", "CNV", "MOT", "EDC", "LTR", "P25S", "EDS", "MOT1" };

@@ -6,7 +6,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		internal virtual CheckBox chkCnvSysProtect
 		{

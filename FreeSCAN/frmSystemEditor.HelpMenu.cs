@@ -3,7 +3,7 @@ using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 namespace FreeSCAN
 {
-    internal partial class lblSiteNote : System.Windows.Forms.Form
+    internal partial class frmSystemEditor : System.Windows.Forms.Form
     {
         public virtual ToolStripMenuItem mnuFavAdd
         {

@@ -5,7 +5,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace FreeSCAN;
 
-internal partial class lblSiteNote : Form
+internal partial class frmSystemEditor : Form
 {
 	public void mnuFindDupSystem_Click(object eventSender, EventArgs eventArgs)
 	{
@@ -719,16 +719,16 @@ internal partial class lblSiteNote : Form
 
 	public void mnuToolsUL_Click(object eventSender, EventArgs eventArgs)
 	{
-		if (My.MyProject.Forms.Form1.optWriteMode[0].Checked)
+		if (My.MyProject.Forms.frmCommsUpload.optWriteMode[0].Checked)
 		{
-			My.MyProject.Forms.Form1.optWriteMode[1].Checked = true;
+			My.MyProject.Forms.frmCommsUpload.optWriteMode[1].Checked = true;
 		}
-		My.MyProject.Forms.Form1.Visible = true;
+		My.MyProject.Forms.frmCommsUpload.Visible = true;
 		Visible = false;
-		if (!My.MyProject.Forms.Form1.msc.IsOpen)
+		if (!My.MyProject.Forms.frmCommsUpload.msc.IsOpen)
 		{
-			My.MyProject.Forms.Form1.initForm();
-			My.MyProject.Forms.Form1.LoadList();
+			My.MyProject.Forms.frmCommsUpload.initForm();
+			My.MyProject.Forms.frmCommsUpload.LoadList();
 		}
 	}
 

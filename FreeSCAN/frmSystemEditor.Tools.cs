@@ -11,7 +11,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		int intFindLast;
 		internal Form frmToolList;
@@ -324,7 +324,7 @@ namespace FreeSCAN
 
 		public void mnuAbout_Click(object eventSender, EventArgs eventArgs)
 		{
-			AssemblyName name = typeof(lblSiteNote).Assembly.GetName();
+			AssemblyName name = typeof(frmSystemEditor).Assembly.GetName();
 			Interaction.MsgBox(name.Name + " " + name.Version, MsgBoxStyle.Information, "About");
 		}
 
@@ -366,7 +366,7 @@ namespace FreeSCAN
 		// Compares the running version with the one the update address serves.
 		public string CheckUpdate(string strURL)
 		{
-			Version running = typeof(lblSiteNote).Assembly.GetName().Version;
+			Version running = typeof(frmSystemEditor).Assembly.GetName().Version;
 			string text;
 			try
 			{

@@ -2,7 +2,7 @@ using System;
 
 namespace FreeSCAN
 {
-    internal partial class lblSiteNote : System.Windows.Forms.Form
+    internal partial class frmSystemEditor : System.Windows.Forms.Form
     {
         public virtual System.Windows.Forms.ToolStripMenuItem mnuImportMEM
         {

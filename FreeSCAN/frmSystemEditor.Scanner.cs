@@ -10,7 +10,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace FreeSCAN
 {
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		public void mnuToolsControl_Click(object eventSender, EventArgs eventArgs)
 		{

@@ -8,7 +8,7 @@ using Microsoft.VisualBasic.CompilerServices;
 namespace FreeSCAN
 {
 	// Editing values: the channel grids, the fields of systems, sites and groups, fleet map, bandplan, justify, GPS.
-	internal partial class lblSiteNote : Form
+	internal partial class frmSystemEditor : Form
 	{
 		// The ChanInfo field each grid column holds (see LoadConvChanGrid, LoadTrunkChanGrid).
 		static readonly int[] ConvChanField = { 0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 11, 12, 13, 14, 15, 16, 17, 18, 19 };
