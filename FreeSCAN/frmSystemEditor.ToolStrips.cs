@@ -19,14 +19,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.chkCnvSysProtect_CheckStateChanged);
-				bool flag = this._chkCnvSysProtect != null;
-				if (flag)
+				if (this._chkCnvSysProtect != null)
 				{
 					this._chkCnvSysProtect.CheckStateChanged -= value2;
 				}
 				this._chkCnvSysProtect = value;
-				bool flag2 = this._chkCnvSysProtect != null;
-				if (flag2)
+				if (this._chkCnvSysProtect != null)
 				{
 					this._chkCnvSysProtect.CheckStateChanged += value2;
 				}
@@ -44,14 +42,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.chkTrnPriScan_CheckStateChanged);
-				bool flag = this._chkTrnPriScan != null;
-				if (flag)
+				if (this._chkTrnPriScan != null)
 				{
 					this._chkTrnPriScan.CheckStateChanged -= value2;
 				}
 				this._chkTrnPriScan = value;
-				bool flag2 = this._chkTrnPriScan != null;
-				if (flag2)
+				if (this._chkTrnPriScan != null)
 				{
 					this._chkTrnPriScan.CheckStateChanged += value2;
 				}
@@ -69,14 +65,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.mnuTreeSortName_Click);
-				bool flag = this._mnuTreeSortName != null;
-				if (flag)
+				if (this._mnuTreeSortName != null)
 				{
 					this._mnuTreeSortName.Click -= value2;
 				}
 				this._mnuTreeSortName = value;
-				bool flag2 = this._mnuTreeSortName != null;
-				if (flag2)
+				if (this._mnuTreeSortName != null)
 				{
 					this._mnuTreeSortName.Click += value2;
 				}
@@ -94,14 +88,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.mnuTreeSortQK_Click);
-				bool flag = this._mnuTreeSortQK != null;
-				if (flag)
+				if (this._mnuTreeSortQK != null)
 				{
 					this._mnuTreeSortQK.Click -= value2;
 				}
 				this._mnuTreeSortQK = value;
-				bool flag2 = this._mnuTreeSortQK != null;
-				if (flag2)
+				if (this._mnuTreeSortQK != null)
 				{
 					this._mnuTreeSortQK.Click += value2;
 				}
@@ -119,14 +111,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.mnuTreeSortType_Click);
-				bool flag = this._mnuTreeSortType != null;
-				if (flag)
+				if (this._mnuTreeSortType != null)
 				{
 					this._mnuTreeSortType.Click -= value2;
 				}
 				this._mnuTreeSortType = value;
-				bool flag2 = this._mnuTreeSortType != null;
-				if (flag2)
+				if (this._mnuTreeSortType != null)
 				{
 					this._mnuTreeSortType.Click += value2;
 				}
@@ -144,14 +134,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.mnuTreeSortNone_Click);
-				bool flag = this._mnuTreeSortNone != null;
-				if (flag)
+				if (this._mnuTreeSortNone != null)
 				{
 					this._mnuTreeSortNone.Click -= value2;
 				}
 				this._mnuTreeSortNone = value;
-				bool flag2 = this._mnuTreeSortNone != null;
-				if (flag2)
+				if (this._mnuTreeSortNone != null)
 				{
 					this._mnuTreeSortNone.Click += value2;
 				}
@@ -169,14 +157,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.mnuHighlightTrunkSys_Click);
-				bool flag = this._mnuHighlightTrunkSys != null;
-				if (flag)
+				if (this._mnuHighlightTrunkSys != null)
 				{
 					this._mnuHighlightTrunkSys.Click -= value2;
 				}
 				this._mnuHighlightTrunkSys = value;
-				bool flag2 = this._mnuHighlightTrunkSys != null;
-				if (flag2)
+				if (this._mnuHighlightTrunkSys != null)
 				{
 					this._mnuHighlightTrunkSys.Click += value2;
 				}
@@ -194,14 +180,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.BandplanToolStripMenuItem_Click);
-				bool flag = this._BandplanToolStripMenuItem != null;
-				if (flag)
+				if (this._BandplanToolStripMenuItem != null)
 				{
 					this._BandplanToolStripMenuItem.Click -= value2;
 				}
 				this._BandplanToolStripMenuItem = value;
-				bool flag2 = this._BandplanToolStripMenuItem != null;
-				if (flag2)
+				if (this._BandplanToolStripMenuItem != null)
 				{
 					this._BandplanToolStripMenuItem.Click += value2;
 				}
@@ -219,14 +203,12 @@ namespace FreeSCAN
 			set
 			{
 				DataGridViewCellEventHandler value2 = new DataGridViewCellEventHandler(this.grdReband_CellValueChanged);
-				bool flag = this._grdReband != null;
-				if (flag)
+				if (this._grdReband != null)
 				{
 					this._grdReband.CellValueChanged -= value2;
 				}
 				this._grdReband = value;
-				bool flag2 = this._grdReband != null;
-				if (flag2)
+				if (this._grdReband != null)
 				{
 					this._grdReband.CellValueChanged += value2;
 				}
@@ -258,14 +240,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.cmbSiteState_SelectedIndexChanged);
-				bool flag = this._cmbSiteState != null;
-				if (flag)
+				if (this._cmbSiteState != null)
 				{
 					this._cmbSiteState.SelectedIndexChanged -= value2;
 				}
 				this._cmbSiteState = value;
-				bool flag2 = this._cmbSiteState != null;
-				if (flag2)
+				if (this._cmbSiteState != null)
 				{
 					this._cmbSiteState.SelectedIndexChanged += value2;
 				}
@@ -283,14 +263,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.cmbConvState_SelectedIndexChanged);
-				bool flag = this._cmbConvState != null;
-				if (flag)
+				if (this._cmbConvState != null)
 				{
 					this._cmbConvState.SelectedIndexChanged -= value2;
 				}
 				this._cmbConvState = value;
-				bool flag2 = this._cmbConvState != null;
-				if (flag2)
+				if (this._cmbConvState != null)
 				{
 					this._cmbConvState.SelectedIndexChanged += value2;
 				}
@@ -322,14 +300,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewSystemToolStripMenuItem_Click);
-				bool flag = this._NewSystemToolStripMenuItem != null;
-				if (flag)
+				if (this._NewSystemToolStripMenuItem != null)
 				{
 					this._NewSystemToolStripMenuItem.Click -= value2;
 				}
 				this._NewSystemToolStripMenuItem = value;
-				bool flag2 = this._NewSystemToolStripMenuItem != null;
-				if (flag2)
+				if (this._NewSystemToolStripMenuItem != null)
 				{
 					this._NewSystemToolStripMenuItem.Click += value2;
 				}
@@ -347,14 +323,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewSiteToolStripMenuItem_Click);
-				bool flag = this._NewSiteToolStripMenuItem != null;
-				if (flag)
+				if (this._NewSiteToolStripMenuItem != null)
 				{
 					this._NewSiteToolStripMenuItem.Click -= value2;
 				}
 				this._NewSiteToolStripMenuItem = value;
-				bool flag2 = this._NewSiteToolStripMenuItem != null;
-				if (flag2)
+				if (this._NewSiteToolStripMenuItem != null)
 				{
 					this._NewSiteToolStripMenuItem.Click += value2;
 				}
@@ -372,14 +346,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewGroupToolStripMenuItem_Click);
-				bool flag = this._NewGroupToolStripMenuItem != null;
-				if (flag)
+				if (this._NewGroupToolStripMenuItem != null)
 				{
 					this._NewGroupToolStripMenuItem.Click -= value2;
 				}
 				this._NewGroupToolStripMenuItem = value;
-				bool flag2 = this._NewGroupToolStripMenuItem != null;
-				if (flag2)
+				if (this._NewGroupToolStripMenuItem != null)
 				{
 					this._NewGroupToolStripMenuItem.Click += value2;
 				}
@@ -397,14 +369,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.InsertChannelToolStripMenuItem_Click);
-				bool flag = this._InsertChannelToolStripMenuItem != null;
-				if (flag)
+				if (this._InsertChannelToolStripMenuItem != null)
 				{
 					this._InsertChannelToolStripMenuItem.Click -= value2;
 				}
 				this._InsertChannelToolStripMenuItem = value;
-				bool flag2 = this._InsertChannelToolStripMenuItem != null;
-				if (flag2)
+				if (this._InsertChannelToolStripMenuItem != null)
 				{
 					this._InsertChannelToolStripMenuItem.Click += value2;
 				}
@@ -422,14 +392,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.DeleteChannelToolStripMenuItem_Click);
-				bool flag = this._DeleteChannelToolStripMenuItem != null;
-				if (flag)
+				if (this._DeleteChannelToolStripMenuItem != null)
 				{
 					this._DeleteChannelToolStripMenuItem.Click -= value2;
 				}
 				this._DeleteChannelToolStripMenuItem = value;
-				bool flag2 = this._DeleteChannelToolStripMenuItem != null;
-				if (flag2)
+				if (this._DeleteChannelToolStripMenuItem != null)
 				{
 					this._DeleteChannelToolStripMenuItem.Click += value2;
 				}
@@ -447,14 +415,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.PreferencesToolStripMenuItem_Click);
-				bool flag = this._PreferencesToolStripMenuItem != null;
-				if (flag)
+				if (this._PreferencesToolStripMenuItem != null)
 				{
 					this._PreferencesToolStripMenuItem.Click -= value2;
 				}
 				this._PreferencesToolStripMenuItem = value;
-				bool flag2 = this._PreferencesToolStripMenuItem != null;
-				if (flag2)
+				if (this._PreferencesToolStripMenuItem != null)
 				{
 					this._PreferencesToolStripMenuItem.Click += value2;
 				}
@@ -473,15 +439,13 @@ namespace FreeSCAN
 			{
 				EventHandler value2 = new EventHandler(this.txtP25NacSearch_LostFocus);
 				KeyPressEventHandler value3 = new KeyPressEventHandler(this.txtP25NacSearch_KeyPress);
-				bool flag = this._txtP25NacSearch != null;
-				if (flag)
+				if (this._txtP25NacSearch != null)
 				{
 					this._txtP25NacSearch.LostFocus -= value2;
 					this._txtP25NacSearch.KeyPress -= value3;
 				}
 				this._txtP25NacSearch = value;
-				bool flag2 = this._txtP25NacSearch != null;
-				if (flag2)
+				if (this._txtP25NacSearch != null)
 				{
 					this._txtP25NacSearch.LostFocus += value2;
 					this._txtP25NacSearch.KeyPress += value3;
@@ -542,14 +506,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.PrintToolStripButton_Click);
-				bool flag = this._PrintToolStripButton != null;
-				if (flag)
+				if (this._PrintToolStripButton != null)
 				{
 					this._PrintToolStripButton.Click -= value2;
 				}
 				this._PrintToolStripButton = value;
-				bool flag2 = this._PrintToolStripButton != null;
-				if (flag2)
+				if (this._PrintToolStripButton != null)
 				{
 					this._PrintToolStripButton.Click += value2;
 				}
@@ -665,14 +627,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewToolStripButton1_Click);
-				bool flag = this._NewToolStripButton1 != null;
-				if (flag)
+				if (this._NewToolStripButton1 != null)
 				{
 					this._NewToolStripButton1.Click -= value2;
 				}
 				this._NewToolStripButton1 = value;
-				bool flag2 = this._NewToolStripButton1 != null;
-				if (flag2)
+				if (this._NewToolStripButton1 != null)
 				{
 					this._NewToolStripButton1.Click += value2;
 				}
@@ -690,14 +650,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.OpenToolStripButton1_Click);
-				bool flag = this._OpenToolStripButton1 != null;
-				if (flag)
+				if (this._OpenToolStripButton1 != null)
 				{
 					this._OpenToolStripButton1.Click -= value2;
 				}
 				this._OpenToolStripButton1 = value;
-				bool flag2 = this._OpenToolStripButton1 != null;
-				if (flag2)
+				if (this._OpenToolStripButton1 != null)
 				{
 					this._OpenToolStripButton1.Click += value2;
 				}
@@ -715,14 +673,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.SaveToolStripButton1_Click);
-				bool flag = this._SaveToolStripButton1 != null;
-				if (flag)
+				if (this._SaveToolStripButton1 != null)
 				{
 					this._SaveToolStripButton1.Click -= value2;
 				}
 				this._SaveToolStripButton1 = value;
-				bool flag2 = this._SaveToolStripButton1 != null;
-				if (flag2)
+				if (this._SaveToolStripButton1 != null)
 				{
 					this._SaveToolStripButton1.Click += value2;
 				}
@@ -740,14 +696,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.PrintToolStripButton1_Click);
-				bool flag = this._PrintToolStripButton1 != null;
-				if (flag)
+				if (this._PrintToolStripButton1 != null)
 				{
 					this._PrintToolStripButton1.Click -= value2;
 				}
 				this._PrintToolStripButton1 = value;
-				bool flag2 = this._PrintToolStripButton1 != null;
-				if (flag2)
+				if (this._PrintToolStripButton1 != null)
 				{
 					this._PrintToolStripButton1.Click += value2;
 				}
@@ -779,14 +733,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewSysToolStripButton1_Click);
-				bool flag = this._NewSysToolStripButton1 != null;
-				if (flag)
+				if (this._NewSysToolStripButton1 != null)
 				{
 					this._NewSysToolStripButton1.Click -= value2;
 				}
 				this._NewSysToolStripButton1 = value;
-				bool flag2 = this._NewSysToolStripButton1 != null;
-				if (flag2)
+				if (this._NewSysToolStripButton1 != null)
 				{
 					this._NewSysToolStripButton1.Click += value2;
 				}
@@ -804,14 +756,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewSiteToolStripButton2_Click);
-				bool flag = this._NewSiteToolStripButton2 != null;
-				if (flag)
+				if (this._NewSiteToolStripButton2 != null)
 				{
 					this._NewSiteToolStripButton2.Click -= value2;
 				}
 				this._NewSiteToolStripButton2 = value;
-				bool flag2 = this._NewSiteToolStripButton2 != null;
-				if (flag2)
+				if (this._NewSiteToolStripButton2 != null)
 				{
 					this._NewSiteToolStripButton2.Click += value2;
 				}
@@ -829,14 +779,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.NewGroupToolStripButton3_Click);
-				bool flag = this._NewGroupToolStripButton3 != null;
-				if (flag)
+				if (this._NewGroupToolStripButton3 != null)
 				{
 					this._NewGroupToolStripButton3.Click -= value2;
 				}
 				this._NewGroupToolStripButton3 = value;
-				bool flag2 = this._NewGroupToolStripButton3 != null;
-				if (flag2)
+				if (this._NewGroupToolStripButton3 != null)
 				{
 					this._NewGroupToolStripButton3.Click += value2;
 				}
@@ -868,14 +816,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.CutToolStripButton1_Click);
-				bool flag = this._CutToolStripButton1 != null;
-				if (flag)
+				if (this._CutToolStripButton1 != null)
 				{
 					this._CutToolStripButton1.Click -= value2;
 				}
 				this._CutToolStripButton1 = value;
-				bool flag2 = this._CutToolStripButton1 != null;
-				if (flag2)
+				if (this._CutToolStripButton1 != null)
 				{
 					this._CutToolStripButton1.Click += value2;
 				}
@@ -893,14 +839,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.CopyToolStripButton1_Click);
-				bool flag = this._CopyToolStripButton1 != null;
-				if (flag)
+				if (this._CopyToolStripButton1 != null)
 				{
 					this._CopyToolStripButton1.Click -= value2;
 				}
 				this._CopyToolStripButton1 = value;
-				bool flag2 = this._CopyToolStripButton1 != null;
-				if (flag2)
+				if (this._CopyToolStripButton1 != null)
 				{
 					this._CopyToolStripButton1.Click += value2;
 				}
@@ -918,14 +862,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.PasteToolStripButton1_Click);
-				bool flag = this._PasteToolStripButton1 != null;
-				if (flag)
+				if (this._PasteToolStripButton1 != null)
 				{
 					this._PasteToolStripButton1.Click -= value2;
 				}
 				this._PasteToolStripButton1 = value;
-				bool flag2 = this._PasteToolStripButton1 != null;
-				if (flag2)
+				if (this._PasteToolStripButton1 != null)
 				{
 					this._PasteToolStripButton1.Click += value2;
 				}
@@ -957,14 +899,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.UploadScannerToolStripButton4_Click);
-				bool flag = this._UploadScannerToolStripButton4 != null;
-				if (flag)
+				if (this._UploadScannerToolStripButton4 != null)
 				{
 					this._UploadScannerToolStripButton4.Click -= value2;
 				}
 				this._UploadScannerToolStripButton4 = value;
-				bool flag2 = this._UploadScannerToolStripButton4 != null;
-				if (flag2)
+				if (this._UploadScannerToolStripButton4 != null)
 				{
 					this._UploadScannerToolStripButton4.Click += value2;
 				}
@@ -982,14 +922,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.DownloadScannerToolStripButton5_Click);
-				bool flag = this._DownloadScannerToolStripButton5 != null;
-				if (flag)
+				if (this._DownloadScannerToolStripButton5 != null)
 				{
 					this._DownloadScannerToolStripButton5.Click -= value2;
 				}
 				this._DownloadScannerToolStripButton5 = value;
-				bool flag2 = this._DownloadScannerToolStripButton5 != null;
-				if (flag2)
+				if (this._DownloadScannerToolStripButton5 != null)
 				{
 					this._DownloadScannerToolStripButton5.Click += value2;
 				}
@@ -1007,14 +945,12 @@ namespace FreeSCAN
 			set
 			{
 				EventHandler value2 = new EventHandler(this.ControlScannerToolStripButton6_Click);
-				bool flag = this._ControlScannerToolStripButton6 != null;
-				if (flag)
+				if (this._ControlScannerToolStripButton6 != null)
 				{
 					this._ControlScannerToolStripButton6.Click -= value2;
 				}
 				this._ControlScannerToolStripButton6 = value;
-				bool flag2 = this._ControlScannerToolStripButton6 != null;
-				if (flag2)
+				if (this._ControlScannerToolStripButton6 != null)
 				{
 					this._ControlScannerToolStripButton6.Click += value2;
 				}
