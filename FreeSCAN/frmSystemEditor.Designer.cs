@@ -1,7 +1,6 @@
 #pragma warning disable CS0108  // Member hides inherited member; missing new keyword
 #pragma warning disable CS0162  // Unreachable code
 #pragma warning disable CS0219  // Variable assigned but never used
-#pragma warning disable CS0219  // Variable assigned but never used
 namespace FreeSCAN
 {
     [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
@@ -493,5 +492,4 @@ namespace FreeSCAN
 }
 #pragma warning restore CS0108  // Member hides inherited member; missing new keyword
 #pragma warning restore CS0162  // Unreachable code
-#pragma warning restore CS0219  // Variable assigned but never used
 #pragma warning restore CS0219  // Variable assigned but never used
