@@ -741,7 +741,7 @@ Namespace FreeSCAN
     End Class
     
     ''' <summary>
-    ''' The completion arguments that the delegates at the end of Reference.2.vb name, in the pattern of
+    ''' The completion arguments that the delegates at the end of RRCDService.vb name, in the pattern of
     ''' getTrsSitesCompletedEventArgsCD: reading Result after a failure or cancellation throws.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
