@@ -70,7 +70,7 @@ Namespace FreeSCAN
     End Class
     
     ''' <summary>
-    ''' Same pattern for getStatesByList, with Result typed as State().
+    ''' Same pattern for getStatesByList, with Result typed as StateCD().
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
@@ -94,7 +94,7 @@ Namespace FreeSCAN
     End Class
     
     ''' <summary>
-    ''' Same pattern for getCountiesByList, with Result typed as County().
+    ''' Same pattern for getCountiesByList, with Result typed as CountyCD().
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _

@@ -2166,7 +2166,7 @@ Namespace FreeSCAN
                 Me.RaiseExceptionIfNecessary
                 ' Same pattern as the talkgroup-category args: the checks in
                 ' RaiseExceptionIfNecessary come first, then the cast of slot 0. A Nothing slot
-                ' gives a Nothing Trs.
+                ' gives a Nothing TrsCD.
                 Return CType(Me.results(0),TrsCD)
             End Get
         End Property
