@@ -886,7 +886,7 @@ Namespace FreeSCAN
         Public ReadOnly Property Result() As Object
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),Object)
+                Return Me.results(0)
             End Get
         End Property
     End Class
@@ -928,7 +928,7 @@ Namespace FreeSCAN
         Public ReadOnly Property Result() As Object
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),Object)
+                Return Me.results(0)
             End Get
         End Property
     End Class
