@@ -30,11 +30,11 @@ namespace RRService
         public static HttpListener Start(int port, string dataFile)
         {
             var db = XElement.Load(dataFile);
-            var l = new HttpListener();
-            l.Prefixes.Add("http://127.0.0.1:" + port + "/");
-            l.Start();
-            new Thread(() => { while (l.IsListening) { try { Serve(l.GetContext(), db); } catch (Exception) { } } }) { IsBackground = true }.Start();
-            return l;
+            var listener = new HttpListener();
+            listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
+            listener.Start();
+            new Thread(() => { while (listener.IsListening) { try { Serve(listener.GetContext(), db); } catch (Exception) { } } }) { IsBackground = true }.Start();
+            return listener;
         }
 
         static void Serve(HttpListenerContext ctx, XElement db)
@@ -42,49 +42,49 @@ namespace RRService
             XElement res; int status = 200;
             try { res = Answer(XElement.Load(ctx.Request.InputStream).Element(Soap + "Body"), db); }
             catch (Exception ex) { status = 500; res = new XElement(Soap + "Fault", new XElement("faultcode", "soap:Client"), new XElement("faultstring", ex.Message), new XElement("detail")); }
-            var b = Encoding.UTF8.GetBytes(new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "soap", Soap), new XAttribute(XNamespace.Xmlns + "soapenc", SoapEnc),
+            var bytes = Encoding.UTF8.GetBytes(new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "soap", Soap), new XAttribute(XNamespace.Xmlns + "soapenc", SoapEnc),
                 new XAttribute(XNamespace.Xmlns + "xsi", Xsi), new XAttribute(XNamespace.Xmlns + "tns", Tns), new XElement(Soap + "Body", res)).ToString(SaveOptions.DisableFormatting));
-            ctx.Response.StatusCode = status; ctx.Response.ContentType = "text/xml; charset=utf-8"; ctx.Response.ContentLength64 = b.Length;
-            ctx.Response.OutputStream.Write(b, 0, b.Length); ctx.Response.Close();
+            ctx.Response.StatusCode = status; ctx.Response.ContentType = "text/xml; charset=utf-8"; ctx.Response.ContentLength64 = bytes.Length;
+            ctx.Response.OutputStream.Write(bytes, 0, bytes.Length); ctx.Response.Close();
         }
 
         static XElement Answer(XElement body, XElement db)
         {
             var call = body.Elements().First();
-            Func<XElement, XElement> R = e => { var h = (string)e.Attribute("href"); return h == null ? e : body.Elements().First(x => (string)x.Attribute("id") == h.Substring(1)); };
-            Func<string, string> P = n => R(call.Element(n)).Value;
-            Func<string, int> I = n => int.Parse(P(n));
-            var au = R(call.Element("authInfo"));
-            var user = db.Elements("UserInfoCD").FirstOrDefault(u => (string)u.Attribute("username") == (string)au.Element("username") && (string)u.Attribute("_password") == (string)au.Element("password"));
+            Func<XElement, XElement> Deref = e => { var h = (string)e.Attribute("href"); return h == null ? e : body.Elements().First(x => (string)x.Attribute("id") == h.Substring(1)); };
+            Func<string, string> Param = n => Deref(call.Element(n)).Value;
+            Func<string, int> IntParam = n => int.Parse(Param(n));
+            var auth = Deref(call.Element("authInfo"));
+            var user = db.Elements("UserInfoCD").FirstOrDefault(u => (string)u.Attribute("username") == (string)auth.Element("username") && (string)u.Attribute("_password") == (string)auth.Element("password"));
             if (user == null) throw new Exception("Invalid username or password");
-            Func<string, string, string, IEnumerable<XElement>> Q = (type, key, v) => db.Elements(type).Where(x => (string)x.Attribute(key) == v);
+            Func<string, string, string, IEnumerable<XElement>> Rows = (type, key, v) => db.Elements(type).Where(x => (string)x.Attribute(key) == v);
             XElement ret;
             switch (call.Name.LocalName)
             {
                 case "getUserData": ret = Enc("return", user); break;
                 case "getStatesByList":
-                    var st = R(call.Element("request")).Elements().Select(i => R(i).Element("stid").Value).ToList();
-                    ret = Arr("return", "StateCD", db.Elements("StateCD").Where(s => st.Contains((string)s.Attribute("stid")))); break;
+                    var stids = Deref(call.Element("request")).Elements().Select(i => Deref(i).Element("stid").Value).ToList();
+                    ret = Arr("return", "StateCD", db.Elements("StateCD").Where(s => stids.Contains((string)s.Attribute("stid")))); break;
                 case "getCountiesByList":
-                    var ct = R(call.Element("request")).Elements().Select(i => R(i).Element("ctid").Value).ToList();
-                    ret = Arr("return", "CountyCD", db.Elements("CountyInfoCD").Where(c => ct.Contains((string)c.Attribute("ctid")))
+                    var ctids = Deref(call.Element("request")).Elements().Select(i => Deref(i).Element("ctid").Value).ToList();
+                    ret = Arr("return", "CountyCD", db.Elements("CountyInfoCD").Where(c => ctids.Contains((string)c.Attribute("ctid")))
                         .Select(c => new XElement("CountyCD", c.Attribute("ctid"), c.Attribute("countyName"), c.Attribute("countyHeader")))); break;
                 case "getCountyInfo":
-                    var ci = new XElement(Need(Q("CountyInfoCD", "ctid", P("ctid")).FirstOrDefault(), "County"));
-                    ci.Add(new XElement("cats", Q("catCD", "_ctid", P("ctid")).Select(c => new XElement(c.Name, c.Attributes(), new XElement("subcats", Q("subcatCD", "_cid", (string)c.Attribute("cid")))))),
-                        new XElement("trsList", db.Elements("TrsCD").Where(t => t.Descendants("ctidCD").Any(x => (string)x.Attribute("ctid") == P("ctid"))).Select(TrsList)));
-                    ret = Enc("return", ci); break;
-                case "getSubcatFreqs": ret = Arr("return", "freqCD", Q("freqCD", "scid", P("scid"))); break;
+                    var county = new XElement(Need(Rows("CountyInfoCD", "ctid", Param("ctid")).FirstOrDefault(), "County"));
+                    county.Add(new XElement("cats", Rows("catCD", "_ctid", Param("ctid")).Select(c => new XElement(c.Name, c.Attributes(), new XElement("subcats", Rows("subcatCD", "_cid", (string)c.Attribute("cid")))))),
+                        new XElement("trsList", db.Elements("TrsCD").Where(t => t.Descendants("ctidCD").Any(x => (string)x.Attribute("ctid") == Param("ctid"))).Select(TrsList)));
+                    ret = Enc("return", county); break;
+                case "getSubcatFreqs": ret = Arr("return", "freqCD", Rows("freqCD", "scid", Param("scid"))); break;
                 case "getTrsBySysid":
-                    ret = Arr("return", "TrsListDef", db.Elements("TrsCD").Where(t => t.Descendants("trsSysidDef").Any(x => string.Equals((string)x.Attribute("sysid"), P("sysid"), StringComparison.OrdinalIgnoreCase))).Select(TrsList)); break;
-                case "getTrsDetails": ret = Enc("return", Need(Q("TrsCD", "_sid", P("sid")).FirstOrDefault(), "System")); break;
-                case "getTrsSites": ret = Arr("return", "TrsSite", Q("TrsSite", "_sid", P("sid"))); break;
-                case "getTrsTalkgroupCats": ret = Arr("return", "TalkgroupCatCD", Q("TalkgroupCatCD", "sid", P("sid"))); break;
+                    ret = Arr("return", "TrsListDef", db.Elements("TrsCD").Where(t => t.Descendants("trsSysidDef").Any(x => string.Equals((string)x.Attribute("sysid"), Param("sysid"), StringComparison.OrdinalIgnoreCase))).Select(TrsList)); break;
+                case "getTrsDetails": ret = Enc("return", Need(Rows("TrsCD", "_sid", Param("sid")).FirstOrDefault(), "System")); break;
+                case "getTrsSites": ret = Arr("return", "TrsSite", Rows("TrsSite", "_sid", Param("sid"))); break;
+                case "getTrsTalkgroupCats": ret = Arr("return", "TalkgroupCatCD", Rows("TalkgroupCatCD", "sid", Param("sid"))); break;
                 case "getTrsTalkgroups":
-                    ret = Arr("return", "TalkgroupCD", Q("TalkgroupCD", "_sid", P("sid")).Where(t => (I("tgCid") == 0 || (int)t.Attribute("tgCid") == I("tgCid")) && (I("tgDec") == 0 || (int)t.Attribute("tgDec") == I("tgDec"))
-                        && (I("tgTag") == 0 || t.Descendants("tag").Any(g => (int)g.Attribute("tagId") == I("tgTag"))))); break;
-                case "getTag": ret = Arr("return", "tag", P("id") == "0" ? db.Elements("tag") : Q("tag", "tagId", P("id"))); break;
-                case "getMode": ret = Arr("return", "mode", P("id") == "0" ? db.Elements("mode") : Q("mode", "modeId", P("id"))); break;
+                    ret = Arr("return", "TalkgroupCD", Rows("TalkgroupCD", "_sid", Param("sid")).Where(t => (IntParam("tgCid") == 0 || (int)t.Attribute("tgCid") == IntParam("tgCid")) && (IntParam("tgDec") == 0 || (int)t.Attribute("tgDec") == IntParam("tgDec"))
+                        && (IntParam("tgTag") == 0 || t.Descendants("tag").Any(g => (int)g.Attribute("tagId") == IntParam("tgTag"))))); break;
+                case "getTag": ret = Arr("return", "tag", Param("id") == "0" ? db.Elements("tag") : Rows("tag", "tagId", Param("id"))); break;
+                case "getMode": ret = Arr("return", "mode", Param("id") == "0" ? db.Elements("mode") : Rows("mode", "modeId", Param("id"))); break;
                 default: throw new Exception("Unknown method " + call.Name.LocalName);
             }
             return new XElement(Tns + (call.Name.LocalName + "Response"), ret);
@@ -104,8 +104,8 @@ namespace RRService
 
         static XElement Arr(string name, string type, IEnumerable<XElement> items)
         {
-            var l = items.ToList();
-            return new XElement(name, new XAttribute(Xsi + "type", "soapenc:Array"), new XAttribute(SoapEnc + "arrayType", "tns:" + type + "[" + l.Count + "]"), l.Select(i => Enc("item", i)));
+            var list = items.ToList();
+            return new XElement(name, new XAttribute(Xsi + "type", "soapenc:Array"), new XAttribute(SoapEnc + "arrayType", "tns:" + type + "[" + list.Count + "]"), list.Select(i => Enc("item", i)));
         }
     }
 }
