@@ -39,12 +39,12 @@ namespace RRService
 
         static void Serve(HttpListenerContext ctx, XElement db)
         {
-            XElement res; int status = 200;
+            XElement res; HttpStatusCode status = HttpStatusCode.OK;
             try { res = Answer(XElement.Load(ctx.Request.InputStream).Element(Soap + "Body"), db); }
-            catch (Exception ex) { status = 500; res = new XElement(Soap + "Fault", new XElement("faultcode", "soap:Client"), new XElement("faultstring", ex.Message), new XElement("detail")); }
+            catch (Exception ex) { status = HttpStatusCode.InternalServerError; res = new XElement(Soap + "Fault", new XElement("faultcode", "soap:Client"), new XElement("faultstring", ex.Message), new XElement("detail")); }
             var bytes = Encoding.UTF8.GetBytes(new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "soap", Soap), new XAttribute(XNamespace.Xmlns + "soapenc", SoapEnc),
                 new XAttribute(XNamespace.Xmlns + "xsi", Xsi), new XAttribute(XNamespace.Xmlns + "tns", Tns), new XElement(Soap + "Body", res)).ToString(SaveOptions.DisableFormatting));
-            ctx.Response.StatusCode = status; ctx.Response.ContentType = "text/xml; charset=utf-8"; ctx.Response.ContentLength64 = bytes.Length;
+            ctx.Response.StatusCode = (int)status; ctx.Response.ContentType = "text/xml; charset=utf-8"; ctx.Response.ContentLength64 = bytes.Length;
             ctx.Response.OutputStream.Write(bytes, 0, bytes.Length); ctx.Response.Close();
         }
 
