@@ -741,7 +741,7 @@ Namespace FreeSCAN
     End Class
     
     ''' <summary>
-    ''' The completion arguments that the delegates at the end of Reference.2.vb name, in the pattern of
+    ''' The completion arguments that the delegates at the end of RRCDService.vb name, in the pattern of
     ''' getTrsSitesCompletedEventArgsCD: reading Result after a failure or cancellation throws.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("wsdl", "2.0.50727.42"),  _
@@ -886,7 +886,7 @@ Namespace FreeSCAN
         Public ReadOnly Property Result() As Object
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),Object)
+                Return Me.results(0)
             End Get
         End Property
     End Class
@@ -928,7 +928,7 @@ Namespace FreeSCAN
         Public ReadOnly Property Result() As Object
             Get
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),Object)
+                Return Me.results(0)
             End Get
         End Property
     End Class
