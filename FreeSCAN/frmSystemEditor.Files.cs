@@ -426,7 +426,7 @@ namespace FreeSCAN
 				{
 					if ((s = Module1.FreeSys()) == 0)
 					{
-						Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(700) + " system limit reached. No more systems can be created.");
+						Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(Module1.MaxSys) + " system limit reached. No more systems can be created.");
 						break;
 					}
 					sysMap[Conversions.ToInteger(row[1])] = s;
