@@ -147,14 +147,13 @@ namespace FreeSCAN
 			frmGroupTrunk.Visible = strMode == "TGIDGROUP";
 			tabTrunkSite.Visible = strMode == "TRUNKSITE";
 			frmFleetMap.Visible = strMode == "FLEETMAP";
-			string section = strMode;
 			if (strMode == "TRUNKSITE")
 			{
 				tabTrunkSite_SelectedIndexChanged(tabTrunkSite, EventArgs.Empty);
 				return;
 			}
 			if (strMode != "OFF")
-				LoadData(ref section);
+				LoadData(ref strMode);
 		}
 
 		static void SetCombo(ComboBox box, string value)

@@ -270,10 +270,8 @@ namespace FreeSCAN
 
 		public void mnuHighlightTrunkSys_Click(object eventSender, EventArgs eventArgs)
 		{
-			ToolStripMenuItem toolStripMenuItem = mnuHighlightTrunkSys;
-			toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-			Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightTrunkSys", Conversions.ToString(toolStripMenuItem.Checked));
-			toolStripMenuItem = null;
+			mnuHighlightTrunkSys.Checked = !mnuHighlightTrunkSys.Checked;
+			Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightTrunkSys", Conversions.ToString(mnuHighlightTrunkSys.Checked));
 			DrawSystemTree();
 		}
 
