@@ -74,16 +74,16 @@ namespace FreeSCAN
 
 		public void mnuFindDupGlobal_Click(object eventSender, EventArgs eventArgs)
 		{
-			string text = "GLOBAL";
-			string text2 = "CONV";
-			FindDupe(ref text, ref text2);
+			string strScope = "GLOBAL";
+			string strKind = "CONV";
+			FindDupe(ref strScope, ref strKind);
 		}
 
 		public void mnuFindDupGlobalTGID_Click(object eventSender, EventArgs eventArgs)
 		{
-			string text = "GLOBAL";
-			string text2 = "TGID";
-			FindDupe(ref text, ref text2);
+			string strScope = "GLOBAL";
+			string strKind = "TGID";
+			FindDupe(ref strScope, ref strKind);
 		}
 
 		public void FindDupe(ref string strScope, ref string strKind)
