@@ -13,7 +13,7 @@ public class FilesTests
 	static string Data(string name) => Path.Combine(System.IO.Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location), "data", name);
 
 	static string[] Snapshot() =>
-		(from s in Enumerable.Range(0, 4) from g in Enumerable.Range(0, 4) from f in Enumerable.Range(0, 63) select Module1.varSite[s, g, 0, f] ?? "")
+		(from s in Enumerable.Range(0, 4) from g in Enumerable.Range(0, 4) from f in Enumerable.Range(0, Module1.MaxField + 1) select Module1.varSite[s, g, 0, f] ?? "")
 		.Concat(from c in Enumerable.Range(0, 5) from f in Enumerable.Range(0, 31) select Module1.ChanInfo[c, f] ?? "")
 		.Concat(from t in Enumerable.Range(0, 4) from f in Enumerable.Range(0, 6) select Module1.strTrunkFreq[t, f] ?? "")
 		.Concat(Module1.RadioSetting.Select(v => v ?? "")).ToArray();

@@ -209,7 +209,7 @@ public class TreeTests
 		form.PasteToolStripButton1.PerformClick();
 		Assert.Equal("2", Module1.RadioSetting[20]);
 		Assert.Equal(4, Module1.ChanCount());
-		Assert.Equal(2, Enumerable.Range(1, 6000).Count(t => Module1.strTrunkFreq[t, 0] == "851.0125"));
+		Assert.Equal(2, Enumerable.Range(1, Module1.MaxTrunkFreq).Count(t => Module1.strTrunkFreq[t, 0] == "851.0125"));
 		Select(form, "S0002G0001");
 		form.tabTrunkSite.SelectedIndex = 1;
 		Assert.Equal("851.0125", form.grdTrunkFreq[0, 0].Value);
