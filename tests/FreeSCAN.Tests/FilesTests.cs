@@ -10,7 +10,7 @@ using Xunit;
 public class FilesTests
 {
 	static string Temp(string name) => Path.Combine(Path.GetTempPath(), "filestest_" + name);
-	static string Data(string name) => Path.Combine(System.IO.Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location), "data", name);
+	static string Data(string name) => Path.Combine(Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location), "data", name);
 
 	static string[] Snapshot() =>
 		(from s in Enumerable.Range(0, 4) from g in Enumerable.Range(0, 4) from f in Enumerable.Range(0, Module1.MaxField + 1) select Module1.varSite[s, g, 0, f] ?? "")

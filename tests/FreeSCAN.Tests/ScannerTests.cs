@@ -17,7 +17,7 @@ public class ScannerFixture : IDisposable
 
 	public ScannerFixture()
 	{
-		string root = System.IO.Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location);
+		string root = Path.GetDirectoryName(typeof(MainFormTests).Assembly.Location);
 		while (!Directory.Exists(Path.Combine(root, "stubs", "Scanner")))
 			root = Path.GetDirectoryName(root.TrimEnd('/'));
 		Process.Start(new ProcessStartInfo("bash", $"\"{root}/stubs/Scanner/start.sh\" \"{dir}\" --freq 155.1150") { UseShellExecute = false }).WaitForExit();
