@@ -9,7 +9,7 @@ using Microsoft.VisualBasic;
 using Xunit;
 
 // The stand-in scanner (stubs/Scanner) on a socat pty pair, for the tests of this class. Mono opens a pty only with
-// stubs/Scanner's ptymodem.so in LD_PRELOAD, which must be set before the test process starts (see .ci/run).
+// stubs/Scanner's ptymodem.so in LD_PRELOAD, which must be set before the test process starts (the test project's run settings set it).
 public class ScannerFixture : IDisposable
 {
 	public readonly string Port;
