@@ -74,16 +74,16 @@ namespace FreeSCAN
 
 		public void mnuFindDupGlobal_Click(object eventSender, EventArgs eventArgs)
 		{
-			string text = "GLOBAL";
-			string text2 = "CONV";
-			FindDupe(ref text, ref text2);
+			string strScope = "GLOBAL";
+			string strKind = "CONV";
+			FindDupe(ref strScope, ref strKind);
 		}
 
 		public void mnuFindDupGlobalTGID_Click(object eventSender, EventArgs eventArgs)
 		{
-			string text = "GLOBAL";
-			string text2 = "TGID";
-			FindDupe(ref text, ref text2);
+			string strScope = "GLOBAL";
+			string strKind = "TGID";
+			FindDupe(ref strScope, ref strKind);
 		}
 
 		public void FindDupe(ref string strScope, ref string strKind)
@@ -270,10 +270,8 @@ namespace FreeSCAN
 
 		public void mnuHighlightTrunkSys_Click(object eventSender, EventArgs eventArgs)
 		{
-			ToolStripMenuItem toolStripMenuItem = mnuHighlightTrunkSys;
-			toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-			Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightTrunkSys", Conversions.ToString(toolStripMenuItem.Checked));
-			toolStripMenuItem = null;
+			mnuHighlightTrunkSys.Checked = !mnuHighlightTrunkSys.Checked;
+			Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightTrunkSys", Conversions.ToString(mnuHighlightTrunkSys.Checked));
 			DrawSystemTree();
 		}
 
