@@ -16,7 +16,7 @@ namespace AxmelsaBex
         /// Typed interface onto the hosted control. It is set only in AttachInterfaces and may be
         /// null, which is why every member guards it.
         /// </summary>
-        private melsaBex._dalvinexColumnTreeView ocx;
+        private melsaBex._vbalColumnTreeView ocx;
         
         /// <summary>
         /// Receives the control's event calls and passes each one to the RaiseOn methods of this
@@ -982,7 +982,7 @@ namespace AxmelsaBex
                 this.eventMulticaster = new AxvbalColumnTreeViewEventMulticaster(this);
                 // The cookie is the only handle on this connection. DetachSink needs it to
                 // disconnect, so it must be kept for the life of the sink.
-                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(melsaBex.__dalvinexColumnTreeView));
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(melsaBex.__vbalColumnTreeView));
             }
             catch (System.Exception) {
             }
@@ -1008,7 +1008,7 @@ namespace AxmelsaBex
         /// </summary>
         protected override void AttachInterfaces() {
             try {
-                this.ocx = ((melsaBex._dalvinexColumnTreeView)(this.GetOcx()));
+                this.ocx = ((melsaBex._vbalColumnTreeView)(this.GetOcx()));
             }
             catch (System.Exception) {
             }

@@ -13,7 +13,7 @@ namespace AxmelsaBex
 	/// parameters so handler changes reach the control.
 	/// </summary>
 	[System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
-	public class AxvbalColumnTreeViewEventMulticaster : melsaBex.__dalvinexColumnTreeView
+	public class AxvbalColumnTreeViewEventMulticaster : melsaBex.__vbalColumnTreeView
 	{
 		/// <summary>
 		/// Set once by the constructor and never null-checked; every sink dereferences it, so a

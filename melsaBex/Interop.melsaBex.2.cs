@@ -87,7 +87,7 @@ namespace melsaBex {
 	/// component offers.
 	/// </summary>
 	[System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.Guid("55180CD6-E54A-4953-9DA9-D250872C33F1"), System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FNonExtensible | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable), System.Runtime.InteropServices.ComConversionLoss]
-	public partial interface _dalvinexColumnTreeView {
+	public partial interface _vbalColumnTreeView {
 		[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
 		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.CompilerServices.SpecialName, System.Runtime.InteropServices.DispId(0x68030057)]
 		stdole.IFont get_Font();
@@ -189,11 +189,11 @@ namespace melsaBex {
 
 	/// <summary>
 	/// Coclass of the ActiveX control. FControl means an instance has to be hosted as a control.
-	/// ComSourceInterfaces names the event interface __dalvinexColumnTreeView in a list that ends in a
+	/// ComSourceInterfaces names the event interface __vbalColumnTreeView in a list that ends in a
 	/// double null, and events reach .NET handlers only through that interface.
 	/// </summary>
-	[System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), System.Runtime.InteropServices.Guid("D51F1EEB-CCBE-452F-9944-285D081BD883"), System.Runtime.InteropServices.ComSourceInterfaces("melsaBex.__dalvinexColumnTreeView\0\0"), System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
-	public partial class dalvinexColumnTreeViewClass : _dalvinexColumnTreeView, dalvinexColumnTreeView, __dalvinexColumnTreeView_Event, SSubTimer6._ISubclass {
+	[System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), System.Runtime.InteropServices.Guid("D51F1EEB-CCBE-452F-9944-285D081BD883"), System.Runtime.InteropServices.ComSourceInterfaces("melsaBex.__vbalColumnTreeView\0\0"), System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
+	public partial class vbalColumnTreeViewClass : _vbalColumnTreeView, vbalColumnTreeView, __vbalColumnTreeView_Event, SSubTimer6._ISubclass {
 		[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
 		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.CompilerServices.SpecialName, System.Runtime.InteropServices.DispId(0x68030057)]
 		public virtual extern stdole.IFont get_Font();

@@ -15,8 +15,8 @@ namespace melsaBex {
 	[ComImport, Guid("7C54831B-1062-41A7-9261-F8684F260B01"), CoClass(typeof(cCTreeViewColumnsClass))]
 	public interface cCTreeViewColumns : _cCTreeViewColumns { }
 
-	[ComImport, Guid("55180CD6-E54A-4953-9DA9-D250872C33F1"), CoClass(typeof(dalvinexColumnTreeViewClass))]
-	public interface dalvinexColumnTreeView : _dalvinexColumnTreeView, __dalvinexColumnTreeView_Event { }
+	[ComImport, Guid("55180CD6-E54A-4953-9DA9-D250872C33F1"), CoClass(typeof(vbalColumnTreeViewClass))]
+	public interface vbalColumnTreeView : _vbalColumnTreeView, __vbalColumnTreeView_Event { }
 
 	/// <summary>
 	/// Dual interface for the column collection; the DispIds match cCTreeViewColumnsClass.
@@ -42,7 +42,7 @@ namespace melsaBex {
 	/// The control's properties that AxvbalColumnTreeView reads and writes. Colours are OLE colour
 	/// values.
 	/// </summary>
-	public partial interface _dalvinexColumnTreeView {
+	public partial interface _vbalColumnTreeView {
 		[DispId(0x68030066)] bool GridLines { get; set; }
 		[DispId(0x68030065)] ETreeViewDragInsertStyle DragStyle { get; set; }
 		[DispId(0x68030064)] uint BackColor { get; set; }
@@ -90,7 +90,7 @@ namespace melsaBex {
 		[DispId(0x68030049)] [return: MarshalAs(UnmanagedType.Interface)] cCTreeViewNode get_NodeFromDragData([In, Out, MarshalAs(UnmanagedType.Interface)] ref VBRUN.DataObject data);
 	}
 
-	public partial class dalvinexColumnTreeViewClass {
+	public partial class vbalColumnTreeViewClass {
 		[DispId(0x68030066)] public virtual extern bool GridLines { get; set; }
 		[DispId(0x68030065)] public virtual extern ETreeViewDragInsertStyle DragStyle { get; set; }
 		[DispId(0x68030064)] public virtual extern uint BackColor { get; set; }
@@ -142,19 +142,19 @@ namespace melsaBex {
 	/// The event interface of the coclass. ComEventInterface names the source interface and the
 	/// provider that turns handler adds and removes into Advise and Unadvise calls.
 	/// </summary>
-	[ComEventInterface(typeof(__dalvinexColumnTreeView), typeof(__dalvinexColumnTreeView_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
-	public interface __dalvinexColumnTreeView_Event { }
+	[ComEventInterface(typeof(__vbalColumnTreeView), typeof(__vbalColumnTreeView_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+	public interface __vbalColumnTreeView_Event { }
 
 	/// <summary>
 	/// The provider's teardown, which Dispose calls: every sink still connected is unadvised and the
 	/// connection point let go. Errors are swallowed, so teardown always finishes.
 	/// </summary>
-	internal sealed partial class __dalvinexColumnTreeView_EventProvider {
+	internal sealed partial class __vbalColumnTreeView_EventProvider {
 		public void Finalize() {
 			System.Threading.Monitor.Enter(this);
 			try {
 				if (m_ConnectionPoint != null) {
-					foreach (__dalvinexColumnTreeView_SinkHelper tempSinkHelper in m_aEventSinkHelpers)
+					foreach (__vbalColumnTreeView_SinkHelper tempSinkHelper in m_aEventSinkHelpers)
 						m_ConnectionPoint.Unadvise(tempSinkHelper.m_dwCookie);
 					Marshal.ReleaseComObject(m_ConnectionPoint);
 				}
@@ -170,47 +170,47 @@ namespace melsaBex {
 	}
 
 	/// <summary>
-	/// The rest of the event delegates, each matching its member of __dalvinexColumnTreeView.
+	/// The rest of the event delegates, each matching its member of __vbalColumnTreeView.
 	/// </summary>
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_AfterLabelEditEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out, MarshalAs(UnmanagedType.BStr)] ref string NewString, [In, Out] ref bool cancel);
+	public delegate void __vbalColumnTreeView_AfterLabelEditEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out, MarshalAs(UnmanagedType.BStr)] ref string NewString, [In, Out] ref bool cancel);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_BeforeCollapseEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
+	public delegate void __vbalColumnTreeView_BeforeCollapseEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_BeforeExpandEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
+	public delegate void __vbalColumnTreeView_BeforeExpandEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_BeforeLabelEditEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
+	public delegate void __vbalColumnTreeView_BeforeLabelEditEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node, [In, Out] ref bool cancel);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_CollapseEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_CollapseEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_ExpandEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_ExpandEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_nodeCheckEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_nodeCheckEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_NodeClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_NodeClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_NodeDblClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_NodeDblClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_NodeRightClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
+	public delegate void __vbalColumnTreeView_NodeRightClickEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_OLEStartDragEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref VBRUN.DataObject Data, [In, Out] ref int AllowedEffects);
+	public delegate void __vbalColumnTreeView_OLEStartDragEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref VBRUN.DataObject Data, [In, Out] ref int AllowedEffects);
 
 	/// <summary>
 	/// bAbove and hitTest are by value, as in the interface.
 	/// </summary>
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_DragDropRequestEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref VBRUN.DataObject Data, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode nodeOver, [In] bool bAbove, [In] int hitTest);
+	public delegate void __vbalColumnTreeView_DragDropRequestEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref VBRUN.DataObject Data, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode nodeOver, [In] bool bAbove, [In] int hitTest);
 
 	[ComVisible(false)]
-	public delegate void __dalvinexColumnTreeView_CustomSortEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node1, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node2, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode nodeParent, [In, Out] ref ETreeViewSortResult iCompareResult);
+	public delegate void __vbalColumnTreeView_CustomSortEventHandler([In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node1, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode node2, [In, Out, MarshalAs(UnmanagedType.Interface)] ref cCTreeViewNode nodeParent, [In, Out] ref ETreeViewSortResult iCompareResult);
 }

@@ -9,7 +9,7 @@ namespace melsaBex {
     /// </summary>
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
-    public sealed class __dalvinexColumnTreeView_SinkHelper : __dalvinexColumnTreeView {
+    public sealed class __vbalColumnTreeView_SinkHelper : __vbalColumnTreeView {
         
         /// <summary>
         /// Holds the connection cookie for this sink's advise on the control. Zero means no
@@ -22,64 +22,64 @@ namespace melsaBex {
         /// Each delegate field holds at most one handler per event. A null field means the event is
         /// dropped in silence, never raised as an error.
         /// </summary>
-        public __dalvinexColumnTreeView_AfterLabelEditEventHandler m_AfterLabelEditDelegate;
+        public __vbalColumnTreeView_AfterLabelEditEventHandler m_AfterLabelEditDelegate;
         
-        public __dalvinexColumnTreeView_BeforeCollapseEventHandler m_BeforeCollapseDelegate;
+        public __vbalColumnTreeView_BeforeCollapseEventHandler m_BeforeCollapseDelegate;
         
-        public __dalvinexColumnTreeView_BeforeExpandEventHandler m_BeforeExpandDelegate;
+        public __vbalColumnTreeView_BeforeExpandEventHandler m_BeforeExpandDelegate;
         
-        public __dalvinexColumnTreeView_BeforeLabelEditEventHandler m_BeforeLabelEditDelegate;
+        public __vbalColumnTreeView_BeforeLabelEditEventHandler m_BeforeLabelEditDelegate;
         
-        public __dalvinexColumnTreeView_ClickEventHandler m_ClickDelegate;
+        public __vbalColumnTreeView_ClickEventHandler m_ClickDelegate;
         
-        public __dalvinexColumnTreeView_CollapseEventHandler m_CollapseDelegate;
+        public __vbalColumnTreeView_CollapseEventHandler m_CollapseDelegate;
         
-        public __dalvinexColumnTreeView_DblClickEventHandler m_DblClickDelegate;
+        public __vbalColumnTreeView_DblClickEventHandler m_DblClickDelegate;
         
-        public __dalvinexColumnTreeView_ExpandEventHandler m_ExpandDelegate;
+        public __vbalColumnTreeView_ExpandEventHandler m_ExpandDelegate;
         
-        public __dalvinexColumnTreeView_KeyDownEventHandler m_KeyDownDelegate;
+        public __vbalColumnTreeView_KeyDownEventHandler m_KeyDownDelegate;
         
-        public __dalvinexColumnTreeView_KeyPressEventHandler m_KeyPressDelegate;
+        public __vbalColumnTreeView_KeyPressEventHandler m_KeyPressDelegate;
         
-        public __dalvinexColumnTreeView_KeyUpEventHandler m_KeyUpDelegate;
+        public __vbalColumnTreeView_KeyUpEventHandler m_KeyUpDelegate;
         
-        public __dalvinexColumnTreeView_MouseDownEventHandler m_MouseDownDelegate;
+        public __vbalColumnTreeView_MouseDownEventHandler m_MouseDownDelegate;
         
-        public __dalvinexColumnTreeView_MouseMoveEventHandler m_MouseMoveDelegate;
+        public __vbalColumnTreeView_MouseMoveEventHandler m_MouseMoveDelegate;
         
-        public __dalvinexColumnTreeView_MouseUpEventHandler m_MouseUpDelegate;
+        public __vbalColumnTreeView_MouseUpEventHandler m_MouseUpDelegate;
         
-        public __dalvinexColumnTreeView_nodeCheckEventHandler m_nodeCheckDelegate;
+        public __vbalColumnTreeView_nodeCheckEventHandler m_nodeCheckDelegate;
         
-        public __dalvinexColumnTreeView_NodeClickEventHandler m_NodeClickDelegate;
+        public __vbalColumnTreeView_NodeClickEventHandler m_NodeClickDelegate;
         
-        public __dalvinexColumnTreeView_NodeDblClickEventHandler m_NodeDblClickDelegate;
+        public __vbalColumnTreeView_NodeDblClickEventHandler m_NodeDblClickDelegate;
         
-        public __dalvinexColumnTreeView_NodeRightClickEventHandler m_NodeRightClickDelegate;
+        public __vbalColumnTreeView_NodeRightClickEventHandler m_NodeRightClickDelegate;
         
-        public __dalvinexColumnTreeView_OLECompleteDragEventHandler m_OLECompleteDragDelegate;
+        public __vbalColumnTreeView_OLECompleteDragEventHandler m_OLECompleteDragDelegate;
         
-        public __dalvinexColumnTreeView_OLEDragDropEventHandler m_OLEDragDropDelegate;
+        public __vbalColumnTreeView_OLEDragDropEventHandler m_OLEDragDropDelegate;
         
-        public __dalvinexColumnTreeView_OLEDragOverEventHandler m_OLEDragOverDelegate;
+        public __vbalColumnTreeView_OLEDragOverEventHandler m_OLEDragOverDelegate;
         
-        public __dalvinexColumnTreeView_OLEGiveFeedbackEventHandler m_OLEGiveFeedbackDelegate;
+        public __vbalColumnTreeView_OLEGiveFeedbackEventHandler m_OLEGiveFeedbackDelegate;
         
-        public __dalvinexColumnTreeView_OLEStartDragEventHandler m_OLEStartDragDelegate;
+        public __vbalColumnTreeView_OLEStartDragEventHandler m_OLEStartDragDelegate;
         
-        public __dalvinexColumnTreeView_DragDropRequestEventHandler m_DragDropRequestDelegate;
+        public __vbalColumnTreeView_DragDropRequestEventHandler m_DragDropRequestDelegate;
         
-        public __dalvinexColumnTreeView_CustomSortEventHandler m_CustomSortDelegate;
+        public __vbalColumnTreeView_CustomSortEventHandler m_CustomSortDelegate;
         
-        public __dalvinexColumnTreeView_SelectedNodeChangedEventHandler m_SelectedNodeChangedDelegate;
+        public __vbalColumnTreeView_SelectedNodeChangedEventHandler m_SelectedNodeChangedDelegate;
         
         /// <summary>
         /// Internal, so only code in this assembly creates sinks. Every delegate begins as null and
         /// the cookie begins as zero, so the control's events do nothing until a handler is
         /// attached.
         /// </summary>
-        internal __dalvinexColumnTreeView_SinkHelper() {
+        internal __vbalColumnTreeView_SinkHelper() {
             this.m_dwCookie = 0;
             this.m_AfterLabelEditDelegate = null;
             this.m_BeforeCollapseDelegate = null;

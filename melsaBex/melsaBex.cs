@@ -118,7 +118,7 @@ namespace melsaBex
     [System.Runtime.InteropServices.TypeLibType((System.Int16)(4240))]
     [System.Runtime.InteropServices.Guid("FDBAB80E-4290-4574-8914-70423AF4926B")]
     [System.Runtime.InteropServices.InterfaceType((System.Int16)(2))]
-    public interface __dalvinexColumnTreeView
+    public interface __vbalColumnTreeView
     {
         /// <summary>
         /// The runtime implements each member here (InternalCall). PreserveSig passes the signature
@@ -259,52 +259,52 @@ namespace melsaBex
     /// is exported to COM, so they are used only from managed code.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_ClickEventHandler();
+    public delegate void __vbalColumnTreeView_ClickEventHandler();
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_DblClickEventHandler();
+    public delegate void __vbalColumnTreeView_DblClickEventHandler();
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_KeyDownEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyCode, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift);
+    public delegate void __vbalColumnTreeView_KeyDownEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyCode, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_KeyPressEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyAscii);
+    public delegate void __vbalColumnTreeView_KeyPressEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyAscii);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_KeyUpEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyCode, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift);
+    public delegate void __vbalColumnTreeView_KeyUpEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 KeyCode, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_MouseDownEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
+    public delegate void __vbalColumnTreeView_MouseDownEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_MouseMoveEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
+    public delegate void __vbalColumnTreeView_MouseMoveEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_MouseUpEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
+    public delegate void __vbalColumnTreeView_MouseUpEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
 
     /// <summary>
     /// Int32 here matches the int Effect parameter of OLECompleteDrag.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_OLECompleteDragEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect);
+    public delegate void __vbalColumnTreeView_OLECompleteDragEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_OLEDragDropEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] ref VBRUN.DataObject Data, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
+    public delegate void __vbalColumnTreeView_OLEDragDropEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] ref VBRUN.DataObject Data, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y);
 
     /// <summary>
     /// State is the extra 16-bit parameter that separates OLEDragOver from OLEDragDrop; both lists
     /// must stay in step with the interface.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_OLEDragOverEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] ref VBRUN.DataObject Data, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 State);
+    public delegate void __vbalColumnTreeView_OLEDragOverEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] ref VBRUN.DataObject Data, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Button, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 Shift, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float x, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref float y, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int16 State);
 
     /// <summary>
     /// DefaultCursors passes by reference, so a handler's value is sent back to the control along
     /// with Effect.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_OLEGiveFeedbackEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref bool DefaultCursors);
+    public delegate void __vbalColumnTreeView_OLEGiveFeedbackEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref System.Int32 Effect, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref bool DefaultCursors);
 
     [System.Runtime.InteropServices.ComVisible(false)]
-    public delegate void __dalvinexColumnTreeView_SelectedNodeChangedEventHandler();
+    public delegate void __vbalColumnTreeView_SelectedNodeChangedEventHandler();
 }

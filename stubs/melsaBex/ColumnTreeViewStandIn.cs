@@ -1,7 +1,7 @@
-// Stands in for the COM column tree-view control (coclass dalvinexColumnTreeView, {D51F1EEB-CCBE-452F-9944-285D081BD883})
+// Stands in for the COM column tree-view control (coclass vbalColumnTreeView, {D51F1EEB-CCBE-452F-9944-285D081BD883})
 // and its node, node-collection and column-collection objects, which can't be created here (no COM).
 // A managed object implementing melsaBex's interop interfaces: it keeps the nodes and columns it is given,
-// and raises the control's events (__dalvinexColumnTreeView) to the sinks connected through
+// and raises the control's events (__vbalColumnTreeView) to the sinks connected through
 // IConnectionPointContainer/IConnectionPoint, as the control does for user actions (Click, DblClick,
 // KeyPress, DragNode) and for node calls (StartEdit/EndEdit, EnsureVisible, Sort).
 using System;
@@ -12,10 +12,10 @@ using System.Runtime.InteropServices.ComTypes;
 
 namespace melsaBex.StandIn
 {
-    public class ColumnTreeView : dalvinexColumnTreeView, IConnectionPointContainer, IConnectionPoint
+    public class ColumnTreeView : vbalColumnTreeView, IConnectionPointContainer, IConnectionPoint
     {
         const int CONNECT_E_NOCONNECTION = unchecked((int)0x80040200), CONNECT_E_CANNOTCONNECT = unchecked((int)0x80040202);
-        readonly Dictionary<int, __dalvinexColumnTreeView> sinks = new Dictionary<int, __dalvinexColumnTreeView>();
+        readonly Dictionary<int, __vbalColumnTreeView> sinks = new Dictionary<int, __vbalColumnTreeView>();
         int lastCookie;
         internal readonly Node Root;
         readonly NodeList nodes;
@@ -29,15 +29,15 @@ namespace melsaBex.StandIn
 
         public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP)
         {
-            if (riid != typeof(__dalvinexColumnTreeView).GUID) throw new COMException("No connection point for " + riid, CONNECT_E_NOCONNECTION);
+            if (riid != typeof(__vbalColumnTreeView).GUID) throw new COMException("No connection point for " + riid, CONNECT_E_NOCONNECTION);
             ppCP = (IConnectionPoint)ComIdentity.Wrap(this);
         }
         public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum) => throw new NotImplementedException();
-        public void GetConnectionInterface(out Guid pIID) => pIID = typeof(__dalvinexColumnTreeView).GUID;
+        public void GetConnectionInterface(out Guid pIID) => pIID = typeof(__vbalColumnTreeView).GUID;
         public void GetConnectionPointContainer(out IConnectionPointContainer ppCPC) => ppCPC = this;
         public void Advise(object pUnkSink, out int pdwCookie)
         {
-            if (!(pUnkSink is __dalvinexColumnTreeView sink)) throw new COMException("The sink lacks __dalvinexColumnTreeView", CONNECT_E_CANNOTCONNECT);
+            if (!(pUnkSink is __vbalColumnTreeView sink)) throw new COMException("The sink lacks __vbalColumnTreeView", CONNECT_E_CANNOTCONNECT);
             sinks.Add(pdwCookie = ++lastCookie, sink);
         }
         public void Unadvise(int dwCookie) { if (!sinks.Remove(dwCookie)) throw new COMException("No connection " + dwCookie, CONNECT_E_NOCONNECTION); }
@@ -48,8 +48,8 @@ namespace melsaBex.StandIn
         /// </summary>
         internal object[] Fire(int dispId, params object[] args)
         {
-            MethodInfo m = Array.Find(typeof(__dalvinexColumnTreeView).GetMethods(), x => x.GetCustomAttribute<DispIdAttribute>().Value == dispId);
-            foreach (__dalvinexColumnTreeView sink in new List<__dalvinexColumnTreeView>(sinks.Values)) m.Invoke(sink, args);
+            MethodInfo m = Array.Find(typeof(__vbalColumnTreeView).GetMethods(), x => x.GetCustomAttribute<DispIdAttribute>().Value == dispId);
+            foreach (__vbalColumnTreeView sink in new List<__vbalColumnTreeView>(sinks.Values)) m.Invoke(sink, args);
             return args;
         }
 

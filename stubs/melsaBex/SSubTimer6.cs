@@ -1,5 +1,5 @@
 // Stands in for the SSubTimer6 type library (the VB6 window-subclassing component), which can't be had
-// here: the interface dalvinexColumnTreeViewClass implements, with the members it declares.
+// here: the interface vbalColumnTreeViewClass implements, with the members it declares.
 namespace SSubTimer6
 {
     public enum EMsgResponse { }

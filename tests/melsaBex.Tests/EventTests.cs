@@ -16,9 +16,9 @@ namespace melsaBex.Tests
         [Fact]
         public void HandlersAdviseAndUnadviseOneSinkEach()
         {
-            var events = new __dalvinexColumnTreeView_EventProvider(control);
-            __dalvinexColumnTreeView_ClickEventHandler click = () => { };
-            __dalvinexColumnTreeView_DblClickEventHandler dbl = () => { };
+            var events = new __vbalColumnTreeView_EventProvider(control);
+            __vbalColumnTreeView_ClickEventHandler click = () => { };
+            __vbalColumnTreeView_DblClickEventHandler dbl = () => { };
             events.Click -= click;
             events.Click += click;
             events.DblClick += dbl;
@@ -38,7 +38,7 @@ namespace melsaBex.Tests
         [Fact]
         public void ByRefArgumentsGoBackToTheControl()
         {
-            var events = new __dalvinexColumnTreeView_EventProvider(control);
+            var events = new __vbalColumnTreeView_EventProvider(control);
             var top = (Node)control.Nodes.Add(null, ETreeViewRelationshipContants.etvwChild, "t", "Top");
             var child = (Node)top.AddChildNode("c", "child");
             var expanded = new List<string>();
@@ -65,7 +65,7 @@ namespace melsaBex.Tests
         public MulticasterTests()
         {
             GC.SuppressFinalize(ax);
-            Guid iid = typeof(__dalvinexColumnTreeView).GUID;
+            Guid iid = typeof(__vbalColumnTreeView).GUID;
             control.FindConnectionPoint(ref iid, out IConnectionPoint point);
             point.Advise(new AxvbalColumnTreeViewEventMulticaster(ax), out _);
             top = (Node)control.Nodes.Add(null, ETreeViewRelationshipContants.etvwChild, "t", "Top");

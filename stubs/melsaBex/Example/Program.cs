@@ -14,7 +14,7 @@ static class Program
         var control = new ColumnTreeView();
 
         // melsaBex: each handler added advises a sink helper on the control's connection point.
-        var events = new __dalvinexColumnTreeView_EventProvider(control);
+        var events = new __vbalColumnTreeView_EventProvider(control);
         events.BeforeExpand += (ref cCTreeViewNode node, ref bool cancel) => Console.WriteLine($"provider  BeforeExpand {node}");
         events.Expand += (ref cCTreeViewNode node) => Console.WriteLine($"provider  Expand {node}");
         events.CustomSort += (ref cCTreeViewNode n1, ref cCTreeViewNode n2, ref cCTreeViewNode parent, ref ETreeViewSortResult result) =>
@@ -37,7 +37,7 @@ static class Program
         ax.OLECompleteDrag += (s, e) => Console.WriteLine($"ax        OLECompleteDrag effect={e.effect}");
         ax.BeforeCollapse += (s, e) => Console.WriteLine($"ax        BeforeCollapse {e.node}");
         ax.Collapse += (s, e) => Console.WriteLine($"ax        Collapse {e.node}");
-        Guid iid = typeof(__dalvinexColumnTreeView).GUID;
+        Guid iid = typeof(__vbalColumnTreeView).GUID;
         control.FindConnectionPoint(ref iid, out IConnectionPoint point);
         point.Advise(new AxvbalColumnTreeViewEventMulticaster(ax), out int cookie);
         Console.WriteLine($"connections with the multicaster: {control.Connections}");

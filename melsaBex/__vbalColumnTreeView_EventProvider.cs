@@ -3,7 +3,7 @@ using System.Runtime.InteropServices;
 
 namespace melsaBex
 {
-    internal sealed partial class __dalvinexColumnTreeView_EventProvider : __dalvinexColumnTreeView_Event, IDisposable
+    internal sealed partial class __vbalColumnTreeView_EventProvider : __vbalColumnTreeView_Event, IDisposable
     {
         /// <summary>
         /// Each subscription gets its own sink helper and its own Advise cookie on one shared
@@ -46,7 +46,7 @@ namespace melsaBex
         /// Adding the same delegate twice creates two helpers and two cookies, so the handler runs
         /// twice per event until it is removed twice.
         /// </summary>
-        public event __dalvinexColumnTreeView_AfterLabelEditEventHandler AfterLabelEdit
+        public event __vbalColumnTreeView_AfterLabelEditEventHandler AfterLabelEdit
         {
             add
             {
@@ -60,7 +60,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     // Advise runs before the helper is stored or given its delegate. If it throws,
                     // nothing is added and the list is unchanged.
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
@@ -91,7 +91,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             // Skips helpers that belong to other events, whose AfterLabelEdit
                             // field was never set.
                             if (tempSinkHelper.m_AfterLabelEditDelegate != null)
@@ -141,7 +141,7 @@ namespace melsaBex
         /// m_BeforeCollapseDelegate. Removal only considers helpers whose BeforeCollapse field is
         /// set.
         /// </summary>
-        public event __dalvinexColumnTreeView_BeforeCollapseEventHandler BeforeCollapse
+        public event __vbalColumnTreeView_BeforeCollapseEventHandler BeforeCollapse
         {
             add
             {
@@ -151,7 +151,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_BeforeCollapseDelegate = value;
@@ -172,7 +172,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_BeforeCollapseDelegate != null)
                             {
                                 if (tempSinkHelper.m_BeforeCollapseDelegate.Equals(value))
@@ -205,7 +205,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_BeforeExpandDelegate. Each add advises a separate helper, even
         /// when the same delegate is already subscribed.
         /// </summary>
-        public event __dalvinexColumnTreeView_BeforeExpandEventHandler BeforeExpand
+        public event __vbalColumnTreeView_BeforeExpandEventHandler BeforeExpand
         {
             add
             {
@@ -215,7 +215,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_BeforeExpandDelegate = value;
@@ -236,7 +236,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_BeforeExpandDelegate != null)
                             {
                                 if (tempSinkHelper.m_BeforeExpandDelegate.Equals(value))
@@ -269,7 +269,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_BeforeLabelEditDelegate. A delegate that was never added
         /// matches nothing and leaves the state unchanged.
         /// </summary>
-        public event __dalvinexColumnTreeView_BeforeLabelEditEventHandler BeforeLabelEdit
+        public event __vbalColumnTreeView_BeforeLabelEditEventHandler BeforeLabelEdit
         {
             add
             {
@@ -279,7 +279,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_BeforeLabelEditDelegate = value;
@@ -300,7 +300,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_BeforeLabelEditDelegate != null)
                             {
                                 if (tempSinkHelper.m_BeforeLabelEditDelegate.Equals(value))
@@ -331,7 +331,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_ClickDelegate. The first add on an unconnected provider runs
         /// Init before Advise.
         /// </summary>
-        public event __dalvinexColumnTreeView_ClickEventHandler Click
+        public event __vbalColumnTreeView_ClickEventHandler Click
         {
             add
             {
@@ -341,7 +341,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     // Needs a non-null m_ConnectionPoint. The Init call just above guarantees one,
                     // or throws before this line.
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
@@ -364,7 +364,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_ClickDelegate != null)
                             {
                                 if (tempSinkHelper.m_ClickDelegate.Equals(value))
@@ -395,7 +395,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_CollapseDelegate. The helper is stored only after Advise
         /// succeeds.
         /// </summary>
-        public event __dalvinexColumnTreeView_CollapseEventHandler Collapse
+        public event __vbalColumnTreeView_CollapseEventHandler Collapse
         {
             add
             {
@@ -405,7 +405,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_CollapseDelegate = value;
@@ -426,7 +426,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_CollapseDelegate != null)
                             {
                                 if (tempSinkHelper.m_CollapseDelegate.Equals(value))
@@ -457,7 +457,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_DblClickDelegate. Removing the last helper of any event
         /// disconnects the provider entirely.
         /// </summary>
-        public event __dalvinexColumnTreeView_DblClickEventHandler DblClick
+        public event __vbalColumnTreeView_DblClickEventHandler DblClick
         {
             add
             {
@@ -467,7 +467,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_DblClickDelegate = value;
@@ -488,7 +488,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_DblClickDelegate != null)
                             {
                                 if (tempSinkHelper.m_DblClickDelegate.Equals(value))
@@ -519,7 +519,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_ExpandDelegate. The cookie from Advise is kept on the helper
         /// for the matching Unadvise.
         /// </summary>
-        public event __dalvinexColumnTreeView_ExpandEventHandler Expand
+        public event __vbalColumnTreeView_ExpandEventHandler Expand
         {
             add
             {
@@ -529,7 +529,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_ExpandDelegate = value;
@@ -550,7 +550,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_ExpandDelegate != null)
                             {
                                 if (tempSinkHelper.m_ExpandDelegate.Equals(value))
@@ -581,7 +581,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_KeyDownDelegate. Unsubscribing the same delegate twice removes
         /// two helpers, one per call.
         /// </summary>
-        public event __dalvinexColumnTreeView_KeyDownEventHandler KeyDown
+        public event __vbalColumnTreeView_KeyDownEventHandler KeyDown
         {
             add
             {
@@ -591,7 +591,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_KeyDownDelegate = value;
@@ -612,7 +612,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_KeyDownDelegate != null)
                             {
                                 if (tempSinkHelper.m_KeyDownDelegate.Equals(value))
@@ -643,7 +643,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_KeyPressDelegate. Only the first helper holding an equal
         /// delegate is removed per call.
         /// </summary>
-        public event __dalvinexColumnTreeView_KeyPressEventHandler KeyPress
+        public event __vbalColumnTreeView_KeyPressEventHandler KeyPress
         {
             add
             {
@@ -653,7 +653,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_KeyPressDelegate = value;
@@ -674,7 +674,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_KeyPressDelegate != null)
                             {
                                 if (tempSinkHelper.m_KeyPressDelegate.Equals(value))
@@ -705,7 +705,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_KeyUpDelegate. Remove is a no-op while the provider is
         /// disconnected.
         /// </summary>
-        public event __dalvinexColumnTreeView_KeyUpEventHandler KeyUp
+        public event __vbalColumnTreeView_KeyUpEventHandler KeyUp
         {
             add
             {
@@ -715,7 +715,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_KeyUpDelegate = value;
@@ -736,7 +736,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_KeyUpDelegate != null)
                             {
                                 if (tempSinkHelper.m_KeyUpDelegate.Equals(value))
@@ -767,7 +767,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_MouseDownDelegate. Add and remove hold the instance lock for
         /// their whole body, including the COM calls.
         /// </summary>
-        public event __dalvinexColumnTreeView_MouseDownEventHandler MouseDown
+        public event __vbalColumnTreeView_MouseDownEventHandler MouseDown
         {
             add
             {
@@ -777,7 +777,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_MouseDownDelegate = value;
@@ -798,7 +798,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_MouseDownDelegate != null)
                             {
                                 if (tempSinkHelper.m_MouseDownDelegate.Equals(value))
@@ -829,7 +829,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_MouseMoveDelegate. Each subscription costs one Advise call on
         /// the connection point.
         /// </summary>
-        public event __dalvinexColumnTreeView_MouseMoveEventHandler MouseMove
+        public event __vbalColumnTreeView_MouseMoveEventHandler MouseMove
         {
             add
             {
@@ -839,7 +839,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_MouseMoveDelegate = value;
@@ -860,7 +860,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_MouseMoveDelegate != null)
                             {
                                 if (tempSinkHelper.m_MouseMoveDelegate.Equals(value))
@@ -891,7 +891,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_MouseUpDelegate. A removal that empties the list releases the
         /// connection point and nulls both fields.
         /// </summary>
-        public event __dalvinexColumnTreeView_MouseUpEventHandler MouseUp
+        public event __vbalColumnTreeView_MouseUpEventHandler MouseUp
         {
             add
             {
@@ -901,7 +901,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_MouseUpDelegate = value;
@@ -922,7 +922,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_MouseUpDelegate != null)
                             {
                                 if (tempSinkHelper.m_MouseUpDelegate.Equals(value))
@@ -952,7 +952,7 @@ namespace melsaBex
         /// <summary>
         /// Same pattern, keyed on m_nodeCheckDelegate. The name is kept as declared.
         /// </summary>
-        public event __dalvinexColumnTreeView_nodeCheckEventHandler nodeCheck
+        public event __vbalColumnTreeView_nodeCheckEventHandler nodeCheck
         {
             add
             {
@@ -962,7 +962,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_nodeCheckDelegate = value;
@@ -983,7 +983,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_nodeCheckDelegate != null)
                             {
                                 if (tempSinkHelper.m_nodeCheckDelegate.Equals(value))
@@ -1014,7 +1014,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_NodeClickDelegate. Helpers for other events are skipped because
         /// this field is null on them.
         /// </summary>
-        public event __dalvinexColumnTreeView_NodeClickEventHandler NodeClick
+        public event __vbalColumnTreeView_NodeClickEventHandler NodeClick
         {
             add
             {
@@ -1024,7 +1024,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_NodeClickDelegate = value;
@@ -1045,7 +1045,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_NodeClickDelegate != null)
                             {
                                 if (tempSinkHelper.m_NodeClickDelegate.Equals(value))
@@ -1076,7 +1076,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_NodeDblClickDelegate. A match is removed from the list before
         /// Unadvise is called.
         /// </summary>
-        public event __dalvinexColumnTreeView_NodeDblClickEventHandler NodeDblClick
+        public event __vbalColumnTreeView_NodeDblClickEventHandler NodeDblClick
         {
             add
             {
@@ -1086,7 +1086,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_NodeDblClickDelegate = value;
@@ -1107,7 +1107,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_NodeDblClickDelegate != null)
                             {
                                 if (tempSinkHelper.m_NodeDblClickDelegate.Equals(value))
@@ -1138,7 +1138,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_NodeRightClickDelegate. The pre-removal count decides whether
         /// the connection is torn down.
         /// </summary>
-        public event __dalvinexColumnTreeView_NodeRightClickEventHandler NodeRightClick
+        public event __vbalColumnTreeView_NodeRightClickEventHandler NodeRightClick
         {
             add
             {
@@ -1148,7 +1148,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_NodeRightClickDelegate = value;
@@ -1169,7 +1169,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_NodeRightClickDelegate != null)
                             {
                                 if (tempSinkHelper.m_NodeRightClickDelegate.Equals(value))
@@ -1200,7 +1200,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_OLECompleteDragDelegate. The first subscription to any event
         /// connects the provider.
         /// </summary>
-        public event __dalvinexColumnTreeView_OLECompleteDragEventHandler OLECompleteDrag
+        public event __vbalColumnTreeView_OLECompleteDragEventHandler OLECompleteDrag
         {
             add
             {
@@ -1210,7 +1210,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_OLECompleteDragDelegate = value;
@@ -1231,7 +1231,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_OLECompleteDragDelegate != null)
                             {
                                 if (tempSinkHelper.m_OLECompleteDragDelegate.Equals(value))
@@ -1262,7 +1262,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_OLEDragDropDelegate. Each add gets a distinct cookie even for
         /// an identical delegate.
         /// </summary>
-        public event __dalvinexColumnTreeView_OLEDragDropEventHandler OLEDragDrop
+        public event __vbalColumnTreeView_OLEDragDropEventHandler OLEDragDrop
         {
             add
             {
@@ -1272,7 +1272,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_OLEDragDropDelegate = value;
@@ -1293,7 +1293,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_OLEDragDropDelegate != null)
                             {
                                 if (tempSinkHelper.m_OLEDragDropDelegate.Equals(value))
@@ -1324,7 +1324,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_OLEDragOverDelegate. Removal compares delegates by equality,
         /// not by reference to the helper.
         /// </summary>
-        public event __dalvinexColumnTreeView_OLEDragOverEventHandler OLEDragOver
+        public event __vbalColumnTreeView_OLEDragOverEventHandler OLEDragOver
         {
             add
             {
@@ -1334,7 +1334,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_OLEDragOverDelegate = value;
@@ -1355,7 +1355,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_OLEDragOverDelegate != null)
                             {
                                 if (tempSinkHelper.m_OLEDragOverDelegate.Equals(value))
@@ -1386,7 +1386,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_OLEGiveFeedbackDelegate. An empty or null helper list makes
         /// removal do nothing.
         /// </summary>
-        public event __dalvinexColumnTreeView_OLEGiveFeedbackEventHandler OLEGiveFeedback
+        public event __vbalColumnTreeView_OLEGiveFeedbackEventHandler OLEGiveFeedback
         {
             add
             {
@@ -1396,7 +1396,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_OLEGiveFeedbackDelegate = value;
@@ -1417,7 +1417,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_OLEGiveFeedbackDelegate != null)
                             {
                                 if (tempSinkHelper.m_OLEGiveFeedbackDelegate.Equals(value))
@@ -1448,7 +1448,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_OLEStartDragDelegate. If Advise throws, no helper is recorded
         /// for this subscription.
         /// </summary>
-        public event __dalvinexColumnTreeView_OLEStartDragEventHandler OLEStartDrag
+        public event __vbalColumnTreeView_OLEStartDragEventHandler OLEStartDrag
         {
             add
             {
@@ -1458,7 +1458,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_OLEStartDragDelegate = value;
@@ -1479,7 +1479,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_OLEStartDragDelegate != null)
                             {
                                 if (tempSinkHelper.m_OLEStartDragDelegate.Equals(value))
@@ -1510,7 +1510,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_DragDropRequestDelegate. The loop stops at the first match, so
         /// at most one helper goes per call.
         /// </summary>
-        public event __dalvinexColumnTreeView_DragDropRequestEventHandler DragDropRequest
+        public event __vbalColumnTreeView_DragDropRequestEventHandler DragDropRequest
         {
             add
             {
@@ -1520,7 +1520,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_DragDropRequestDelegate = value;
@@ -1541,7 +1541,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_DragDropRequestDelegate != null)
                             {
                                 if (tempSinkHelper.m_DragDropRequestDelegate.Equals(value))
@@ -1572,7 +1572,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_CustomSortDelegate. Subscribing reconnects through Init if an
         /// earlier removal disconnected the provider.
         /// </summary>
-        public event __dalvinexColumnTreeView_CustomSortEventHandler CustomSort
+        public event __vbalColumnTreeView_CustomSortEventHandler CustomSort
         {
             add
             {
@@ -1582,7 +1582,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_CustomSortDelegate = value;
@@ -1603,7 +1603,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_CustomSortDelegate != null)
                             {
                                 if (tempSinkHelper.m_CustomSortDelegate.Equals(value))
@@ -1634,7 +1634,7 @@ namespace melsaBex
         /// Same pattern, keyed on m_SelectedNodeChangedDelegate. The last removal across all events
         /// releases the shared connection point.
         /// </summary>
-        public event __dalvinexColumnTreeView_SelectedNodeChangedEventHandler SelectedNodeChanged
+        public event __vbalColumnTreeView_SelectedNodeChangedEventHandler SelectedNodeChanged
         {
             add
             {
@@ -1644,7 +1644,7 @@ namespace melsaBex
                     if (m_ConnectionPoint == null)
                         Init();
                     int dwCookie = 0;
-                    __dalvinexColumnTreeView_SinkHelper tempSinkHelper = new __dalvinexColumnTreeView_SinkHelper();
+                    __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
                     tempSinkHelper.m_dwCookie = dwCookie;
                     tempSinkHelper.m_SelectedNodeChangedDelegate = value;
@@ -1665,7 +1665,7 @@ namespace melsaBex
                         int EventSinkCount = m_aEventSinkHelpers.Count;
                         for (int i = 0; i < EventSinkCount; i++)
                         {
-                            __dalvinexColumnTreeView_SinkHelper tempSinkHelper = (__dalvinexColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
+                            __vbalColumnTreeView_SinkHelper tempSinkHelper = (__vbalColumnTreeView_SinkHelper)m_aEventSinkHelpers[i];
                             if (tempSinkHelper.m_SelectedNodeChangedDelegate != null)
                             {
                                 if (tempSinkHelper.m_SelectedNodeChangedDelegate.Equals(value))
@@ -1697,7 +1697,7 @@ namespace melsaBex
         /// Only stores the container. No connection point is looked up until the first handler is
         /// added.
         /// </summary>
-        public __dalvinexColumnTreeView_EventProvider(object ctrl)
+        public __vbalColumnTreeView_EventProvider(object ctrl)
         {
             // A COM object that lacks IConnectionPointContainer fails this cast with
             // InvalidCastException. A null ctrl passes the cast, and the first add then fails
