@@ -115,9 +115,9 @@ namespace melsaBex
     /// each event, so they must stay exactly as the control's type library defines them.
     /// </summary>
     [System.Runtime.InteropServices.ComImport()]
-    [System.Runtime.InteropServices.TypeLibType((System.Int16)(4240))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FNonExtensible | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.Guid("FDBAB80E-4290-4574-8914-70423AF4926B")]
-    [System.Runtime.InteropServices.InterfaceType((System.Int16)(2))]
+    [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     public interface __vbalColumnTreeView
     {
         /// <summary>
