@@ -32,7 +32,7 @@ namespace melsaBex
             System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
             // IID of the outgoing interface whose connection point is requested. It must match the
             // interface the sink helper implements, or Advise cannot hook the helper up.
-            Guid tempGuid = new Guid(new byte[] { 0x0E, 0xB8, 0xBA, 0xFD, 0x90, 0x42, 0x74, 0x45, 0x89, 0x14, 0x70, 0x42, 0x3A, 0xF4, 0x92, 0x6B });
+            Guid tempGuid = typeof(__vbalColumnTreeView).GUID;
             // The ComTypes signature does not preserve the HRESULT, so a container that lacks this
             // IID raises an exception here. m_ConnectionPoint then stays null and the next add
             // tries again.
