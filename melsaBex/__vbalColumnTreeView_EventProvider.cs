@@ -59,14 +59,12 @@ namespace melsaBex
                     // Lazy connect: the control is not advised until some handler is added.
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     // Advise runs before the helper is stored or given its delegate. If it throws,
                     // nothing is added and the list is unchanged.
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    // The cookie is the only handle Unadvise accepts later, so it must be kept
+                    // The cookie is the only handle Unadvise accepts later, so it is kept
                     // with the helper it belongs to.
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_AfterLabelEditDelegate = value;
                     // Helpers for different events share this list. Remove tells them apart by
                     // which delegate field is non-null.
@@ -150,10 +148,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_BeforeCollapseDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -214,10 +210,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_BeforeExpandDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -278,10 +272,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_BeforeLabelEditDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -340,12 +332,10 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
                     // Needs a non-null m_ConnectionPoint. The Init call just above guarantees one,
                     // or throws before this line.
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_ClickDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -404,10 +394,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_CollapseDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -466,10 +454,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_DblClickDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -528,10 +514,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_ExpandDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -590,10 +574,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_KeyDownDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -652,10 +634,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_KeyPressDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -714,10 +694,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_KeyUpDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -776,10 +754,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_MouseDownDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -838,10 +814,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_MouseMoveDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -900,10 +874,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_MouseUpDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -961,10 +933,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_nodeCheckDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1023,10 +993,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_NodeClickDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1085,10 +1053,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_NodeDblClickDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1147,10 +1113,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_NodeRightClickDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1209,10 +1173,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_OLECompleteDragDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1271,10 +1233,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_OLEDragDropDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1333,10 +1293,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_OLEDragOverDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1395,10 +1353,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_OLEGiveFeedbackDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1457,10 +1413,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_OLEStartDragDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1519,10 +1473,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_DragDropRequestDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1581,10 +1533,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_CustomSortDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
@@ -1643,10 +1593,8 @@ namespace melsaBex
                 {
                     if (m_ConnectionPoint == null)
                         Init();
-                    int dwCookie = 0;
                     __vbalColumnTreeView_SinkHelper tempSinkHelper = new __vbalColumnTreeView_SinkHelper();
-                    m_ConnectionPoint.Advise(tempSinkHelper, out dwCookie);
-                    tempSinkHelper.m_dwCookie = dwCookie;
+                    m_ConnectionPoint.Advise(tempSinkHelper, out tempSinkHelper.m_dwCookie);
                     tempSinkHelper.m_SelectedNodeChangedDelegate = value;
                     m_aEventSinkHelpers.Add(tempSinkHelper);
                 }
