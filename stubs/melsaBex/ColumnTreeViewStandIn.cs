@@ -58,14 +58,14 @@ namespace melsaBex.StandIn
         {
             float y = Row(node) * ItemHeight;
             Fire(12, button, (short)0, 0f, y);
-            Fire(button == 2 ? 18 : 16, (cCTreeViewNode)node);
+            Fire(button == 2 ? 18 : 16, node);
             if (SelectedItem != node) { SelectedItem = node; Fire(26); }
             Fire(14, button, (short)0, 0f, y);
             Fire(5);
         }
         public void DblClick(Node node)
         {
-            Fire(17, (cCTreeViewNode)node);
+            Fire(17, node);
             Fire(7);
             node.Toggle(!node.Expanded);
         }
@@ -75,19 +75,19 @@ namespace melsaBex.StandIn
             if ((short)down[0] == 0) return;
             Fire(10, (short)down[0]);
             Fire(11, (short)down[0], (short)0);
-            if ((short)down[0] == 32 && CheckBoxes && SelectedItem is Node n) { n.Checked = !n.Checked; Fire(15, (cCTreeViewNode)n); }
+            if ((short)down[0] == 32 && CheckBoxes && SelectedItem is Node n) { n.Checked = !n.Checked; Fire(15, n); }
         }
         /// <summary>Drags from onto over (below it if below): the OLE drag events, DragDropRequest, then the move if an effect is left.</summary>
         public void DragNode(Node from, Node over, bool below = false)
         {
-            object[] start = Fire(23, (VBRUN.DataObject)new Data { Node = from }, 3);
+            object[] start = Fire(23, new Data { Node = from }, 3);
             var data = (VBRUN.DataObject)start[0];
             float y = Row(over) * ItemHeight + (below ? ItemHeight - 1 : 0);
             object[] dragOver = Fire(21, data, (int)start[1], (short)1, (short)0, 0f, y, (short)2);
             object[] feedback = Fire(22, dragOver[1], true);
             DragInsertNode = over; DragInsertAbove = !below;
             object[] drop = Fire(20, data, feedback[0], (short)1, (short)0, 0f, y);
-            object[] request = Fire(24, data, (cCTreeViewNode)over, !below, (int)HitTestInfo(0f, y));
+            object[] request = Fire(24, data, over, !below, (int)HitTestInfo(0f, y));
             object[] complete = Fire(19, drop[1]);
             if ((int)complete[0] != 0 && get_NodeFromDragData(ref data) is Node moved && request[1] is cCTreeViewNode target && moved != target)
                 moved.MoveNode(ref target, below ? ETreeViewRelationshipContants.etvwNext : ETreeViewRelationshipContants.etvwPrevious);
@@ -225,10 +225,10 @@ namespace melsaBex.StandIn
         internal void Toggle(bool expand)
         {
             if (Expanded == expand || Children.Count == 0) return;
-            object[] before = control.Fire(expand ? 3 : 2, (cCTreeViewNode)this, false);
+            object[] before = control.Fire(expand ? 3 : 2, this, false);
             if ((bool)before[1]) return;
             Expanded = expand;
-            control.Fire(expand ? 8 : 6, (cCTreeViewNode)this);
+            control.Fire(expand ? 8 : 6, this);
         }
         internal void Place(Node relative, ETreeViewRelationshipContants where)
         {
@@ -258,7 +258,7 @@ namespace melsaBex.StandIn
         public void StartEdit()
         {
             if (!control.LabelEdit || editing) return;
-            object[] before = control.Fire(4, (cCTreeViewNode)this, false);
+            object[] before = control.Fire(4, this, false);
             if ((bool)before[1]) return;
             editing = true;
             EditText = Text;
@@ -269,7 +269,7 @@ namespace melsaBex.StandIn
             if (!editing) return;
             editing = false;
             if (!saveChanges) return;
-            object[] after = control.Fire(1, (cCTreeViewNode)this, EditText, false);
+            object[] after = control.Fire(1, this, EditText, false);
             if (!(bool)after[2]) Text = (string)after[1];
         }
         public void Delete() { control.Forget(this); Parent.Children.Remove(this); control.Unlist(this); }
@@ -281,7 +281,7 @@ namespace melsaBex.StandIn
             {
                 case ETreeViewChildrenSortMode.etvwNoSort: return;
                 case ETreeViewChildrenSortMode.etvwCustomSortEvent:
-                    compare = (a, b) => (int)control.Fire(25, (cCTreeViewNode)a, (cCTreeViewNode)b, (cCTreeViewNode)this, ETreeViewSortResult.etvwItem1EqualsItem2)[3];
+                    compare = (a, b) => (int)control.Fire(25, a, b, this, ETreeViewSortResult.etvwItem1EqualsItem2)[3];
                     break;
                 default: compare = (a, b) => string.Compare(a.Text, b.Text, StringComparison.CurrentCultureIgnoreCase); break;
             }
