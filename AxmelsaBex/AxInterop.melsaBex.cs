@@ -901,13 +901,13 @@ namespace AxmelsaBex
         #endregion // Methods
 
         #region Events
-        public event __dalvinexColumnTreeView_AfterLabelEditEventHandler AfterLabelEdit;
+        public event __vbalColumnTreeView_AfterLabelEditEventHandler AfterLabelEdit;
         
-        public event __dalvinexColumnTreeView_BeforeCollapseEventHandler BeforeCollapse;
+        public event __vbalColumnTreeView_BeforeCollapseEventHandler BeforeCollapse;
         
-        public event __dalvinexColumnTreeView_BeforeExpandEventHandler BeforeExpand;
+        public event __vbalColumnTreeView_BeforeExpandEventHandler BeforeExpand;
         
-        public event __dalvinexColumnTreeView_BeforeLabelEditEventHandler BeforeLabelEdit;
+        public event __vbalColumnTreeView_BeforeLabelEditEventHandler BeforeLabelEdit;
         
         /// <summary>
         /// Named ClickEvent, with Event added, so it does not clash with Control.Click.
@@ -917,52 +917,52 @@ namespace AxmelsaBex
         /// </summary>
         public event System.EventHandler ClickEvent;
         
-        public event __dalvinexColumnTreeView_CollapseEventHandler Collapse;
+        public event __vbalColumnTreeView_CollapseEventHandler Collapse;
         
         public event System.EventHandler DblClick;
         
-        public event __dalvinexColumnTreeView_ExpandEventHandler Expand;
+        public event __vbalColumnTreeView_ExpandEventHandler Expand;
         
-        public event __dalvinexColumnTreeView_KeyDownEventHandler KeyDownEvent;
+        public event __vbalColumnTreeView_KeyDownEventHandler KeyDownEvent;
         
-        public event __dalvinexColumnTreeView_KeyPressEventHandler KeyPressEvent;
+        public event __vbalColumnTreeView_KeyPressEventHandler KeyPressEvent;
         
-        public event __dalvinexColumnTreeView_KeyUpEventHandler KeyUpEvent;
+        public event __vbalColumnTreeView_KeyUpEventHandler KeyUpEvent;
         
-        public event __dalvinexColumnTreeView_MouseDownEventHandler MouseDownEvent;
+        public event __vbalColumnTreeView_MouseDownEventHandler MouseDownEvent;
         
-        public event __dalvinexColumnTreeView_MouseMoveEventHandler MouseMoveEvent;
+        public event __vbalColumnTreeView_MouseMoveEventHandler MouseMoveEvent;
 
-        public event __dalvinexColumnTreeView_MouseUpEventHandler MouseUpEvent;
+        public event __vbalColumnTreeView_MouseUpEventHandler MouseUpEvent;
         
-        public event __dalvinexColumnTreeView_nodeCheckEventHandler nodeCheck;
+        public event __vbalColumnTreeView_nodeCheckEventHandler nodeCheck;
 
-        public event __dalvinexColumnTreeView_NodeClickEventHandler NodeClick;
+        public event __vbalColumnTreeView_NodeClickEventHandler NodeClick;
         
-        public event __dalvinexColumnTreeView_NodeDblClickEventHandler NodeDblClick;
+        public event __vbalColumnTreeView_NodeDblClickEventHandler NodeDblClick;
 
-        public event __dalvinexColumnTreeView_NodeRightClickEventHandler NodeRightClick;
+        public event __vbalColumnTreeView_NodeRightClickEventHandler NodeRightClick;
         
-        public event __dalvinexColumnTreeView_OLECompleteDragEventHandler OLECompleteDrag;
+        public event __vbalColumnTreeView_OLECompleteDragEventHandler OLECompleteDrag;
         
-        public event __dalvinexColumnTreeView_OLEDragDropEventHandler OLEDragDrop;
+        public event __vbalColumnTreeView_OLEDragDropEventHandler OLEDragDrop;
         
-        public event __dalvinexColumnTreeView_OLEDragOverEventHandler OLEDragOver;
+        public event __vbalColumnTreeView_OLEDragOverEventHandler OLEDragOver;
         
-        public event __dalvinexColumnTreeView_OLEGiveFeedbackEventHandler OLEGiveFeedback;
+        public event __vbalColumnTreeView_OLEGiveFeedbackEventHandler OLEGiveFeedback;
         
-        public event __dalvinexColumnTreeView_OLEStartDragEventHandler OLEStartDrag;
+        public event __vbalColumnTreeView_OLEStartDragEventHandler OLEStartDrag;
         
         /// <summary>
         /// The control's own drag-and-drop request. It is separate from the OLE drag events below.
         /// </summary>
-        public event __dalvinexColumnTreeView_DragDropRequestEventHandler DragDropRequest;
+        public event __vbalColumnTreeView_DragDropRequestEventHandler DragDropRequest;
         
         /// <summary>
         /// Raised when the control asks for a sort. The arguments type carries whatever the control
         /// passes for the comparison.
         /// </summary>
-        public event __dalvinexColumnTreeView_CustomSortEventHandler CustomSort;
+        public event __vbalColumnTreeView_CustomSortEventHandler CustomSort;
         
         /// <summary>
         /// A plain EventHandler. The control sends no arguments with this notification.
@@ -1022,25 +1022,25 @@ namespace AxmelsaBex
         /// subscriber, the notification is dropped. All RaiseOn methods below follow this pattern
         /// and pass the sender and arguments through unchanged.
         /// </summary>
-        internal void RaiseOnAfterLabelEdit(object sender, __dalvinexColumnTreeView_AfterLabelEditEvent e) {
+        internal void RaiseOnAfterLabelEdit(object sender, __vbalColumnTreeView_AfterLabelEditEvent e) {
             if ((this.AfterLabelEdit != null)) {
                 this.AfterLabelEdit(sender, e);
             }
         }
         
-        internal void RaiseOnBeforeCollapse(object sender, __dalvinexColumnTreeView_BeforeCollapseEvent e) {
+        internal void RaiseOnBeforeCollapse(object sender, __vbalColumnTreeView_BeforeCollapseEvent e) {
             if ((this.BeforeCollapse != null)) {
                 this.BeforeCollapse(sender, e);
             }
         }
         
-        internal void RaiseOnBeforeExpand(object sender, __dalvinexColumnTreeView_BeforeExpandEvent e) {
+        internal void RaiseOnBeforeExpand(object sender, __vbalColumnTreeView_BeforeExpandEvent e) {
             if ((this.BeforeExpand != null)) {
                 this.BeforeExpand(sender, e);
             }
         }
         
-        internal void RaiseOnBeforeLabelEdit(object sender, __dalvinexColumnTreeView_BeforeLabelEditEvent e) {
+        internal void RaiseOnBeforeLabelEdit(object sender, __vbalColumnTreeView_BeforeLabelEditEvent e) {
             if ((this.BeforeLabelEdit != null)) {
                 this.BeforeLabelEdit(sender, e);
             }
@@ -1052,7 +1052,7 @@ namespace AxmelsaBex
             }
         }
         
-        internal void RaiseOnCollapse(object sender, __dalvinexColumnTreeView_CollapseEvent e) {
+        internal void RaiseOnCollapse(object sender, __vbalColumnTreeView_CollapseEvent e) {
             if ((this.Collapse != null)) {
                 this.Collapse(sender, e);
             }
@@ -1064,109 +1064,109 @@ namespace AxmelsaBex
             }
         }
         
-        internal void RaiseOnExpand(object sender, __dalvinexColumnTreeView_ExpandEvent e) {
+        internal void RaiseOnExpand(object sender, __vbalColumnTreeView_ExpandEvent e) {
             if ((this.Expand != null)) {
                 this.Expand(sender, e);
             }
         }
         
-        internal void RaiseOnKeyDownEvent(object sender, __dalvinexColumnTreeView_KeyDownEvent e) {
+        internal void RaiseOnKeyDownEvent(object sender, __vbalColumnTreeView_KeyDownEvent e) {
             if ((this.KeyDownEvent != null)) {
                 this.KeyDownEvent(sender, e);
             }
         }
         
-        internal void RaiseOnKeyPressEvent(object sender, __dalvinexColumnTreeView_KeyPressEvent e) {
+        internal void RaiseOnKeyPressEvent(object sender, __vbalColumnTreeView_KeyPressEvent e) {
             if ((this.KeyPressEvent != null)) {
                 this.KeyPressEvent(sender, e);
             }
         }
         
-        internal void RaiseOnKeyUpEvent(object sender, __dalvinexColumnTreeView_KeyUpEvent e) {
+        internal void RaiseOnKeyUpEvent(object sender, __vbalColumnTreeView_KeyUpEvent e) {
             if ((this.KeyUpEvent != null)) {
                 this.KeyUpEvent(sender, e);
             }
         }
         
-        internal void RaiseOnMouseDownEvent(object sender, __dalvinexColumnTreeView_MouseDownEvent e) {
+        internal void RaiseOnMouseDownEvent(object sender, __vbalColumnTreeView_MouseDownEvent e) {
             if ((this.MouseDownEvent != null)) {
                 this.MouseDownEvent(sender, e);
             }
         }
         
-        internal void RaiseOnMouseMoveEvent(object sender, __dalvinexColumnTreeView_MouseMoveEvent e) {
+        internal void RaiseOnMouseMoveEvent(object sender, __vbalColumnTreeView_MouseMoveEvent e) {
             if ((this.MouseMoveEvent != null)) {
                 this.MouseMoveEvent(sender, e);
             }
         }
         
-        internal void RaiseOnMouseUpEvent(object sender, __dalvinexColumnTreeView_MouseUpEvent e) {
+        internal void RaiseOnMouseUpEvent(object sender, __vbalColumnTreeView_MouseUpEvent e) {
             if ((this.MouseUpEvent != null)) {
                 this.MouseUpEvent(sender, e);
             }
         }
         
-        internal void RaiseOnnodeCheck(object sender, __dalvinexColumnTreeView_nodeCheckEvent e) {
+        internal void RaiseOnnodeCheck(object sender, __vbalColumnTreeView_nodeCheckEvent e) {
             if ((this.nodeCheck != null)) {
                 this.nodeCheck(sender, e);
             }
         }
         
-        internal void RaiseOnNodeClick(object sender, __dalvinexColumnTreeView_NodeClickEvent e) {
+        internal void RaiseOnNodeClick(object sender, __vbalColumnTreeView_NodeClickEvent e) {
             if ((this.NodeClick != null)) {
                 this.NodeClick(sender, e);
             }
         }
         
-        internal void RaiseOnNodeDblClick(object sender, __dalvinexColumnTreeView_NodeDblClickEvent e) {
+        internal void RaiseOnNodeDblClick(object sender, __vbalColumnTreeView_NodeDblClickEvent e) {
             if ((this.NodeDblClick != null)) {
                 this.NodeDblClick(sender, e);
             }
         }
         
-        internal void RaiseOnNodeRightClick(object sender, __dalvinexColumnTreeView_NodeRightClickEvent e) {
+        internal void RaiseOnNodeRightClick(object sender, __vbalColumnTreeView_NodeRightClickEvent e) {
             if ((this.NodeRightClick != null)) {
                 this.NodeRightClick(sender, e);
             }
         }
         
-        internal void RaiseOnOLECompleteDrag(object sender, __dalvinexColumnTreeView_OLECompleteDragEvent e) {
+        internal void RaiseOnOLECompleteDrag(object sender, __vbalColumnTreeView_OLECompleteDragEvent e) {
             if ((this.OLECompleteDrag != null)) {
                 this.OLECompleteDrag(sender, e);
             }
         }
         
-        internal void RaiseOnOLEDragDrop(object sender, __dalvinexColumnTreeView_OLEDragDropEvent e) {
+        internal void RaiseOnOLEDragDrop(object sender, __vbalColumnTreeView_OLEDragDropEvent e) {
             if ((this.OLEDragDrop != null)) {
                 this.OLEDragDrop(sender, e);
             }
         }
         
-        internal void RaiseOnOLEDragOver(object sender, __dalvinexColumnTreeView_OLEDragOverEvent e) {
+        internal void RaiseOnOLEDragOver(object sender, __vbalColumnTreeView_OLEDragOverEvent e) {
             if ((this.OLEDragOver != null)) {
                 this.OLEDragOver(sender, e);
             }
         }
         
-        internal void RaiseOnOLEGiveFeedback(object sender, __dalvinexColumnTreeView_OLEGiveFeedbackEvent e) {
+        internal void RaiseOnOLEGiveFeedback(object sender, __vbalColumnTreeView_OLEGiveFeedbackEvent e) {
             if ((this.OLEGiveFeedback != null)) {
                 this.OLEGiveFeedback(sender, e);
             }
         }
         
-        internal void RaiseOnOLEStartDrag(object sender, __dalvinexColumnTreeView_OLEStartDragEvent e) {
+        internal void RaiseOnOLEStartDrag(object sender, __vbalColumnTreeView_OLEStartDragEvent e) {
             if ((this.OLEStartDrag != null)) {
                 this.OLEStartDrag(sender, e);
             }
         }
         
-        internal void RaiseOnDragDropRequest(object sender, __dalvinexColumnTreeView_DragDropRequestEvent e) {
+        internal void RaiseOnDragDropRequest(object sender, __vbalColumnTreeView_DragDropRequestEvent e) {
             if ((this.DragDropRequest != null)) {
                 this.DragDropRequest(sender, e);
             }
         }
         
-        internal void RaiseOnCustomSort(object sender, __dalvinexColumnTreeView_CustomSortEvent e) {
+        internal void RaiseOnCustomSort(object sender, __vbalColumnTreeView_CustomSortEvent e) {
             if ((this.CustomSort != null)) {
                 this.CustomSort(sender, e);
             }

@@ -33,7 +33,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void AfterLabelEdit(ref melsaBex.cCTreeViewNode node, ref string newString, ref bool cancel)
 		{
-			__dalvinexColumnTreeView_AfterLabelEditEvent e = new __dalvinexColumnTreeView_AfterLabelEditEvent(node, newString, cancel);
+			__vbalColumnTreeView_AfterLabelEditEvent e = new __vbalColumnTreeView_AfterLabelEditEvent(node, newString, cancel);
 			// Raising is synchronous; the write-back below runs only after all handlers return. If
 			// a handler throws, the write-back is skipped and the exception propagates to the
 			// calling control.
@@ -49,7 +49,7 @@ namespace AxmelsaBex
 
 		public virtual void BeforeCollapse(ref melsaBex.cCTreeViewNode node, ref bool cancel)
 		{
-			__dalvinexColumnTreeView_BeforeCollapseEvent e = new __dalvinexColumnTreeView_BeforeCollapseEvent(node, cancel);
+			__vbalColumnTreeView_BeforeCollapseEvent e = new __vbalColumnTreeView_BeforeCollapseEvent(node, cancel);
 			parent.RaiseOnBeforeCollapse(parent, e);
 			node = e.node;
 			cancel = e.cancel;
@@ -57,7 +57,7 @@ namespace AxmelsaBex
 
 		public virtual void BeforeExpand(ref melsaBex.cCTreeViewNode node, ref bool cancel)
 		{
-			__dalvinexColumnTreeView_BeforeExpandEvent e = new __dalvinexColumnTreeView_BeforeExpandEvent(node, cancel);
+			__vbalColumnTreeView_BeforeExpandEvent e = new __vbalColumnTreeView_BeforeExpandEvent(node, cancel);
 			parent.RaiseOnBeforeExpand(parent, e);
 			node = e.node;
 			cancel = e.cancel;
@@ -65,7 +65,7 @@ namespace AxmelsaBex
 
 		public virtual void BeforeLabelEdit(ref melsaBex.cCTreeViewNode node, ref bool cancel)
 		{
-			__dalvinexColumnTreeView_BeforeLabelEditEvent e = new __dalvinexColumnTreeView_BeforeLabelEditEvent(node, cancel);
+			__vbalColumnTreeView_BeforeLabelEditEvent e = new __vbalColumnTreeView_BeforeLabelEditEvent(node, cancel);
 			parent.RaiseOnBeforeLabelEdit(parent, e);
 			node = e.node;
 			cancel = e.cancel;
@@ -82,7 +82,7 @@ namespace AxmelsaBex
 
 		public virtual void Collapse(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_CollapseEvent e = new __dalvinexColumnTreeView_CollapseEvent(node);
+			__vbalColumnTreeView_CollapseEvent e = new __vbalColumnTreeView_CollapseEvent(node);
 			parent.RaiseOnCollapse(parent, e);
 			node = e.node;
 		}
@@ -95,7 +95,7 @@ namespace AxmelsaBex
 
 		public virtual void Expand(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_ExpandEvent e = new __dalvinexColumnTreeView_ExpandEvent(node);
+			__vbalColumnTreeView_ExpandEvent e = new __vbalColumnTreeView_ExpandEvent(node);
 			parent.RaiseOnExpand(parent, e);
 			node = e.node;
 		}
@@ -106,7 +106,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void KeyDown(ref short keyCode, ref short shift)
 		{
-			__dalvinexColumnTreeView_KeyDownEvent e = new __dalvinexColumnTreeView_KeyDownEvent(keyCode, shift);
+			__vbalColumnTreeView_KeyDownEvent e = new __vbalColumnTreeView_KeyDownEvent(keyCode, shift);
 			parent.RaiseOnKeyDownEvent(parent, e);
 			keyCode = e.keyCode;
 			shift = e.shift;
@@ -117,14 +117,14 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void KeyPress(ref short keyAscii)
 		{
-			__dalvinexColumnTreeView_KeyPressEvent e = new __dalvinexColumnTreeView_KeyPressEvent(keyAscii);
+			__vbalColumnTreeView_KeyPressEvent e = new __vbalColumnTreeView_KeyPressEvent(keyAscii);
 			parent.RaiseOnKeyPressEvent(parent, e);
 			keyAscii = e.keyAscii;
 		}
 
 		public virtual void KeyUp(ref short keyCode, ref short shift)
 		{
-			__dalvinexColumnTreeView_KeyUpEvent e = new __dalvinexColumnTreeView_KeyUpEvent(keyCode, shift);
+			__vbalColumnTreeView_KeyUpEvent e = new __vbalColumnTreeView_KeyUpEvent(keyCode, shift);
 			parent.RaiseOnKeyUpEvent(parent, e);
 			keyCode = e.keyCode;
 			shift = e.shift;
@@ -136,7 +136,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void MouseDown(ref short button, ref short shift, ref float x, ref float y)
 		{
-			__dalvinexColumnTreeView_MouseDownEvent e = new __dalvinexColumnTreeView_MouseDownEvent(button, shift, x, y);
+			__vbalColumnTreeView_MouseDownEvent e = new __vbalColumnTreeView_MouseDownEvent(button, shift, x, y);
 			parent.RaiseOnMouseDownEvent(parent, e);
 			button = e.button;
 			shift = e.shift;
@@ -146,7 +146,7 @@ namespace AxmelsaBex
 
 		public virtual void MouseMove(ref short button, ref short shift, ref float x, ref float y)
 		{
-			__dalvinexColumnTreeView_MouseMoveEvent e = new __dalvinexColumnTreeView_MouseMoveEvent(button, shift, x, y);
+			__vbalColumnTreeView_MouseMoveEvent e = new __vbalColumnTreeView_MouseMoveEvent(button, shift, x, y);
 			parent.RaiseOnMouseMoveEvent(parent, e);
 			button = e.button;
 			shift = e.shift;
@@ -156,7 +156,7 @@ namespace AxmelsaBex
 
 		public virtual void MouseUp(ref short button, ref short shift, ref float x, ref float y)
 		{
-			__dalvinexColumnTreeView_MouseUpEvent e = new __dalvinexColumnTreeView_MouseUpEvent(button, shift, x, y);
+			__vbalColumnTreeView_MouseUpEvent e = new __vbalColumnTreeView_MouseUpEvent(button, shift, x, y);
 			parent.RaiseOnMouseUpEvent(parent, e);
 			button = e.button;
 			shift = e.shift;
@@ -166,28 +166,28 @@ namespace AxmelsaBex
 
 		public virtual void nodeCheck(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_nodeCheckEvent e = new __dalvinexColumnTreeView_nodeCheckEvent(node);
+			__vbalColumnTreeView_nodeCheckEvent e = new __vbalColumnTreeView_nodeCheckEvent(node);
 			parent.RaiseOnnodeCheck(parent, e);
 			node = e.node;
 		}
 
 		public virtual void NodeClick(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_NodeClickEvent e = new __dalvinexColumnTreeView_NodeClickEvent(node);
+			__vbalColumnTreeView_NodeClickEvent e = new __vbalColumnTreeView_NodeClickEvent(node);
 			parent.RaiseOnNodeClick(parent, e);
 			node = e.node;
 		}
 
 		public virtual void NodeDblClick(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_NodeDblClickEvent e = new __dalvinexColumnTreeView_NodeDblClickEvent(node);
+			__vbalColumnTreeView_NodeDblClickEvent e = new __vbalColumnTreeView_NodeDblClickEvent(node);
 			parent.RaiseOnNodeDblClick(parent, e);
 			node = e.node;
 		}
 
 		public virtual void NodeRightClick(ref melsaBex.cCTreeViewNode node)
 		{
-			__dalvinexColumnTreeView_NodeRightClickEvent e = new __dalvinexColumnTreeView_NodeRightClickEvent(node);
+			__vbalColumnTreeView_NodeRightClickEvent e = new __vbalColumnTreeView_NodeRightClickEvent(node);
 			parent.RaiseOnNodeRightClick(parent, e);
 			node = e.node;
 		}
@@ -198,7 +198,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void OLECompleteDrag(ref int effect)
 		{
-			__dalvinexColumnTreeView_OLECompleteDragEvent e = new __dalvinexColumnTreeView_OLECompleteDragEvent(effect);
+			__vbalColumnTreeView_OLECompleteDragEvent e = new __vbalColumnTreeView_OLECompleteDragEvent(effect);
 			parent.RaiseOnOLECompleteDrag(parent, e);
 			effect = e.effect;
 		}
@@ -208,7 +208,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void OLEDragDrop(ref VBRUN.DataObject data, ref int effect, ref short button, ref short shift, ref float x, ref float y)
 		{
-			__dalvinexColumnTreeView_OLEDragDropEvent e = new __dalvinexColumnTreeView_OLEDragDropEvent(data, effect, button, shift, x, y);
+			__vbalColumnTreeView_OLEDragDropEvent e = new __vbalColumnTreeView_OLEDragDropEvent(data, effect, button, shift, x, y);
 			parent.RaiseOnOLEDragDrop(parent, e);
 			data = e.data;
 			effect = e.effect;
@@ -224,7 +224,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void OLEDragOver(ref VBRUN.DataObject data, ref int effect, ref short button, ref short shift, ref float x, ref float y, ref short state)
 		{
-			__dalvinexColumnTreeView_OLEDragOverEvent e = new __dalvinexColumnTreeView_OLEDragOverEvent(data, effect, button, shift, x, y, state);
+			__vbalColumnTreeView_OLEDragOverEvent e = new __vbalColumnTreeView_OLEDragOverEvent(data, effect, button, shift, x, y, state);
 			parent.RaiseOnOLEDragOver(parent, e);
 			data = e.data;
 			effect = e.effect;
@@ -241,7 +241,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void OLEGiveFeedback(ref int effect, ref bool defaultCursors)
 		{
-			__dalvinexColumnTreeView_OLEGiveFeedbackEvent e = new __dalvinexColumnTreeView_OLEGiveFeedbackEvent(effect, defaultCursors);
+			__vbalColumnTreeView_OLEGiveFeedbackEvent e = new __vbalColumnTreeView_OLEGiveFeedbackEvent(effect, defaultCursors);
 			parent.RaiseOnOLEGiveFeedback(parent, e);
 			effect = e.effect;
 			defaultCursors = e.defaultCursors;
@@ -253,7 +253,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void OLEStartDrag(ref VBRUN.DataObject data, ref int allowedEffects)
 		{
-			__dalvinexColumnTreeView_OLEStartDragEvent e = new __dalvinexColumnTreeView_OLEStartDragEvent(data, allowedEffects);
+			__vbalColumnTreeView_OLEStartDragEvent e = new __vbalColumnTreeView_OLEStartDragEvent(data, allowedEffects);
 			parent.RaiseOnOLEStartDrag(parent, e);
 			data = e.data;
 			allowedEffects = e.allowedEffects;
@@ -265,7 +265,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void DragDropRequest(ref VBRUN.DataObject data, ref melsaBex.cCTreeViewNode nodeOver, bool bAbove, int hitTest)
 		{
-			__dalvinexColumnTreeView_DragDropRequestEvent e = new __dalvinexColumnTreeView_DragDropRequestEvent(data, nodeOver, bAbove, hitTest);
+			__vbalColumnTreeView_DragDropRequestEvent e = new __vbalColumnTreeView_DragDropRequestEvent(data, nodeOver, bAbove, hitTest);
 			parent.RaiseOnDragDropRequest(parent, e);
 			data = e.data;
 			nodeOver = e.nodeOver;
@@ -278,7 +278,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void CustomSort(ref melsaBex.cCTreeViewNode node1, ref melsaBex.cCTreeViewNode node2, ref melsaBex.cCTreeViewNode nodeParent, ref melsaBex.ETreeViewSortResult iCompareResult)
 		{
-			__dalvinexColumnTreeView_CustomSortEvent e = new __dalvinexColumnTreeView_CustomSortEvent(node1, node2, nodeParent, iCompareResult);
+			__vbalColumnTreeView_CustomSortEvent e = new __vbalColumnTreeView_CustomSortEvent(node1, node2, nodeParent, iCompareResult);
 			parent.RaiseOnCustomSort(parent, e);
 			node1 = e.node1;
 			node2 = e.node2;
@@ -297,13 +297,13 @@ namespace AxmelsaBex
 	/// Argument holders use public mutable fields instead of properties because the sink reads them
 	/// back after the handlers return; each field mirrors one ref parameter of the matching sink.
 	/// </summary>
-	public class __dalvinexColumnTreeView_AfterLabelEditEvent
+	public class __vbalColumnTreeView_AfterLabelEditEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 		public string newString;
 		public bool cancel;
 	
-		public __dalvinexColumnTreeView_AfterLabelEditEvent(melsaBex.cCTreeViewNode node, string newString, bool cancel)
+		public __vbalColumnTreeView_AfterLabelEditEvent(melsaBex.cCTreeViewNode node, string newString, bool cancel)
 		{
 			this.node = node;
 			this.newString = newString;
@@ -311,122 +311,122 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_AfterLabelEditEventHandler(object sender, __dalvinexColumnTreeView_AfterLabelEditEvent e);
+	public delegate void __vbalColumnTreeView_AfterLabelEditEventHandler(object sender, __vbalColumnTreeView_AfterLabelEditEvent e);
 
-	public class __dalvinexColumnTreeView_BeforeCollapseEvent
+	public class __vbalColumnTreeView_BeforeCollapseEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 		public bool cancel;
 	
-		public __dalvinexColumnTreeView_BeforeCollapseEvent(melsaBex.cCTreeViewNode node, bool cancel)
+		public __vbalColumnTreeView_BeforeCollapseEvent(melsaBex.cCTreeViewNode node, bool cancel)
 		{
 			this.node = node;
 			this.cancel = cancel;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_BeforeCollapseEventHandler(object sender, __dalvinexColumnTreeView_BeforeCollapseEvent e);
+	public delegate void __vbalColumnTreeView_BeforeCollapseEventHandler(object sender, __vbalColumnTreeView_BeforeCollapseEvent e);
 
-	public class __dalvinexColumnTreeView_BeforeExpandEvent
+	public class __vbalColumnTreeView_BeforeExpandEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 		public bool cancel;
 	
-		public __dalvinexColumnTreeView_BeforeExpandEvent(melsaBex.cCTreeViewNode node, bool cancel)
+		public __vbalColumnTreeView_BeforeExpandEvent(melsaBex.cCTreeViewNode node, bool cancel)
 		{
 			this.node = node;
 			this.cancel = cancel;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_BeforeExpandEventHandler(object sender, __dalvinexColumnTreeView_BeforeExpandEvent e);
+	public delegate void __vbalColumnTreeView_BeforeExpandEventHandler(object sender, __vbalColumnTreeView_BeforeExpandEvent e);
 
-	public class __dalvinexColumnTreeView_BeforeLabelEditEvent
+	public class __vbalColumnTreeView_BeforeLabelEditEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 		public bool cancel;
 	
-		public __dalvinexColumnTreeView_BeforeLabelEditEvent(melsaBex.cCTreeViewNode node, bool cancel)
+		public __vbalColumnTreeView_BeforeLabelEditEvent(melsaBex.cCTreeViewNode node, bool cancel)
 		{
 			this.node = node;
 			this.cancel = cancel;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_BeforeLabelEditEventHandler(object sender, __dalvinexColumnTreeView_BeforeLabelEditEvent e);
+	public delegate void __vbalColumnTreeView_BeforeLabelEditEventHandler(object sender, __vbalColumnTreeView_BeforeLabelEditEvent e);
 
-	public class __dalvinexColumnTreeView_CollapseEvent
+	public class __vbalColumnTreeView_CollapseEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_CollapseEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_CollapseEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_CollapseEventHandler(object sender, __dalvinexColumnTreeView_CollapseEvent e);
+	public delegate void __vbalColumnTreeView_CollapseEventHandler(object sender, __vbalColumnTreeView_CollapseEvent e);
 
-	public class __dalvinexColumnTreeView_ExpandEvent
+	public class __vbalColumnTreeView_ExpandEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_ExpandEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_ExpandEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_ExpandEventHandler(object sender, __dalvinexColumnTreeView_ExpandEvent e);
+	public delegate void __vbalColumnTreeView_ExpandEventHandler(object sender, __vbalColumnTreeView_ExpandEvent e);
 
-	public class __dalvinexColumnTreeView_KeyDownEvent
+	public class __vbalColumnTreeView_KeyDownEvent
 	{
 		public short keyCode;
 		public short shift;
 	
-		public __dalvinexColumnTreeView_KeyDownEvent(short keyCode, short shift)
+		public __vbalColumnTreeView_KeyDownEvent(short keyCode, short shift)
 		{
 			this.keyCode = keyCode;
 			this.shift = shift;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_KeyDownEventHandler(object sender, __dalvinexColumnTreeView_KeyDownEvent e);
+	public delegate void __vbalColumnTreeView_KeyDownEventHandler(object sender, __vbalColumnTreeView_KeyDownEvent e);
 
-	public class __dalvinexColumnTreeView_KeyPressEvent
+	public class __vbalColumnTreeView_KeyPressEvent
 	{
 		public short keyAscii;
 	
-		public __dalvinexColumnTreeView_KeyPressEvent(short keyAscii)
+		public __vbalColumnTreeView_KeyPressEvent(short keyAscii)
 		{
 			this.keyAscii = keyAscii;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_KeyPressEventHandler(object sender, __dalvinexColumnTreeView_KeyPressEvent e);
+	public delegate void __vbalColumnTreeView_KeyPressEventHandler(object sender, __vbalColumnTreeView_KeyPressEvent e);
 
-	public class __dalvinexColumnTreeView_KeyUpEvent
+	public class __vbalColumnTreeView_KeyUpEvent
 	{
 		public short keyCode;
 		public short shift;
 	
-		public __dalvinexColumnTreeView_KeyUpEvent(short keyCode, short shift)
+		public __vbalColumnTreeView_KeyUpEvent(short keyCode, short shift)
 		{
 			this.keyCode = keyCode;
 			this.shift = shift;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_KeyUpEventHandler(object sender, __dalvinexColumnTreeView_KeyUpEvent e);
+	public delegate void __vbalColumnTreeView_KeyUpEventHandler(object sender, __vbalColumnTreeView_KeyUpEvent e);
 
-	public class __dalvinexColumnTreeView_MouseDownEvent
+	public class __vbalColumnTreeView_MouseDownEvent
 	{
 		public short button;
 		public short shift;
 		public float x;
 		public float y;
 	
-		public __dalvinexColumnTreeView_MouseDownEvent(short button, short shift, float x, float y)
+		public __vbalColumnTreeView_MouseDownEvent(short button, short shift, float x, float y)
 		{
 			this.button = button;
 			this.shift = shift;
@@ -435,16 +435,16 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_MouseDownEventHandler(object sender, __dalvinexColumnTreeView_MouseDownEvent e);
+	public delegate void __vbalColumnTreeView_MouseDownEventHandler(object sender, __vbalColumnTreeView_MouseDownEvent e);
 
-	public class __dalvinexColumnTreeView_MouseMoveEvent
+	public class __vbalColumnTreeView_MouseMoveEvent
 	{
 		public short button;
 		public short shift;
 		public float x;
 		public float y;
 	
-		public __dalvinexColumnTreeView_MouseMoveEvent(short button, short shift, float x, float y)
+		public __vbalColumnTreeView_MouseMoveEvent(short button, short shift, float x, float y)
 		{
 			this.button = button;
 			this.shift = shift;
@@ -453,16 +453,16 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_MouseMoveEventHandler(object sender, __dalvinexColumnTreeView_MouseMoveEvent e);
+	public delegate void __vbalColumnTreeView_MouseMoveEventHandler(object sender, __vbalColumnTreeView_MouseMoveEvent e);
 
-	public class __dalvinexColumnTreeView_MouseUpEvent
+	public class __vbalColumnTreeView_MouseUpEvent
 	{
 		public short button;
 		public short shift;
 		public float x;
 		public float y;
 	
-		public __dalvinexColumnTreeView_MouseUpEvent(short button, short shift, float x, float y)
+		public __vbalColumnTreeView_MouseUpEvent(short button, short shift, float x, float y)
 		{
 			this.button = button;
 			this.shift = shift;
@@ -471,69 +471,69 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_MouseUpEventHandler(object sender, __dalvinexColumnTreeView_MouseUpEvent e);
+	public delegate void __vbalColumnTreeView_MouseUpEventHandler(object sender, __vbalColumnTreeView_MouseUpEvent e);
 
-	public class __dalvinexColumnTreeView_nodeCheckEvent
+	public class __vbalColumnTreeView_nodeCheckEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_nodeCheckEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_nodeCheckEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_nodeCheckEventHandler(object sender, __dalvinexColumnTreeView_nodeCheckEvent e);
+	public delegate void __vbalColumnTreeView_nodeCheckEventHandler(object sender, __vbalColumnTreeView_nodeCheckEvent e);
 
-	public class __dalvinexColumnTreeView_NodeClickEvent
+	public class __vbalColumnTreeView_NodeClickEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_NodeClickEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_NodeClickEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_NodeClickEventHandler(object sender, __dalvinexColumnTreeView_NodeClickEvent e);
+	public delegate void __vbalColumnTreeView_NodeClickEventHandler(object sender, __vbalColumnTreeView_NodeClickEvent e);
 
-	public class __dalvinexColumnTreeView_NodeDblClickEvent
+	public class __vbalColumnTreeView_NodeDblClickEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_NodeDblClickEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_NodeDblClickEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_NodeDblClickEventHandler(object sender, __dalvinexColumnTreeView_NodeDblClickEvent e);
+	public delegate void __vbalColumnTreeView_NodeDblClickEventHandler(object sender, __vbalColumnTreeView_NodeDblClickEvent e);
 
-	public class __dalvinexColumnTreeView_NodeRightClickEvent
+	public class __vbalColumnTreeView_NodeRightClickEvent
 	{
 		public melsaBex.cCTreeViewNode node;
 	
-		public __dalvinexColumnTreeView_NodeRightClickEvent(melsaBex.cCTreeViewNode node)
+		public __vbalColumnTreeView_NodeRightClickEvent(melsaBex.cCTreeViewNode node)
 		{
 			this.node = node;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_NodeRightClickEventHandler(object sender, __dalvinexColumnTreeView_NodeRightClickEvent e);
+	public delegate void __vbalColumnTreeView_NodeRightClickEventHandler(object sender, __vbalColumnTreeView_NodeRightClickEvent e);
 
-	public class __dalvinexColumnTreeView_OLECompleteDragEvent
+	public class __vbalColumnTreeView_OLECompleteDragEvent
 	{
 		public int effect;
 	
-		public __dalvinexColumnTreeView_OLECompleteDragEvent(int effect)
+		public __vbalColumnTreeView_OLECompleteDragEvent(int effect)
 		{
 			this.effect = effect;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_OLECompleteDragEventHandler(object sender, __dalvinexColumnTreeView_OLECompleteDragEvent e);
+	public delegate void __vbalColumnTreeView_OLECompleteDragEventHandler(object sender, __vbalColumnTreeView_OLECompleteDragEvent e);
 
-	public class __dalvinexColumnTreeView_OLEDragDropEvent
+	public class __vbalColumnTreeView_OLEDragDropEvent
 	{
 		public VBRUN.DataObject data;
 		public int effect;
@@ -542,7 +542,7 @@ namespace AxmelsaBex
 		public float x;
 		public float y;
 	
-		public __dalvinexColumnTreeView_OLEDragDropEvent(VBRUN.DataObject data, int effect, short button, short shift, float x, float y)
+		public __vbalColumnTreeView_OLEDragDropEvent(VBRUN.DataObject data, int effect, short button, short shift, float x, float y)
 		{
 			this.data = data;
 			this.effect = effect;
@@ -553,9 +553,9 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_OLEDragDropEventHandler(object sender, __dalvinexColumnTreeView_OLEDragDropEvent e);
+	public delegate void __vbalColumnTreeView_OLEDragDropEventHandler(object sender, __vbalColumnTreeView_OLEDragDropEvent e);
 
-	public class __dalvinexColumnTreeView_OLEDragOverEvent
+	public class __vbalColumnTreeView_OLEDragOverEvent
 	{
 		public VBRUN.DataObject data;
 		public int effect;
@@ -565,7 +565,7 @@ namespace AxmelsaBex
 		public float y;
 		public short state;
 	
-		public __dalvinexColumnTreeView_OLEDragOverEvent(VBRUN.DataObject data, int effect, short button, short shift, float x, float y, short state)
+		public __vbalColumnTreeView_OLEDragOverEvent(VBRUN.DataObject data, int effect, short button, short shift, float x, float y, short state)
 		{
 			this.data = data;
 			this.effect = effect;
@@ -577,37 +577,37 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_OLEDragOverEventHandler(object sender, __dalvinexColumnTreeView_OLEDragOverEvent e);
+	public delegate void __vbalColumnTreeView_OLEDragOverEventHandler(object sender, __vbalColumnTreeView_OLEDragOverEvent e);
 
-	public class __dalvinexColumnTreeView_OLEGiveFeedbackEvent
+	public class __vbalColumnTreeView_OLEGiveFeedbackEvent
 	{
 		public int effect;
 		public bool defaultCursors;
 	
-		public __dalvinexColumnTreeView_OLEGiveFeedbackEvent(int effect, bool defaultCursors)
+		public __vbalColumnTreeView_OLEGiveFeedbackEvent(int effect, bool defaultCursors)
 		{
 			this.effect = effect;
 			this.defaultCursors = defaultCursors;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_OLEGiveFeedbackEventHandler(object sender, __dalvinexColumnTreeView_OLEGiveFeedbackEvent e);
+	public delegate void __vbalColumnTreeView_OLEGiveFeedbackEventHandler(object sender, __vbalColumnTreeView_OLEGiveFeedbackEvent e);
 
-	public class __dalvinexColumnTreeView_OLEStartDragEvent
+	public class __vbalColumnTreeView_OLEStartDragEvent
 	{
 		public VBRUN.DataObject data;
 		public int allowedEffects;
 	
-		public __dalvinexColumnTreeView_OLEStartDragEvent(VBRUN.DataObject data, int allowedEffects)
+		public __vbalColumnTreeView_OLEStartDragEvent(VBRUN.DataObject data, int allowedEffects)
 		{
 			this.data = data;
 			this.allowedEffects = allowedEffects;
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_OLEStartDragEventHandler(object sender, __dalvinexColumnTreeView_OLEStartDragEvent e);
+	public delegate void __vbalColumnTreeView_OLEStartDragEventHandler(object sender, __vbalColumnTreeView_OLEStartDragEvent e);
 
-	public class __dalvinexColumnTreeView_DragDropRequestEvent
+	public class __vbalColumnTreeView_DragDropRequestEvent
 	{
 		public VBRUN.DataObject data;
 		public melsaBex.cCTreeViewNode nodeOver;
@@ -621,7 +621,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public int hitTest;
 	
-		public __dalvinexColumnTreeView_DragDropRequestEvent(VBRUN.DataObject data, melsaBex.cCTreeViewNode nodeOver, bool bAbove, int hitTest)
+		public __vbalColumnTreeView_DragDropRequestEvent(VBRUN.DataObject data, melsaBex.cCTreeViewNode nodeOver, bool bAbove, int hitTest)
 		{
 			this.data = data;
 			this.nodeOver = nodeOver;
@@ -630,9 +630,9 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_DragDropRequestEventHandler(object sender, __dalvinexColumnTreeView_DragDropRequestEvent e);
+	public delegate void __vbalColumnTreeView_DragDropRequestEventHandler(object sender, __vbalColumnTreeView_DragDropRequestEvent e);
 
-	public class __dalvinexColumnTreeView_CustomSortEvent
+	public class __vbalColumnTreeView_CustomSortEvent
 	{
 		public melsaBex.cCTreeViewNode node1;
 		public melsaBex.cCTreeViewNode node2;
@@ -643,7 +643,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public melsaBex.ETreeViewSortResult iCompareResult;
 	
-		public __dalvinexColumnTreeView_CustomSortEvent(melsaBex.cCTreeViewNode node1, melsaBex.cCTreeViewNode node2, melsaBex.cCTreeViewNode nodeParent, melsaBex.ETreeViewSortResult iCompareResult)
+		public __vbalColumnTreeView_CustomSortEvent(melsaBex.cCTreeViewNode node1, melsaBex.cCTreeViewNode node2, melsaBex.cCTreeViewNode nodeParent, melsaBex.ETreeViewSortResult iCompareResult)
 		{
 			this.node1 = node1;
 			this.node2 = node2;
@@ -652,5 +652,5 @@ namespace AxmelsaBex
 		}
 	}
 
-	public delegate void __dalvinexColumnTreeView_CustomSortEventHandler(object sender, __dalvinexColumnTreeView_CustomSortEvent e);
+	public delegate void __vbalColumnTreeView_CustomSortEventHandler(object sender, __vbalColumnTreeView_CustomSortEvent e);
 }
