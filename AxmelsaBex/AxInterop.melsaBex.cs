@@ -831,7 +831,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_Font", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            return ((Font)(AxHost.GetFontFromIFont(this.ocx.get_Font())));
+            return AxHost.GetFontFromIFont(this.ocx.get_Font());
         }
         
         /// <summary>
@@ -849,7 +849,7 @@ namespace AxmelsaBex
             this.ocx.let_Font(ref iparam0);
             // Writes the control's possibly modified font back into the caller's variable, which
             // completes the by-reference round trip.
-            param0 = ((Font)(AxHost.GetFontFromIFont(iparam0)));
+            param0 = AxHost.GetFontFromIFont(iparam0);
         }
         
         /// <summary>
