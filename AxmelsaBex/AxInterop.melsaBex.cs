@@ -859,8 +859,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("GetVisibleCount", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int retVal = this.ocx.GetVisibleCount();
-            return retVal;
+            return this.ocx.GetVisibleCount();
         }
         
         /// <summary>
@@ -871,8 +870,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("hitTest", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            melsaBex.cCTreeViewNode retVal = this.ocx.hitTest(x, y);
-            return retVal;
+            return this.ocx.hitTest(x, y);
         }
         
         /// <summary>
@@ -883,8 +881,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("HitTestInfo", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            melsaBex.ETreeViewHitTestConstants retVal = this.ocx.HitTestInfo(x, y);
-            return retVal;
+            return this.ocx.HitTestInfo(x, y);
         }
         
         /// <summary>
@@ -895,8 +892,7 @@ namespace AxmelsaBex
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_NodeFromDragData", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            melsaBex.cCTreeViewNode retVal = this.ocx.get_NodeFromDragData(ref data);
-            return retVal;
+            return this.ocx.get_NodeFromDragData(ref data);
         }
         #endregion // Methods
 

@@ -76,8 +76,7 @@ namespace AxmelsaBex
 		/// </summary>
 		public virtual void Click()
 		{ 
-			EventArgs e = new EventArgs();
-			parent.RaiseOnClickEvent(parent,e);
+			parent.RaiseOnClickEvent(parent, new EventArgs());
 		}
 
 		public virtual void Collapse(ref melsaBex.cCTreeViewNode node)
@@ -89,8 +88,7 @@ namespace AxmelsaBex
 
 		public virtual void DblClick()
 		{ 
-			EventArgs e = new EventArgs();
-			parent.RaiseOnDblClick(parent,e);
+			parent.RaiseOnDblClick(parent, new EventArgs());
 		}
 
 		public virtual void Expand(ref melsaBex.cCTreeViewNode node)
@@ -288,8 +286,7 @@ namespace AxmelsaBex
 
 		public virtual void SelectedNodeChanged()
 		{ 
-			EventArgs e = new EventArgs();
-			parent.RaiseOnSelectedNodeChanged(parent,e);
+			parent.RaiseOnSelectedNodeChanged(parent, new EventArgs());
 		}
 	}
 
