@@ -1,7 +1,7 @@
-// Stands in for the COM column tree-view control (coclass dalvinexColumnTreeView, {D51F1EEB-CCBE-452F-9944-285D081BD883})
+// Stands in for the COM column tree-view control (coclass vbalColumnTreeView, {D51F1EEB-CCBE-452F-9944-285D081BD883})
 // and its node, node-collection and column-collection objects, which can't be created here (no COM).
 // A managed object implementing melsaBex's interop interfaces: it keeps the nodes and columns it is given,
-// and raises the control's events (__dalvinexColumnTreeView) to the sinks connected through
+// and raises the control's events (__vbalColumnTreeView) to the sinks connected through
 // IConnectionPointContainer/IConnectionPoint, as the control does for user actions (Click, DblClick,
 // KeyPress, DragNode) and for node calls (StartEdit/EndEdit, EnsureVisible, Sort).
 using System;
@@ -12,10 +12,10 @@ using System.Runtime.InteropServices.ComTypes;
 
 namespace melsaBex.StandIn
 {
-    public class ColumnTreeView : dalvinexColumnTreeView, IConnectionPointContainer, IConnectionPoint
+    public class ColumnTreeView : vbalColumnTreeView, IConnectionPointContainer, IConnectionPoint
     {
         const int CONNECT_E_NOCONNECTION = unchecked((int)0x80040200), CONNECT_E_CANNOTCONNECT = unchecked((int)0x80040202);
-        readonly Dictionary<int, __dalvinexColumnTreeView> sinks = new Dictionary<int, __dalvinexColumnTreeView>();
+        readonly Dictionary<int, __vbalColumnTreeView> sinks = new Dictionary<int, __vbalColumnTreeView>();
         int lastCookie;
         internal readonly Node Root;
         readonly NodeList nodes;
@@ -29,15 +29,15 @@ namespace melsaBex.StandIn
 
         public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP)
         {
-            if (riid != typeof(__dalvinexColumnTreeView).GUID) throw new COMException("No connection point for " + riid, CONNECT_E_NOCONNECTION);
+            if (riid != typeof(__vbalColumnTreeView).GUID) throw new COMException("No connection point for " + riid, CONNECT_E_NOCONNECTION);
             ppCP = (IConnectionPoint)ComIdentity.Wrap(this);
         }
         public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum) => throw new NotImplementedException();
-        public void GetConnectionInterface(out Guid pIID) => pIID = typeof(__dalvinexColumnTreeView).GUID;
+        public void GetConnectionInterface(out Guid pIID) => pIID = typeof(__vbalColumnTreeView).GUID;
         public void GetConnectionPointContainer(out IConnectionPointContainer ppCPC) => ppCPC = this;
         public void Advise(object pUnkSink, out int pdwCookie)
         {
-            if (!(pUnkSink is __dalvinexColumnTreeView sink)) throw new COMException("The sink lacks __dalvinexColumnTreeView", CONNECT_E_CANNOTCONNECT);
+            if (!(pUnkSink is __vbalColumnTreeView sink)) throw new COMException("The sink lacks __vbalColumnTreeView", CONNECT_E_CANNOTCONNECT);
             sinks.Add(pdwCookie = ++lastCookie, sink);
         }
         public void Unadvise(int dwCookie) { if (!sinks.Remove(dwCookie)) throw new COMException("No connection " + dwCookie, CONNECT_E_NOCONNECTION); }
@@ -48,8 +48,8 @@ namespace melsaBex.StandIn
         /// </summary>
         internal object[] Fire(int dispId, params object[] args)
         {
-            MethodInfo m = Array.Find(typeof(__dalvinexColumnTreeView).GetMethods(), x => x.GetCustomAttribute<DispIdAttribute>().Value == dispId);
-            foreach (__dalvinexColumnTreeView sink in new List<__dalvinexColumnTreeView>(sinks.Values)) m.Invoke(sink, args);
+            MethodInfo m = Array.Find(typeof(__vbalColumnTreeView).GetMethods(), x => x.GetCustomAttribute<DispIdAttribute>().Value == dispId);
+            foreach (__vbalColumnTreeView sink in new List<__vbalColumnTreeView>(sinks.Values)) m.Invoke(sink, args);
             return args;
         }
 
@@ -58,14 +58,14 @@ namespace melsaBex.StandIn
         {
             float y = Row(node) * ItemHeight;
             Fire(12, button, (short)0, 0f, y);
-            Fire(button == 2 ? 18 : 16, (cCTreeViewNode)node);
+            Fire(button == 2 ? 18 : 16, node);
             if (SelectedItem != node) { SelectedItem = node; Fire(26); }
             Fire(14, button, (short)0, 0f, y);
             Fire(5);
         }
         public void DblClick(Node node)
         {
-            Fire(17, (cCTreeViewNode)node);
+            Fire(17, node);
             Fire(7);
             node.Toggle(!node.Expanded);
         }
@@ -75,19 +75,19 @@ namespace melsaBex.StandIn
             if ((short)down[0] == 0) return;
             Fire(10, (short)down[0]);
             Fire(11, (short)down[0], (short)0);
-            if ((short)down[0] == 32 && CheckBoxes && SelectedItem is Node n) { n.Checked = !n.Checked; Fire(15, (cCTreeViewNode)n); }
+            if ((short)down[0] == 32 && CheckBoxes && SelectedItem is Node n) { n.Checked = !n.Checked; Fire(15, n); }
         }
         /// <summary>Drags from onto over (below it if below): the OLE drag events, DragDropRequest, then the move if an effect is left.</summary>
         public void DragNode(Node from, Node over, bool below = false)
         {
-            object[] start = Fire(23, (VBRUN.DataObject)new Data { Node = from }, 3);
+            object[] start = Fire(23, new Data { Node = from }, 3);
             var data = (VBRUN.DataObject)start[0];
             float y = Row(over) * ItemHeight + (below ? ItemHeight - 1 : 0);
             object[] dragOver = Fire(21, data, (int)start[1], (short)1, (short)0, 0f, y, (short)2);
             object[] feedback = Fire(22, dragOver[1], true);
             DragInsertNode = over; DragInsertAbove = !below;
             object[] drop = Fire(20, data, feedback[0], (short)1, (short)0, 0f, y);
-            object[] request = Fire(24, data, (cCTreeViewNode)over, !below, (int)HitTestInfo(0f, y));
+            object[] request = Fire(24, data, over, !below, (int)HitTestInfo(0f, y));
             object[] complete = Fire(19, drop[1]);
             if ((int)complete[0] != 0 && get_NodeFromDragData(ref data) is Node moved && request[1] is cCTreeViewNode target && moved != target)
                 moved.MoveNode(ref target, below ? ETreeViewRelationshipContants.etvwNext : ETreeViewRelationshipContants.etvwPrevious);
@@ -225,10 +225,10 @@ namespace melsaBex.StandIn
         internal void Toggle(bool expand)
         {
             if (Expanded == expand || Children.Count == 0) return;
-            object[] before = control.Fire(expand ? 3 : 2, (cCTreeViewNode)this, false);
+            object[] before = control.Fire(expand ? 3 : 2, this, false);
             if ((bool)before[1]) return;
             Expanded = expand;
-            control.Fire(expand ? 8 : 6, (cCTreeViewNode)this);
+            control.Fire(expand ? 8 : 6, this);
         }
         internal void Place(Node relative, ETreeViewRelationshipContants where)
         {
@@ -258,7 +258,7 @@ namespace melsaBex.StandIn
         public void StartEdit()
         {
             if (!control.LabelEdit || editing) return;
-            object[] before = control.Fire(4, (cCTreeViewNode)this, false);
+            object[] before = control.Fire(4, this, false);
             if ((bool)before[1]) return;
             editing = true;
             EditText = Text;
@@ -269,7 +269,7 @@ namespace melsaBex.StandIn
             if (!editing) return;
             editing = false;
             if (!saveChanges) return;
-            object[] after = control.Fire(1, (cCTreeViewNode)this, EditText, false);
+            object[] after = control.Fire(1, this, EditText, false);
             if (!(bool)after[2]) Text = (string)after[1];
         }
         public void Delete() { control.Forget(this); Parent.Children.Remove(this); control.Unlist(this); }
@@ -281,7 +281,7 @@ namespace melsaBex.StandIn
             {
                 case ETreeViewChildrenSortMode.etvwNoSort: return;
                 case ETreeViewChildrenSortMode.etvwCustomSortEvent:
-                    compare = (a, b) => (int)control.Fire(25, (cCTreeViewNode)a, (cCTreeViewNode)b, (cCTreeViewNode)this, ETreeViewSortResult.etvwItem1EqualsItem2)[3];
+                    compare = (a, b) => (int)control.Fire(25, a, b, this, ETreeViewSortResult.etvwItem1EqualsItem2)[3];
                     break;
                 default: compare = (a, b) => string.Compare(a.Text, b.Text, StringComparison.CurrentCultureIgnoreCase); break;
             }
