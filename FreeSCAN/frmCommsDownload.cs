@@ -75,13 +75,12 @@ namespace FreeSCAN
 		// The list heads and the next index close each answer.
 		static string ReadSystem(ScannerLink link, int s, string[] sin)
 		{
-			int n = sin.Length - 5;
 			Module1.varSite[s, 0, 0, 3] = Array.IndexOf(ScannerLink.TypeCodes, sin[1]).ToString();
 			Fill(sin, 2, 3, ScannerLink.SysFields, (f, v) => Module1.varSite[s, 0, 0, f] = v);
 			Module1.varSite[s, 0, 0, 23] = Module1.CreateGroupID();
 			bool conv = sin[1] == "CNV";
 			int g = 0;
-			for (string site = sin[n + 2]; site != "-1"; )
+			for (string site = sin[sin.Length - 3]; site != "-1"; )
 			{
 				string[] sif = link.Send("SIF", site);
 				string id = NewGroup(s, ++g, "3", sif, ScannerLink.SiteFields);
@@ -94,7 +93,7 @@ namespace FreeSCAN
 				}
 				site = sif[sif.Length - 1];
 			}
-			for (string grp = sin[n + 3]; grp != "-1"; )
+			for (string grp = sin[sin.Length - 2]; grp != "-1"; )
 			{
 				string[] gin = link.Send("GIN", grp);
 				string id = NewGroup(s, ++g, conv ? "1" : "2", gin, ScannerLink.GroupFields);
@@ -107,7 +106,7 @@ namespace FreeSCAN
 				}
 				grp = gin[gin.Length - 1];
 			}
-			return sin[n + 4];
+			return sin[sin.Length - 1];
 		}
 
 		static string NewGroup(int s, int g, string strKind, string[] rec, int[] fields)
