@@ -16,7 +16,7 @@ namespace FreeSCAN
 			return ((int)value).ToString();
 		}
 
-		// Mid() as the old code used it: 1-based start, never throws past the end.
+		// Mid() that takes no text as empty: 1-based start, never throws past the end.
 		public static string OldMid(string strText, int intStart, int intLength)
 		{
 			return Strings.Mid(strText ?? "", intStart, intLength);

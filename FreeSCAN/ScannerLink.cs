@@ -62,7 +62,7 @@ namespace FreeSCAN
 			return reply;
 		}
 
-		// A record's fields from an array row, ready to follow "CMD,index".
+		// The command "CMD,index" followed by a record's fields from an array row.
 		public static string[] Fields(string strCmd, string strIndex, int[] fields, Func<int, string> value)
 		{
 			return new[] { strCmd, strIndex }.Concat(fields.Select(value)).ToArray();
