@@ -23,7 +23,7 @@ namespace FreeSCAN
 		{
 			Current = this;
 			Text = "Remote control";
-			Size = new Size(380, 260);
+			Size = new Size(460, 260);
 			FlowLayoutPanel keys = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 34 };
 			foreach (string key in new[] { "S", "H", "<", ">" })
 			{
@@ -35,7 +35,6 @@ namespace FreeSCAN
 			Button cmdConnect = new Button { Text = "Connect", Bounds = new Rectangle(370, 4, 70, 24) };
 			cmdConnect.Click += (s, e) => Connect();
 			Controls[3].Controls.Add(cmdConnect);
-			Width = 460;
 			tmrPoll.Tick += (s, e) => Poll();
 			FormClosed += (s, e) =>
 			{
