@@ -19,11 +19,11 @@ namespace UpdateServer
 
         public static HttpListener Start(int port, string version)
         {
-            var l = new HttpListener();
-            l.Prefixes.Add("http://127.0.0.1:" + port + "/");
-            l.Start();
-            new Thread(() => { while (l.IsListening) { try { Serve(l.GetContext(), version); } catch (Exception) { } } }) { IsBackground = true }.Start();
-            return l;
+            var listener = new HttpListener();
+            listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
+            listener.Start();
+            new Thread(() => { while (listener.IsListening) { try { Serve(listener.GetContext(), version); } catch (Exception) { } } }) { IsBackground = true }.Start();
+            return listener;
         }
 
         static void Serve(HttpListenerContext ctx, string version)
