@@ -15,7 +15,7 @@ Opens one end of a pty pair (made by socat, see start.sh) and answers the remote
 What it is programmed with stays in memory (and in --store FILE when given). Usage:
   scanner.py PORT [--freq 154.4300] [--tgid 1234] [--store FILE]
 """
-import json, os, sys
+import json, os, sys, time
 
 SETTINGS = {"BLT": ["AO", "RED", "1"], "KBP": ["5", "0", "0"], "CNT": ["8"], "VOL": ["5"], "SQL": ["3"], "BSV": ["1", "10"],
             "PRI": ["0", "2", "1"], "OMS": ["", "", "", ""], "WXS": ["0"]}
@@ -139,7 +139,6 @@ class Scanner:
             except OSError:  # the program's end is closed: wait for it to open again
                 data = b""
             if not data:
-                import time
                 time.sleep(0.05)
                 continue
             buf += data
