@@ -157,7 +157,7 @@ namespace FreeSCAN
 
 			Point pp = new Point(e.X, e.Y);
 			Point localFormP = s.PointToClient(pp);
-			TreeNode n = ((System.Windows.Forms.TreeView)sender).GetNodeAt(localFormP);
+			TreeNode n = s.GetNodeAt(localFormP);
 			if (n == null)
 			{
 				return;
@@ -368,7 +368,7 @@ namespace FreeSCAN
 			{
 				return;
 			}
-			Module1.intCurrentChannel = checked(this.grdTGID.CurrentRow.Index + 1);
+			Module1.intCurrentChannel = this.grdTGID.CurrentRow.Index + 1;
 		}
 		
 		
@@ -381,7 +381,7 @@ namespace FreeSCAN
 		{
 			if (this.grdConvChan.RowCount > 0)
 			{
-				Module1.intCurrentChannel = checked(this.grdConvChan.CurrentRow.Index + 1);
+				Module1.intCurrentChannel = this.grdConvChan.CurrentRow.Index + 1;
 			}
 		}
 		
@@ -437,7 +437,7 @@ namespace FreeSCAN
 			}
 			if (WarnDelete)
 			{
-				int i = (int) Interaction.MsgBox("Are you sure you want to delete the selected rows?", ((MsgBoxStyle) (((int) MsgBoxStyle.YesNo | (int) MsgBoxStyle.Critical) | (int) MsgBoxStyle.Question)), null);
+				int i = (int) Interaction.MsgBox("Are you sure you want to delete the selected rows?", MsgBoxStyle.YesNo | MsgBoxStyle.Critical | MsgBoxStyle.Question, null);
 				if (i == 7)
 				{
 					return;
@@ -446,13 +446,10 @@ namespace FreeSCAN
 			
             int i2 = Information.UBound(intGridSel, 1);
 			
-			checked
-			{
-                while (i2 >= 0)
-                {
-                    grdTrunkFreq.Rows.RemoveAt(intGridSel[i2]);
-                    i2 += -1;
-                }
+            while (i2 >= 0)
+            {
+                grdTrunkFreq.Rows.RemoveAt(intGridSel[i2]);
+                i2--;
             }
 			
 			ApplyTrunkFreq();
@@ -467,14 +464,14 @@ namespace FreeSCAN
 
 			if (grdTrunkFreq.RowCount > 0)
 			{
-                Module1.intCurrentChannel = checked(grdTrunkFreq.CurrentCell.RowIndex + 1);
+                Module1.intCurrentChannel = grdTrunkFreq.CurrentCell.RowIndex + 1;
 			}
 		}
 		private void grdTGID_Click(System.Object sender, System.EventArgs e)
 		{
 			if (grdTGID.RowCount > 0)
 			{
-				Module1.intCurrentChannel = checked(grdTGID.CurrentRow.Index + 1);
+				Module1.intCurrentChannel = grdTGID.CurrentRow.Index + 1;
 			}
 		}
 		

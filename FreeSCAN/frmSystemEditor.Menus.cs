@@ -81,7 +81,7 @@ internal partial class frmSystemEditor : Form
 			{
 				if (Operators.CompareString(Strings.Left(strTone, 1), "D", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, checked(Strings.Len(strTone) - 1));
+					text = Strings.Right(strTone, Strings.Len(strTone) - 1);
 					int num = 127;
 					do
 					{
@@ -90,13 +90,13 @@ internal partial class frmSystemEditor : Form
 							result = num;
 							num = 231;
 						}
-						num = checked(num + 1);
+						num++;
 					}
 					while (num <= 231);
 				}
 				else if (Operators.CompareString(Strings.Left(strTone, 1), "C", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, checked(Strings.Len(strTone) - 1));
+					text = Strings.Right(strTone, Strings.Len(strTone) - 1);
 					text=Conversions.ToString(Conversion.Val(text) / 10.0);
 					int num = 0;
 					do
@@ -106,7 +106,7 @@ internal partial class frmSystemEditor : Form
 							result = num;
 							num = 127;
 						}
-						num = checked(num + 1);
+						num++;
 					}
 					while (num <= 127);
 				}
@@ -137,7 +137,7 @@ internal partial class frmSystemEditor : Form
 				{
 					Module1.varSite[intCurrentSys, num, 0, 3] = Conversions.ToString(intLO);
 				}
-				num = checked(num + 1);
+				num++;
 			}
 			while (num <= 277);
 		}
@@ -147,7 +147,7 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuPasteChannel_Click(object eventSender, EventArgs eventArgs)
 	{
-		if (Information.UBound((Array)Module1.ChanCopy, 1) == 0)
+		if (Information.UBound(Module1.ChanCopy, 1) == 0)
 		{
 			Module1.ChanCopy = new string[2, 2];
 		}
@@ -161,7 +161,7 @@ internal partial class frmSystemEditor : Form
 			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
 			while (!flag)
 			{
-				num = checked(num + 1);
+				num++;
 				int num2 = Module1.InsertChanTop(ref text, TopSort: true);
 				if (num2 == -1)
 				{
@@ -173,11 +173,11 @@ internal partial class frmSystemEditor : Form
 				do
 				{
 					Module1.ChanInfo[num2, num4] = Module1.ChanCopy[num, num4];
-					num4 = checked(num4 + 1);
+					num4++;
 				}
 				while (num4 <= 30);
 				Module1.ChanInfo[num2, 10] = text;
-				if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 10], "", TextCompare: false) == 0)
+				if (Operators.CompareString(Module1.ChanCopy[num + 1, 10], "", TextCompare: false) == 0)
 				{
 					flag = true;
 				}
@@ -189,32 +189,29 @@ internal partial class frmSystemEditor : Form
 		else if (frmGroupTrunk.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "TGID", TextCompare: false) == 0)
 		{
 			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			checked
+			num = 0;
+			while (!flag)
 			{
-				num = 0;
-				while (!flag)
+				num++;
+				int chanTop = Module1.InsertChanTop(ref text, TopSort: false);
+				if (chanTop == -1)
 				{
-					num = checked(num + 1);
-					int chanTop = Module1.InsertChanTop(ref text, TopSort: false);
-					if (chanTop == -1)
-					{
-						int num5 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-						flag = true;
-						continue;
-					}
+					int num5 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					flag = true;
+					continue;
+				}
 
-					int num6 = 0;
-					do
-					{
-						Module1.ChanInfo[chanTop, num6] = Module1.ChanCopy[num, num6];
-						num6 = checked(num6 + 1);
-					}
-					while (num6 <= 30);
-					Module1.ChanInfo[chanTop, 10] = text;
-					if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 10], "", TextCompare: false) == 0)
-					{
-						flag = true;
-					}
+				int num6 = 0;
+				do
+				{
+					Module1.ChanInfo[chanTop, num6] = Module1.ChanCopy[num, num6];
+					num6++;
+				}
+				while (num6 <= 30);
+				Module1.ChanInfo[chanTop, 10] = text;
+				if (Operators.CompareString(Module1.ChanCopy[num + 1, 10], "", TextCompare: false) == 0)
+				{
+					flag = true;
 				}
 			}
 			LoadTrunkChanGrid();
@@ -227,7 +224,7 @@ internal partial class frmSystemEditor : Form
 			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
 			while (!flag)
 			{
-				num = checked(num + 1);
+				num++;
 				int num7 = Module1.InsertTrunkFreq(ref text);
 				if (num7 == -1)
 				{
@@ -242,7 +239,7 @@ internal partial class frmSystemEditor : Form
 				Module1.strTrunkFreq[num7, 3] = Module1.ChanCopy[num, 3];
 				Module1.strTrunkFreq[num7, 4] = Module1.ChanCopy[num, 4];
 				Module1.strTrunkFreq[num7, 5] = Module1.ChanCopy[num, 5];
-				if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 1], "", TextCompare: false) == 0)
+				if (Operators.CompareString(Module1.ChanCopy[num + 1, 1], "", TextCompare: false) == 0)
 				{
 					flag = true;
 				}
@@ -258,7 +255,7 @@ internal partial class frmSystemEditor : Form
 			int num2 = 0;
 			if (Conversion.Val(Module1.RadioSetting[20]) == 0.0)
 			{
-				Module1.RadioSetting[20] = Conversions.ToString(1);
+				Module1.RadioSetting[20] = "1";
 				Module1.intCurrentSys = 1;
 				num9 = 1;
 				Module1.intCurrentGroup = 0;
@@ -272,9 +269,9 @@ internal partial class frmSystemEditor : Form
 					if (Conversion.Val(Module1.varSite[num9, 0, 0, 3]) == 0.0)
 					{
 						flag = true;
-						num9 = checked(num9 - 1);
+						num9--;
 					}
-					num9 = checked(num9 + 1);
+					num9++;
 				}
 				if (num9 == 700)
 				{
@@ -291,7 +288,7 @@ internal partial class frmSystemEditor : Form
 			do
 			{
 				Module1.varSite[Module1.intCurrentSys, 0, 0, num10] = Module1.strSysCopy[0, num10];
-				num10 = checked(num10 + 1);
+				num10++;
 			}
 			while (num10 <= 62);
 			string[] array = new string[278];
@@ -304,7 +301,7 @@ internal partial class frmSystemEditor : Form
 					do
 					{
 						Module1.varSite[Module1.intCurrentSys, num9, 0, num10] = Module1.strSysCopy[num9, num10];
-						num10 = checked(num10 + 1);
+						num10++;
 					}
 					while (num10 <= 62);
 					array[num9] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
@@ -315,8 +312,8 @@ internal partial class frmSystemEditor : Form
 						{
 							string text2 = array[num9];
 							int num11 = 1;
-							int num12 = Information.UBound((Array)Module1.ChanCopy, 1);
-							for (num = num11; num <= num12; num = checked(num + 1))
+							int num12 = Information.UBound(Module1.ChanCopy, 1);
+							for (num = num11; num <= num12; num++)
 							{
 								if (Operators.CompareString(Module1.ChanCopy[num, 2], text2, TextCompare: false) != 0)
 								{
@@ -336,8 +333,8 @@ internal partial class frmSystemEditor : Form
 						{
 							string text3 = array[num9];
 							int num13 = 1;
-							int num14 = Information.UBound((Array)Module1.ChanCopy, 1);
-							for (num = num13; num <= num14; num = checked(num + 1))
+							int num14 = Information.UBound(Module1.ChanCopy, 1);
+							for (num = num13; num <= num14; num++)
 							{
 								if (Operators.CompareString(Module1.ChanCopy[num, 10], text3, TextCompare: false) != 0)
 								{
@@ -351,7 +348,7 @@ internal partial class frmSystemEditor : Form
 									do
 									{
 										Module1.ChanInfo[num2, num10] = Module1.ChanCopy[num, num10];
-										num10 = checked(num10 + 1);
+										num10++;
 									}
 									while (num10 <= 30);
 									Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
@@ -360,7 +357,7 @@ internal partial class frmSystemEditor : Form
 						}
 					}
 				}
-				num9 = checked(num9 + 1);
+				num9++;
 			}
 			while (num9 <= 277);
 			if (num2 == -1)
@@ -394,7 +391,7 @@ internal partial class frmSystemEditor : Form
 					num2 = num18;
 					num18 = 277;
 				}
-				num18 = checked(num18 + 1);
+				num18++;
 			}
 			while (num18 <= 277);
 			if (num2 == -1)
@@ -410,7 +407,7 @@ internal partial class frmSystemEditor : Form
 			do
 			{
 				Module1.varSite[Module1.intCurrentSys, num20, 0, num22] = Module1.strSysCopy[0, num22];
-				num22 = checked(num22 + 1);
+				num22++;
 			}
 			while (num22 <= 62);
 			text = Module1.varSite[Module1.intCurrentSys, num21, 0, 10];
@@ -419,8 +416,8 @@ internal partial class frmSystemEditor : Form
 			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "3", TextCompare: false) == 0)
 			{
 				int num23 = 1;
-				int num24 = Information.UBound((Array)Module1.ChanCopy, 1);
-				for (num = num23; num <= num24; num = checked(num + 1))
+				int num24 = Information.UBound(Module1.ChanCopy, 1);
+				for (num = num23; num <= num24; num++)
 				{
 					if (Operators.CompareString(Module1.ChanCopy[num, 2], text, TextCompare: false) != 0)
 					{
@@ -439,8 +436,8 @@ internal partial class frmSystemEditor : Form
 			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "", TextCompare: false) != 0)
 			{
 				int num25 = 1;
-				int num26 = Information.UBound((Array)Module1.ChanCopy, 1);
-				for (num = num25; num <= num26; num = checked(num + 1))
+				int num26 = Information.UBound(Module1.ChanCopy, 1);
+				for (num = num25; num <= num26; num++)
 				{
 					if (Operators.CompareString(Module1.ChanCopy[num, 10], text, TextCompare: false) != 0)
 					{
@@ -454,7 +451,7 @@ internal partial class frmSystemEditor : Form
 						do
 						{
 							Module1.ChanInfo[num2, num22] = Module1.ChanCopy[num, num22];
-							num22 = checked(num22 + 1);
+							num22++;
 						}
 						while (num22 <= 30);
 						Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
@@ -754,12 +751,12 @@ internal partial class frmSystemEditor : Form
 		int num = 0;
 		do
 		{
-			if (optConvTapeOut[checked((short)num)].Checked)
+			if (optConvTapeOut[(short)num].Checked)
 			{
 				Module1.varSite[Module1.intCurrentSys, 0, 0, 24] = Conversions.ToString(num);
 				num = 2;
 			}
-			num = checked(num + 1);
+			num++;
 		}
 		while (num <= 2);
 		Module1.MarkChange();
