@@ -163,8 +163,7 @@ namespace FreeSCAN
 				return;
 			}
 			
-			object tTag = n.Tag;
-			string sTag = Conversions.ToString(tTag);
+			string sTag = Conversions.ToString(n.Tag);
 			intTargetSys = checked((int) Math.Round(Conversion.Val(Mod996.OldMid(sTag, 2, 4))));
 			
 			string draggedType = Module1.varSite[intDraggedSysNum, 0, 0, 3];
@@ -437,8 +436,7 @@ namespace FreeSCAN
 			}
 			if (WarnDelete)
 			{
-				int i = (int) Interaction.MsgBox("Are you sure you want to delete the selected rows?", MsgBoxStyle.YesNo | MsgBoxStyle.Critical | MsgBoxStyle.Question, null);
-				if (i == 7)
+				if (Interaction.MsgBox("Are you sure you want to delete the selected rows?", MsgBoxStyle.YesNo | MsgBoxStyle.Critical | MsgBoxStyle.Question, null) == MsgBoxResult.No)
 				{
 					return;
 				}
@@ -701,13 +699,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortName_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortName;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortName.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortName.Checked = true;
             mnuTreeSortQK.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -719,13 +716,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortQK_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortQK;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortQK.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortQK.Checked = true;
             mnuTreeSortName.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -736,13 +732,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortType_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortType;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortType.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortType.Checked = true;
 			mnuTreeSortName.Checked = false;
 			mnuTreeSortQK.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -752,13 +747,12 @@ namespace FreeSCAN
 		}
 		private void mnuTreeSortNone_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortNone;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortNone.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortNone.Checked = true;
             mnuTreeSortName.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortQK.Checked = false;

@@ -23,24 +23,20 @@ internal partial class frmSystemEditor : Form
 			FindDupe(ref text, ref text2);
 			return;
 		}
-		int num = (int)Interaction.MsgBox("Please select a valid system before continuing.");
+		Interaction.MsgBox("Please select a valid system before continuing.");
 	}
 
 	public void mnuGroupHighlight_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuGroupHighlight;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuGroupHighlight", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuGroupHighlight.Checked = !mnuGroupHighlight.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuGroupHighlight", Conversions.ToString(mnuGroupHighlight.Checked));
 		DrawSystemTree();
 	}
 
 	public void mnuHighlightSite_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuHighlightSite;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightSite", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuHighlightSite.Checked = !mnuHighlightSite.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightSite", Conversions.ToString(mnuHighlightSite.Checked));
 		DrawSystemTree();
 	}
 
@@ -165,7 +161,7 @@ internal partial class frmSystemEditor : Form
 				int num2 = Module1.InsertChanTop(ref text, TopSort: true);
 				if (num2 == -1)
 				{
-					int num3 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
 					flag = true;
 					continue;
 				}
@@ -196,7 +192,7 @@ internal partial class frmSystemEditor : Form
 				int chanTop = Module1.InsertChanTop(ref text, TopSort: false);
 				if (chanTop == -1)
 				{
-					int num5 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
 					flag = true;
 					continue;
 				}
@@ -228,7 +224,7 @@ internal partial class frmSystemEditor : Form
 				int num7 = Module1.InsertTrunkFreq(ref text);
 				if (num7 == -1)
 				{
-					int num8 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
 					flag = true;
 					continue;
 				}
@@ -311,9 +307,7 @@ internal partial class frmSystemEditor : Form
 						if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "3", TextCompare: false) == 0)
 						{
 							string text2 = array[num9];
-							int num11 = 1;
-							int num12 = Information.UBound(Module1.ChanCopy, 1);
-							for (num = num11; num <= num12; num++)
+							for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
 							{
 								if (Operators.CompareString(Module1.ChanCopy[num, 2], text2, TextCompare: false) != 0)
 								{
@@ -332,9 +326,7 @@ internal partial class frmSystemEditor : Form
 						else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "", TextCompare: false) != 0)
 						{
 							string text3 = array[num9];
-							int num13 = 1;
-							int num14 = Information.UBound(Module1.ChanCopy, 1);
-							for (num = num13; num <= num14; num++)
+							for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
 							{
 								if (Operators.CompareString(Module1.ChanCopy[num, 10], text3, TextCompare: false) != 0)
 								{
@@ -362,7 +354,7 @@ internal partial class frmSystemEditor : Form
 			while (num9 <= 277);
 			if (num2 == -1)
 			{
-				int num15 = (int)Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
+				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
 			}
 			Module1.varSite[Module1.intCurrentSys, 0, 0, 23] = Module1.CreateGroupID();
 			Module1.MarkChange();
@@ -372,13 +364,13 @@ internal partial class frmSystemEditor : Form
 		{
 			if (Operators.CompareString(Module1.ChanCopy[0, 0], "CONVGROUP", TextCompare: false) == 0 && Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) != 0)
 			{
-				int num16 = (int)Interaction.MsgBox("Please select a conventional system prior to pasting this group.");
+				Interaction.MsgBox("Please select a conventional system prior to pasting this group.");
 				return;
 			}
 
 			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) == 0 && Operators.CompareString(Module1.ChanCopy[0, 0], "CONVGROUP", TextCompare: false) != 0)
 			{
-				int num17 = (int)Interaction.MsgBox("You cannot paste a trunk group or site into a conventional system.");
+				Interaction.MsgBox("You cannot paste a trunk group or site into a conventional system.");
 				return;
 			}
 
@@ -396,13 +388,12 @@ internal partial class frmSystemEditor : Form
 			while (num18 <= 277);
 			if (num2 == -1)
 			{
-				int num19 = (int)Interaction.MsgBox("This system cannot hold any more groups or sites.");
+				Interaction.MsgBox("This system cannot hold any more groups or sites.");
 				return;
 			}
 
 			Module1.intCurrentGroup = num2;
 			int num20 = num2;
-			int num21 = num2;
 			int num22 = 0;
 			do
 			{
@@ -410,14 +401,12 @@ internal partial class frmSystemEditor : Form
 				num22++;
 			}
 			while (num22 <= 62);
-			text = Module1.varSite[Module1.intCurrentSys, num21, 0, 10];
-			Module1.varSite[Module1.intCurrentSys, num21, 0, 10] = Module1.CreateGroupID();
+			text = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
+			Module1.varSite[Module1.intCurrentSys, num20, 0, 10] = Module1.CreateGroupID();
 			num2 = 0;
 			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "3", TextCompare: false) == 0)
 			{
-				int num23 = 1;
-				int num24 = Information.UBound(Module1.ChanCopy, 1);
-				for (num = num23; num <= num24; num++)
+				for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
 				{
 					if (Operators.CompareString(Module1.ChanCopy[num, 2], text, TextCompare: false) != 0)
 					{
@@ -435,9 +424,7 @@ internal partial class frmSystemEditor : Form
 			}
 			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "", TextCompare: false) != 0)
 			{
-				int num25 = 1;
-				int num26 = Information.UBound(Module1.ChanCopy, 1);
-				for (num = num25; num <= num26; num++)
+				for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
 				{
 					if (Operators.CompareString(Module1.ChanCopy[num, 10], text, TextCompare: false) != 0)
 					{
@@ -460,7 +447,7 @@ internal partial class frmSystemEditor : Form
 			}
 			if (num2 == -1)
 			{
-				int num27 = (int)Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.", MsgBoxStyle.Critical, "Out of memory");
+				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.", MsgBoxStyle.Critical, "Out of memory");
 			}
 			Module1.MarkChange();
 			if (!blnSkipRedraw)
@@ -470,7 +457,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (Operators.CompareString(Module1.ChanCopy[0, 0], "", TextCompare: false) == 0)
 		{
-			int num28 = (int)Interaction.MsgBox("Nothing in clipboard",MsgBoxStyle.Exclamation,"Cannot Paste");
+			Interaction.MsgBox("Nothing in clipboard",MsgBoxStyle.Exclamation,"Cannot Paste");
 			return;
 		}
 		UpdateViewMode();
@@ -510,61 +497,53 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuQuickDrawAUto_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawAUto;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawAUto.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawAUto.Checked = true;
 			mnuQuickDrawOn.Checked = false;
 			mnuQuickDrawOff.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawAUto.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "2");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuQuickDrawOff_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawOff;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawOff.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawOff.Checked = true;
 			mnuQuickDrawOn.Checked = false;
 			mnuQuickDrawAUto.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawOff.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "0");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuQuickDrawOn_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawOn;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawOn.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawOn.Checked = true;
 			mnuQuickDrawOff.Checked = false;
 			mnuQuickDrawAUto.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawOn.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "1");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuShowQK_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuShowQK;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuShowQK", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuShowQK.Checked = !mnuShowQK.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuShowQK", Conversions.ToString(mnuShowQK.Checked));
 		DrawSystemTree();
 	}
 
@@ -576,10 +555,8 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuShowSysType_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuShowSysType;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "ShowSysType", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuShowSysType.Checked = !mnuShowSysType.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "ShowSysType", Conversions.ToString(mnuShowSysType.Checked));
 		DrawSystemTree();
 	}
 
@@ -587,8 +564,7 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int rowCount = grdConvChan.RowCount;
-			if (rowCount > 1)
+			if (grdConvChan.RowCount > 1)
 			{
 				string text = "FREQ";
 				string text2 = "ASC";
@@ -598,8 +574,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int rowCount2 = grdTGID.RowCount;
-			if (rowCount2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
 				string text = "TGID";
 				string text2 = "ASC";
@@ -613,8 +588,7 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
 				string text = "FREQ";
 				string text2 = "DESC";
@@ -624,8 +598,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
 				string text = "TGID";
 				string text2 = "DESC";
@@ -639,8 +612,7 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
 				string text = "CONVNAME";
 				string text2 = "ASC";
@@ -650,8 +622,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
 				string text = "TGIDNAME";
 				string text2 = "ASC";
@@ -665,8 +636,7 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
 				string text = "CONVNAME";
 				string text2 = "DESC";
@@ -676,8 +646,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
 				string text = "TGIDNAME";
 				string text2 = "DESC";
