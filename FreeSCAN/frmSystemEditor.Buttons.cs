@@ -172,7 +172,7 @@ namespace FreeSCAN
         public void ApplyTrunkFreq()
         {
             int i;
-            for (i = 1; i <= 6000; i++)
+            for (i = 1; i <= Module1.MaxTrunkFreq; i++)
             {
                 if (Operators.CompareString(Module1.strTrunkFreq[i, 2], Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10], false) == 0)
                 {
@@ -189,7 +189,7 @@ namespace FreeSCAN
             {
                 for (int ridx = 0; ridx <= grdTrunkFreq.RowCount - 1; ridx++)
                 {
-                    for (i = 1; i <= 6000; i++)
+                    for (i = 1; i <= Module1.MaxTrunkFreq; i++)
                     {
                         if (string.IsNullOrEmpty(Module1.strTrunkFreq[i, 2]))
                         {

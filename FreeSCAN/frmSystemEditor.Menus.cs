@@ -135,7 +135,7 @@ internal partial class frmSystemEditor : Form
 				}
 				num++;
 			}
-			while (num <= 277);
+			while (num <= Module1.MaxGroup);
 		}
 		UpdateViewMode();
 		DrawSystemTree();
@@ -260,7 +260,7 @@ internal partial class frmSystemEditor : Form
 			else
 			{
 				num9 = 1;
-				while (!flag && num9 != 700)
+				while (!flag && num9 != Module1.MaxSys)
 				{
 					if (Conversion.Val(Module1.varSite[num9, 0, 0, 3]) == 0.0)
 					{
@@ -269,9 +269,9 @@ internal partial class frmSystemEditor : Form
 					}
 					num9++;
 				}
-				if (num9 == 700)
+				if (num9 == Module1.MaxSys)
 				{
-					Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(700) + " system limit reached. No more systems can be created.");
+					Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(Module1.MaxSys) + " system limit reached. No more systems can be created.");
 					return;
 				}
 
@@ -286,8 +286,8 @@ internal partial class frmSystemEditor : Form
 				Module1.varSite[Module1.intCurrentSys, 0, 0, num10] = Module1.strSysCopy[0, num10];
 				num10++;
 			}
-			while (num10 <= 62);
-			string[] array = new string[278];
+			while (num10 <= Module1.MaxField);
+			string[] array = new string[Module1.MaxGroup + 1];
 			num9 = 1;
 			do
 			{
@@ -299,7 +299,7 @@ internal partial class frmSystemEditor : Form
 						Module1.varSite[Module1.intCurrentSys, num9, 0, num10] = Module1.strSysCopy[num9, num10];
 						num10++;
 					}
-					while (num10 <= 62);
+					while (num10 <= Module1.MaxField);
 					array[num9] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
 					Module1.varSite[Module1.intCurrentSys, num9, 0, 10] = Module1.CreateGroupID();
 					if (num2 != -1)
@@ -351,7 +351,7 @@ internal partial class frmSystemEditor : Form
 				}
 				num9++;
 			}
-			while (num9 <= 277);
+			while (num9 <= Module1.MaxGroup);
 			if (num2 == -1)
 			{
 				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
@@ -381,11 +381,11 @@ internal partial class frmSystemEditor : Form
 				if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num18, 0, 10], "", TextCompare: false) == 0)
 				{
 					num2 = num18;
-					num18 = 277;
+					num18 = Module1.MaxGroup;
 				}
 				num18++;
 			}
-			while (num18 <= 277);
+			while (num18 <= Module1.MaxGroup);
 			if (num2 == -1)
 			{
 				Interaction.MsgBox("This system cannot hold any more groups or sites.");
@@ -400,7 +400,7 @@ internal partial class frmSystemEditor : Form
 				Module1.varSite[Module1.intCurrentSys, num20, 0, num22] = Module1.strSysCopy[0, num22];
 				num22++;
 			}
-			while (num22 <= 62);
+			while (num22 <= Module1.MaxField);
 			text = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
 			Module1.varSite[Module1.intCurrentSys, num20, 0, 10] = Module1.CreateGroupID();
 			num2 = 0;
