@@ -442,12 +442,12 @@ namespace FreeSCAN
 				}
 			}
 			
-            int i2 = Information.UBound(intGridSel, 1);
+            int i = Information.UBound(intGridSel, 1);
 			
-            while (i2 >= 0)
+            while (i >= 0)
             {
-                grdTrunkFreq.Rows.RemoveAt(intGridSel[i2]);
-                i2--;
+                grdTrunkFreq.Rows.RemoveAt(intGridSel[i]);
+                i--;
             }
 			
 			ApplyTrunkFreq();

@@ -11,16 +11,16 @@ internal partial class frmSystemEditor : Form
 	{
 		if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) == 0)
 		{
-			string text = "SYSTEM";
-			string text2 = "CONV";
-			FindDupe(ref text, ref text2);
+			string strScope = "SYSTEM";
+			string strKind = "CONV";
+			FindDupe(ref strScope, ref strKind);
 			return;
 		}
 		if (Conversion.Val(Module1.varSite[Module1.intCurrentSys, 0, 0, 3]) > 1.0)
 		{
-			string text = "SYSTEM";
-			string text2 = "TGID";
-			FindDupe(ref text, ref text2);
+			string strScope = "SYSTEM";
+			string strKind = "TGID";
+			FindDupe(ref strScope, ref strKind);
 			return;
 		}
 		Interaction.MsgBox("Please select a valid system before continuing.");
@@ -62,7 +62,7 @@ internal partial class frmSystemEditor : Form
 	public int USDToneLookUp(ref string strTone)
 	{
 		int result = 0;
-		string text = strTone;
+		string strValue = strTone;
 		if (Strings.Len(strTone) > 2)
 		{
 			if (Operators.CompareString(strTone, "NONE", TextCompare: false) == 0)
@@ -77,34 +77,34 @@ internal partial class frmSystemEditor : Form
 			{
 				if (Operators.CompareString(Strings.Left(strTone, 1), "D", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, Strings.Len(strTone) - 1);
-					int num = 127;
+					strValue = Strings.Right(strTone, Strings.Len(strTone) - 1);
+					int intCode = 127;
 					do
 					{
-						if (Strings.InStr(Module1.CTCSS[num], text)> 0)
+						if (Strings.InStr(Module1.CTCSS[intCode], strValue)> 0)
 						{
-							result = num;
-							num = 231;
+							result = intCode;
+							intCode = 231;
 						}
-						num++;
+						intCode++;
 					}
-					while (num <= 231);
+					while (intCode <= 231);
 				}
 				else if (Operators.CompareString(Strings.Left(strTone, 1), "C", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, Strings.Len(strTone) - 1);
-					text=Conversions.ToString(Conversion.Val(text) / 10.0);
-					int num = 0;
+					strValue = Strings.Right(strTone, Strings.Len(strTone) - 1);
+					strValue=Conversions.ToString(Conversion.Val(strValue) / 10.0);
+					int intCode = 0;
 					do
 					{
-						if (Strings.InStr(Module1.CTCSS[num], text)> 0)
+						if (Strings.InStr(Module1.CTCSS[intCode], strValue)> 0)
 						{
-							result = num;
-							num = 127;
+							result = intCode;
+							intCode = 127;
 						}
-						num++;
+						intCode++;
 					}
-					while (num <= 127);
+					while (intCode <= 127);
 				}
 			}
 		}
@@ -126,16 +126,16 @@ internal partial class frmSystemEditor : Form
 			{
 				Module1.varSite[intCurrentSys, 0, 0, 2] = Conversions.ToString(intLO);
 			}
-			int num = 1;
+			int intGroup = 1;
 			do
 			{
-				if (Conversion.Val(Module1.varSite[intCurrentSys, num, 0, 5]) == 3.0)
+				if (Conversion.Val(Module1.varSite[intCurrentSys, intGroup, 0, 5]) == 3.0)
 				{
-					Module1.varSite[intCurrentSys, num, 0, 3] = Conversions.ToString(intLO);
+					Module1.varSite[intCurrentSys, intGroup, 0, 3] = Conversions.ToString(intLO);
 				}
-				num++;
+				intGroup++;
 			}
-			while (num <= Module1.MaxGroup);
+			while (intGroup <= Module1.MaxGroup);
 		}
 		UpdateViewMode();
 		DrawSystemTree();
@@ -148,128 +148,128 @@ internal partial class frmSystemEditor : Form
 			Module1.ChanCopy = new string[2, 2];
 		}
 
-		bool flag = false;
-		int num = 0;
-		string text;
-		string text4;
+		bool blnDone = false;
+		int intCopyRow = 0;
+		string strGroupID;
+		string strText;
 		if (frmGroupConv.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "CONV", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			while (!flag)
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			while (!blnDone)
 			{
-				num++;
-				int num2 = Module1.InsertChanTop(ref text, TopSort: true);
-				if (num2 == -1)
+				intCopyRow++;
+				int intChan = Module1.InsertChanTop(ref strGroupID, TopSort: true);
+				if (intChan == -1)
 				{
 					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-					flag = true;
+					blnDone = true;
 					continue;
 				}
-				int num4 = 0;
+				int intField = 0;
 				do
 				{
-					Module1.ChanInfo[num2, num4] = Module1.ChanCopy[num, num4];
-					num4++;
+					Module1.ChanInfo[intChan, intField] = Module1.ChanCopy[intCopyRow, intField];
+					intField++;
 				}
-				while (num4 <= 30);
-				Module1.ChanInfo[num2, 10] = text;
-				if (Operators.CompareString(Module1.ChanCopy[num + 1, 10], "", TextCompare: false) == 0)
+				while (intField <= 30);
+				Module1.ChanInfo[intChan, 10] = strGroupID;
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 10], "", TextCompare: false) == 0)
 				{
-					flag = true;
+					blnDone = true;
 				}
 			}
 			LoadConvChanGrid();
-			text4 = Conversions.ToString(num) + " channel(s) pasted from buffer.";
-			DispStat(ref text4);
+			strText = Conversions.ToString(intCopyRow) + " channel(s) pasted from buffer.";
+			DispStat(ref strText);
 		}
 		else if (frmGroupTrunk.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "TGID", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			num = 0;
-			while (!flag)
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			intCopyRow = 0;
+			while (!blnDone)
 			{
-				num++;
-				int chanTop = Module1.InsertChanTop(ref text, TopSort: false);
+				intCopyRow++;
+				int chanTop = Module1.InsertChanTop(ref strGroupID, TopSort: false);
 				if (chanTop == -1)
 				{
 					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-					flag = true;
+					blnDone = true;
 					continue;
 				}
 
-				int num6 = 0;
+				int intField = 0;
 				do
 				{
-					Module1.ChanInfo[chanTop, num6] = Module1.ChanCopy[num, num6];
-					num6++;
+					Module1.ChanInfo[chanTop, intField] = Module1.ChanCopy[intCopyRow, intField];
+					intField++;
 				}
-				while (num6 <= 30);
-				Module1.ChanInfo[chanTop, 10] = text;
-				if (Operators.CompareString(Module1.ChanCopy[num + 1, 10], "", TextCompare: false) == 0)
+				while (intField <= 30);
+				Module1.ChanInfo[chanTop, 10] = strGroupID;
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 10], "", TextCompare: false) == 0)
 				{
-					flag = true;
+					blnDone = true;
 				}
 			}
 			LoadTrunkChanGrid();
-			text4 = Conversions.ToString(num) + " channel(s) pasted from buffer.";
-			DispStat(ref text4);
+			strText = Conversions.ToString(intCopyRow) + " channel(s) pasted from buffer.";
+			DispStat(ref strText);
 		}
 
 		else if (grdTrunkFreq.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "TRN", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			while (!flag)
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			while (!blnDone)
 			{
-				num++;
-				int num7 = Module1.InsertTrunkFreq(ref text);
-				if (num7 == -1)
+				intCopyRow++;
+				int intFreq = Module1.InsertTrunkFreq(ref strGroupID);
+				if (intFreq == -1)
 				{
 					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-					flag = true;
+					blnDone = true;
 					continue;
 				}
 
-				Module1.strTrunkFreq[num7, 0] = Module1.ChanCopy[num, 1];
-				Module1.strTrunkFreq[num7, 1] = Module1.ChanCopy[num, 2];
-				Module1.strTrunkFreq[num7, 2] = text;
-				Module1.strTrunkFreq[num7, 3] = Module1.ChanCopy[num, 3];
-				Module1.strTrunkFreq[num7, 4] = Module1.ChanCopy[num, 4];
-				Module1.strTrunkFreq[num7, 5] = Module1.ChanCopy[num, 5];
-				if (Operators.CompareString(Module1.ChanCopy[num + 1, 1], "", TextCompare: false) == 0)
+				Module1.strTrunkFreq[intFreq, 0] = Module1.ChanCopy[intCopyRow, 1];
+				Module1.strTrunkFreq[intFreq, 1] = Module1.ChanCopy[intCopyRow, 2];
+				Module1.strTrunkFreq[intFreq, 2] = strGroupID;
+				Module1.strTrunkFreq[intFreq, 3] = Module1.ChanCopy[intCopyRow, 3];
+				Module1.strTrunkFreq[intFreq, 4] = Module1.ChanCopy[intCopyRow, 4];
+				Module1.strTrunkFreq[intFreq, 5] = Module1.ChanCopy[intCopyRow, 5];
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 1], "", TextCompare: false) == 0)
 				{
-					flag = true;
+					blnDone = true;
 				}
 			}
-			text4 = "TrunkFreq";
-			LoadData(ref text4);
-			text4 = Conversions.ToString(num) + " trunk frequencies pasted from buffer.";
-			DispStat(ref text4);
+			strText = "TrunkFreq";
+			LoadData(ref strText);
+			strText = Conversions.ToString(intCopyRow) + " trunk frequencies pasted from buffer.";
+			DispStat(ref strText);
 		}
 		else if (Operators.CompareString(Module1.ChanCopy[0, 0], "SYSTEM", TextCompare: false) == 0)
 		{
-			int num9;
-			int num2 = 0;
+			int intSys;
+			int intSlot = 0;
 			if (Conversion.Val(Module1.RadioSetting[20]) == 0.0)
 			{
 				Module1.RadioSetting[20] = "1";
 				Module1.intCurrentSys = 1;
-				num9 = 1;
+				intSys = 1;
 				Module1.intCurrentGroup = 0;
 				Module1.intCurrentChannel = 0;
 			}
 			else
 			{
-				num9 = 1;
-				while (!flag && num9 != Module1.MaxSys)
+				intSys = 1;
+				while (!blnDone && intSys != Module1.MaxSys)
 				{
-					if (Conversion.Val(Module1.varSite[num9, 0, 0, 3]) == 0.0)
+					if (Conversion.Val(Module1.varSite[intSys, 0, 0, 3]) == 0.0)
 					{
-						flag = true;
-						num9--;
+						blnDone = true;
+						intSys--;
 					}
-					num9++;
+					intSys++;
 				}
-				if (num9 == Module1.MaxSys)
+				if (intSys == Module1.MaxSys)
 				{
 					Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(Module1.MaxSys) + " system limit reached. No more systems can be created.");
 					return;
@@ -277,82 +277,82 @@ internal partial class frmSystemEditor : Form
 
 				Module1.RadioSetting[20] = Conversions.ToString(Conversion.Val(Module1.RadioSetting[20]) + 1.0);
 			}
-			Module1.intCurrentSys = num9;
+			Module1.intCurrentSys = intSys;
 			Module1.intCurrentGroup = 0;
 			Module1.intCurrentChannel = 0;
-			int num10 = 0;
+			int intField = 0;
 			do
 			{
-				Module1.varSite[Module1.intCurrentSys, 0, 0, num10] = Module1.strSysCopy[0, num10];
-				num10++;
+				Module1.varSite[Module1.intCurrentSys, 0, 0, intField] = Module1.strSysCopy[0, intField];
+				intField++;
 			}
-			while (num10 <= Module1.MaxField);
-			string[] array = new string[Module1.MaxGroup + 1];
-			num9 = 1;
+			while (intField <= Module1.MaxField);
+			string[] strOldIDs = new string[Module1.MaxGroup + 1];
+			int intGroup = 1;
 			do
 			{
-				if (Strings.Len(Module1.strSysCopy[num9, 10]) == 16)
+				if (Strings.Len(Module1.strSysCopy[intGroup, 10]) == 16)
 				{
-					num10 = 0;
+					intField = 0;
 					do
 					{
-						Module1.varSite[Module1.intCurrentSys, num9, 0, num10] = Module1.strSysCopy[num9, num10];
-						num10++;
+						Module1.varSite[Module1.intCurrentSys, intGroup, 0, intField] = Module1.strSysCopy[intGroup, intField];
+						intField++;
 					}
-					while (num10 <= Module1.MaxField);
-					array[num9] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
-					Module1.varSite[Module1.intCurrentSys, num9, 0, 10] = Module1.CreateGroupID();
-					if (num2 != -1)
+					while (intField <= Module1.MaxField);
+					strOldIDs[intGroup] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
+					Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10] = Module1.CreateGroupID();
+					if (intSlot != -1)
 					{
-						if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "3", TextCompare: false) == 0)
+						if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "3", TextCompare: false) == 0)
 						{
-							string text2 = array[num9];
-							for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
+							string strOldID = strOldIDs[intGroup];
+							for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 							{
-								if (Operators.CompareString(Module1.ChanCopy[num, 2], text2, TextCompare: false) != 0)
+								if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 2], strOldID, TextCompare: false) != 0)
 								{
 									continue;
 								}
 
-								num2 = Module1.InsertTrunkFreq(ref text2);
-								if (num2 > 0)
+								intSlot = Module1.InsertTrunkFreq(ref strOldID);
+								if (intSlot > 0)
 								{
-									Module1.strTrunkFreq[num2, 0] = Module1.ChanCopy[num, 0];
-									Module1.strTrunkFreq[num2, 1] = Module1.ChanCopy[num, 1];
-									Module1.strTrunkFreq[num2, 2] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
+									Module1.strTrunkFreq[intSlot, 0] = Module1.ChanCopy[intCopyRow, 0];
+									Module1.strTrunkFreq[intSlot, 1] = Module1.ChanCopy[intCopyRow, 1];
+									Module1.strTrunkFreq[intSlot, 2] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 								}
 							}
 						}
-						else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "", TextCompare: false) != 0)
+						else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "", TextCompare: false) != 0)
 						{
-							string text3 = array[num9];
-							for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
+							string strOldID = strOldIDs[intGroup];
+							for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 							{
-								if (Operators.CompareString(Module1.ChanCopy[num, 10], text3, TextCompare: false) != 0)
+								if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 10], strOldID, TextCompare: false) != 0)
 								{
 									continue;
 								}
 
-								num2 = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: false) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: true));
-								if (num2 > 0)
+								intSlot = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: false) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: true));
+								if (intSlot > 0)
 								{
-									num10 = 0;
+									intField = 0;
 									do
 									{
-										Module1.ChanInfo[num2, num10] = Module1.ChanCopy[num, num10];
-										num10++;
+										Module1.ChanInfo[intSlot, intField] = Module1.ChanCopy[intCopyRow, intField];
+										intField++;
 									}
-									while (num10 <= 30);
-									Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
+									while (intField <= 30);
+									Module1.ChanInfo[intSlot, 10] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 								}
 							}
 						}
 					}
 				}
-				num9++;
+				intGroup++;
 			}
-			while (num9 <= Module1.MaxGroup);
-			if (num2 == -1)
+			while (intGroup <= Module1.MaxGroup);
+			if (intSlot == -1)
 			{
 				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
 			}
@@ -374,78 +374,78 @@ internal partial class frmSystemEditor : Form
 				return;
 			}
 
-			int num2 = -1;
-			int num18 = 1;
+			int intSlot = -1;
+			int i = 1;
 			do
 			{
-				if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num18, 0, 10], "", TextCompare: false) == 0)
+				if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, i, 0, 10], "", TextCompare: false) == 0)
 				{
-					num2 = num18;
-					num18 = Module1.MaxGroup;
+					intSlot = i;
+					i = Module1.MaxGroup;
 				}
-				num18++;
+				i++;
 			}
-			while (num18 <= Module1.MaxGroup);
-			if (num2 == -1)
+			while (i <= Module1.MaxGroup);
+			if (intSlot == -1)
 			{
 				Interaction.MsgBox("This system cannot hold any more groups or sites.");
 				return;
 			}
 
-			Module1.intCurrentGroup = num2;
-			int num20 = num2;
-			int num22 = 0;
+			Module1.intCurrentGroup = intSlot;
+			int intGroup = intSlot;
+			int intField = 0;
 			do
 			{
-				Module1.varSite[Module1.intCurrentSys, num20, 0, num22] = Module1.strSysCopy[0, num22];
-				num22++;
+				Module1.varSite[Module1.intCurrentSys, intGroup, 0, intField] = Module1.strSysCopy[0, intField];
+				intField++;
 			}
-			while (num22 <= Module1.MaxField);
-			text = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
-			Module1.varSite[Module1.intCurrentSys, num20, 0, 10] = Module1.CreateGroupID();
-			num2 = 0;
-			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "3", TextCompare: false) == 0)
+			while (intField <= Module1.MaxField);
+			strGroupID = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
+			Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10] = Module1.CreateGroupID();
+			intSlot = 0;
+			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "3", TextCompare: false) == 0)
 			{
-				for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
+				for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 				{
-					if (Operators.CompareString(Module1.ChanCopy[num, 2], text, TextCompare: false) != 0)
+					if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 2], strGroupID, TextCompare: false) != 0)
 					{
 						continue;
 					}
 
-					num2 = Module1.InsertTrunkFreq(ref text);
-					if (num2 > 0)
+					intSlot = Module1.InsertTrunkFreq(ref strGroupID);
+					if (intSlot > 0)
 					{
-						Module1.strTrunkFreq[num2, 0] = Module1.ChanCopy[num, 0];
-						Module1.strTrunkFreq[num2, 1] = Module1.ChanCopy[num, 1];
-						Module1.strTrunkFreq[num2, 2] = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
+						Module1.strTrunkFreq[intSlot, 0] = Module1.ChanCopy[intCopyRow, 0];
+						Module1.strTrunkFreq[intSlot, 1] = Module1.ChanCopy[intCopyRow, 1];
+						Module1.strTrunkFreq[intSlot, 2] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 					}
 				}
 			}
-			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "", TextCompare: false) != 0)
+			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "", TextCompare: false) != 0)
 			{
-				for (num = 1; num <= Information.UBound(Module1.ChanCopy, 1); num++)
+				for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 				{
-					if (Operators.CompareString(Module1.ChanCopy[num, 10], text, TextCompare: false) != 0)
+					if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 10], strGroupID, TextCompare: false) != 0)
 					{
 						continue;
 					}
 
-					num2 = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: true) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: false));
-					if (num2 > 0)
+					intSlot = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: true) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: false));
+					if (intSlot > 0)
 					{
-						num22 = 0;
+						intField = 0;
 						do
 						{
-							Module1.ChanInfo[num2, num22] = Module1.ChanCopy[num, num22];
-							num22++;
+							Module1.ChanInfo[intSlot, intField] = Module1.ChanCopy[intCopyRow, intField];
+							intField++;
 						}
-						while (num22 <= 30);
-						Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
+						while (intField <= 30);
+						Module1.ChanInfo[intSlot, 10] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 					}
 				}
 			}
-			if (num2 == -1)
+			if (intSlot == -1)
 			{
 				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.", MsgBoxStyle.Critical, "Out of memory");
 			}
@@ -566,9 +566,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdConvChan.RowCount > 1)
 			{
-				string text = "FREQ";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "FREQ";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
@@ -576,9 +576,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGID";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "TGID";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -590,9 +590,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdConvChan.RowCount > 1)
 			{
-				string text = "FREQ";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "FREQ";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
@@ -600,9 +600,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGID";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "TGID";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -614,9 +614,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdConvChan.RowCount > 1)
 			{
-				string text = "CONVNAME";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "CONVNAME";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
@@ -624,9 +624,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGIDNAME";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "TGIDNAME";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -638,9 +638,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdConvChan.RowCount > 1)
 			{
-				string text = "CONVNAME";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "CONVNAME";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
@@ -648,9 +648,9 @@ internal partial class frmSystemEditor : Form
 		{
 			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGIDNAME";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "TGIDNAME";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -717,17 +717,17 @@ internal partial class frmSystemEditor : Form
 			return;
 		}
 
-		int num = 0;
+		int i = 0;
 		do
 		{
-			if (optConvTapeOut[(short)num].Checked)
+			if (optConvTapeOut[(short)i].Checked)
 			{
-				Module1.varSite[Module1.intCurrentSys, 0, 0, 24] = Conversions.ToString(num);
-				num = 2;
+				Module1.varSite[Module1.intCurrentSys, 0, 0, 24] = Conversions.ToString(i);
+				i = 2;
 			}
-			num++;
+			i++;
 		}
-		while (num <= 2);
+		while (i <= 2);
 		Module1.MarkChange();
 	}
 
@@ -735,8 +735,8 @@ internal partial class frmSystemEditor : Form
 	{
 		if (!blnBusy && Conversions.ToBoolean(NewLateBinding.LateGet(eventSender, null, "Checked", new object[0], null, null, null)))
 		{
-			string text = Conversions.ToString(optEDACSIDAFS.Checked);
-			Module1.varSite[Module1.intCurrentSys, 0, 0, 14] = Conversions.ToString(Module1.MakeBinary(ref text));
+			string strChecked = Conversions.ToString(optEDACSIDAFS.Checked);
+			Module1.varSite[Module1.intCurrentSys, 0, 0, 14] = Conversions.ToString(Module1.MakeBinary(ref strChecked));
 			Module1.MarkChange();
 		}
 	}
