@@ -157,14 +157,13 @@ namespace FreeSCAN
 
 			Point pp = new Point(e.X, e.Y);
 			Point localFormP = s.PointToClient(pp);
-			TreeNode n = ((System.Windows.Forms.TreeView)sender).GetNodeAt(localFormP);
+			TreeNode n = s.GetNodeAt(localFormP);
 			if (n == null)
 			{
 				return;
 			}
 			
-			object tTag = n.Tag;
-			string sTag = Conversions.ToString(tTag);
+			string sTag = Conversions.ToString(n.Tag);
 			intTargetSys = checked((int) Math.Round(Conversion.Val(Mod996.OldMid(sTag, 2, 4))));
 			
 			string draggedType = Module1.varSite[intDraggedSysNum, 0, 0, 3];
@@ -368,7 +367,7 @@ namespace FreeSCAN
 			{
 				return;
 			}
-			Module1.intCurrentChannel = checked(this.grdTGID.CurrentRow.Index + 1);
+			Module1.intCurrentChannel = this.grdTGID.CurrentRow.Index + 1;
 		}
 		
 		
@@ -381,7 +380,7 @@ namespace FreeSCAN
 		{
 			if (this.grdConvChan.RowCount > 0)
 			{
-				Module1.intCurrentChannel = checked(this.grdConvChan.CurrentRow.Index + 1);
+				Module1.intCurrentChannel = this.grdConvChan.CurrentRow.Index + 1;
 			}
 		}
 		
@@ -437,22 +436,18 @@ namespace FreeSCAN
 			}
 			if (WarnDelete)
 			{
-				int i = (int) Interaction.MsgBox("Are you sure you want to delete the selected rows?", ((MsgBoxStyle) (((int) MsgBoxStyle.YesNo | (int) MsgBoxStyle.Critical) | (int) MsgBoxStyle.Question)), null);
-				if (i == 7)
+				if (Interaction.MsgBox("Are you sure you want to delete the selected rows?", MsgBoxStyle.YesNo | MsgBoxStyle.Critical | MsgBoxStyle.Question, null) == MsgBoxResult.No)
 				{
 					return;
 				}
 			}
 			
-            int i2 = Information.UBound(intGridSel, 1);
+            int i = Information.UBound(intGridSel, 1);
 			
-			checked
-			{
-                while (i2 >= 0)
-                {
-                    grdTrunkFreq.Rows.RemoveAt(intGridSel[i2]);
-                    i2 += -1;
-                }
+            while (i >= 0)
+            {
+                grdTrunkFreq.Rows.RemoveAt(intGridSel[i]);
+                i--;
             }
 			
 			ApplyTrunkFreq();
@@ -467,14 +462,14 @@ namespace FreeSCAN
 
 			if (grdTrunkFreq.RowCount > 0)
 			{
-                Module1.intCurrentChannel = checked(grdTrunkFreq.CurrentCell.RowIndex + 1);
+                Module1.intCurrentChannel = grdTrunkFreq.CurrentCell.RowIndex + 1;
 			}
 		}
 		private void grdTGID_Click(System.Object sender, System.EventArgs e)
 		{
 			if (grdTGID.RowCount > 0)
 			{
-				Module1.intCurrentChannel = checked(grdTGID.CurrentRow.Index + 1);
+				Module1.intCurrentChannel = grdTGID.CurrentRow.Index + 1;
 			}
 		}
 		
@@ -704,13 +699,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortName_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortName;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortName.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortName.Checked = true;
             mnuTreeSortQK.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -722,13 +716,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortQK_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortQK;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortQK.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortQK.Checked = true;
             mnuTreeSortName.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -739,13 +732,12 @@ namespace FreeSCAN
 		
 		private void mnuTreeSortType_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortType;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortType.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortType.Checked = true;
 			mnuTreeSortName.Checked = false;
 			mnuTreeSortQK.Checked = false;
 			mnuTreeSortNone.Checked = false;
@@ -755,13 +747,12 @@ namespace FreeSCAN
 		}
 		private void mnuTreeSortNone_Click(System.Object sender, System.EventArgs e)
 		{
-			object s = mnuTreeSortNone;
-			if (Conversions.ToBoolean(NewLateBinding.LateGet(s, null, "Checked", new object[] {}, null, null, null)))
+			if (mnuTreeSortNone.Checked)
 			{
 				return;
 			}
 
-			NewLateBinding.LateSet(s, null, "Checked", new object[] { true }, null, null);
+			mnuTreeSortNone.Checked = true;
             mnuTreeSortName.Checked = false;
 			mnuTreeSortType.Checked = false;
 			mnuTreeSortQK.Checked = false;

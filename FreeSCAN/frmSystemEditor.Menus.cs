@@ -11,36 +11,32 @@ internal partial class frmSystemEditor : Form
 	{
 		if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) == 0)
 		{
-			string text = "SYSTEM";
-			string text2 = "CONV";
-			FindDupe(ref text, ref text2);
+			string strScope = "SYSTEM";
+			string strKind = "CONV";
+			FindDupe(ref strScope, ref strKind);
 			return;
 		}
 		if (Conversion.Val(Module1.varSite[Module1.intCurrentSys, 0, 0, 3]) > 1.0)
 		{
-			string text = "SYSTEM";
-			string text2 = "TGID";
-			FindDupe(ref text, ref text2);
+			string strScope = "SYSTEM";
+			string strKind = "TGID";
+			FindDupe(ref strScope, ref strKind);
 			return;
 		}
-		int num = (int)Interaction.MsgBox("Please select a valid system before continuing.");
+		Interaction.MsgBox("Please select a valid system before continuing.");
 	}
 
 	public void mnuGroupHighlight_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuGroupHighlight;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuGroupHighlight", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuGroupHighlight.Checked = !mnuGroupHighlight.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuGroupHighlight", Conversions.ToString(mnuGroupHighlight.Checked));
 		DrawSystemTree();
 	}
 
 	public void mnuHighlightSite_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuHighlightSite;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightSite", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuHighlightSite.Checked = !mnuHighlightSite.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuHighlightSite", Conversions.ToString(mnuHighlightSite.Checked));
 		DrawSystemTree();
 	}
 
@@ -66,7 +62,7 @@ internal partial class frmSystemEditor : Form
 	public int USDToneLookUp(ref string strTone)
 	{
 		int result = 0;
-		string text = strTone;
+		string strValue = strTone;
 		if (Strings.Len(strTone) > 2)
 		{
 			if (Operators.CompareString(strTone, "NONE", TextCompare: false) == 0)
@@ -81,34 +77,34 @@ internal partial class frmSystemEditor : Form
 			{
 				if (Operators.CompareString(Strings.Left(strTone, 1), "D", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, checked(Strings.Len(strTone) - 1));
-					int num = 127;
+					strValue = Strings.Right(strTone, Strings.Len(strTone) - 1);
+					int intCode = 127;
 					do
 					{
-						if (Strings.InStr(Module1.CTCSS[num], text)> 0)
+						if (Strings.InStr(Module1.CTCSS[intCode], strValue)> 0)
 						{
-							result = num;
-							num = 231;
+							result = intCode;
+							intCode = 231;
 						}
-						num = checked(num + 1);
+						intCode++;
 					}
-					while (num <= 231);
+					while (intCode <= 231);
 				}
 				else if (Operators.CompareString(Strings.Left(strTone, 1), "C", TextCompare: false) == 0)
 				{
-					text = Strings.Right(strTone, checked(Strings.Len(strTone) - 1));
-					text=Conversions.ToString(Conversion.Val(text) / 10.0);
-					int num = 0;
+					strValue = Strings.Right(strTone, Strings.Len(strTone) - 1);
+					strValue=Conversions.ToString(Conversion.Val(strValue) / 10.0);
+					int intCode = 0;
 					do
 					{
-						if (Strings.InStr(Module1.CTCSS[num], text)> 0)
+						if (Strings.InStr(Module1.CTCSS[intCode], strValue)> 0)
 						{
-							result = num;
-							num = 127;
+							result = intCode;
+							intCode = 127;
 						}
-						num = checked(num + 1);
+						intCode++;
 					}
-					while (num <= 127);
+					while (intCode <= 127);
 				}
 			}
 		}
@@ -130,16 +126,16 @@ internal partial class frmSystemEditor : Form
 			{
 				Module1.varSite[intCurrentSys, 0, 0, 2] = Conversions.ToString(intLO);
 			}
-			int num = 1;
+			int intGroup = 1;
 			do
 			{
-				if (Conversion.Val(Module1.varSite[intCurrentSys, num, 0, 5]) == 3.0)
+				if (Conversion.Val(Module1.varSite[intCurrentSys, intGroup, 0, 5]) == 3.0)
 				{
-					Module1.varSite[intCurrentSys, num, 0, 3] = Conversions.ToString(intLO);
+					Module1.varSite[intCurrentSys, intGroup, 0, 3] = Conversions.ToString(intLO);
 				}
-				num = checked(num + 1);
+				intGroup++;
 			}
-			while (num <= 277);
+			while (intGroup <= Module1.MaxGroup);
 		}
 		UpdateViewMode();
 		DrawSystemTree();
@@ -147,225 +143,218 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuPasteChannel_Click(object eventSender, EventArgs eventArgs)
 	{
-		if (Information.UBound((Array)Module1.ChanCopy, 1) == 0)
+		if (Information.UBound(Module1.ChanCopy, 1) == 0)
 		{
 			Module1.ChanCopy = new string[2, 2];
 		}
 
-		bool flag = false;
-		int num = 0;
-		string text;
-		string text4;
+		bool blnDone = false;
+		int intCopyRow = 0;
+		string strGroupID;
+		string strText;
 		if (frmGroupConv.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "CONV", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			while (!flag)
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			while (!blnDone)
 			{
-				num = checked(num + 1);
-				int num2 = Module1.InsertChanTop(ref text, TopSort: true);
-				if (num2 == -1)
+				intCopyRow++;
+				int intChan = Module1.InsertChanTop(ref strGroupID, TopSort: true);
+				if (intChan == -1)
 				{
-					int num3 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-					flag = true;
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					blnDone = true;
 					continue;
 				}
-				int num4 = 0;
+				int intField = 0;
 				do
 				{
-					Module1.ChanInfo[num2, num4] = Module1.ChanCopy[num, num4];
-					num4 = checked(num4 + 1);
+					Module1.ChanInfo[intChan, intField] = Module1.ChanCopy[intCopyRow, intField];
+					intField++;
 				}
-				while (num4 <= 30);
-				Module1.ChanInfo[num2, 10] = text;
-				if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 10], "", TextCompare: false) == 0)
+				while (intField <= 30);
+				Module1.ChanInfo[intChan, 10] = strGroupID;
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 10], "", TextCompare: false) == 0)
 				{
-					flag = true;
+					blnDone = true;
 				}
 			}
 			LoadConvChanGrid();
-			text4 = Conversions.ToString(num) + " channel(s) pasted from buffer.";
-			DispStat(ref text4);
+			strText = Conversions.ToString(intCopyRow) + " channel(s) pasted from buffer.";
+			DispStat(ref strText);
 		}
 		else if (frmGroupTrunk.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "TGID", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			checked
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			intCopyRow = 0;
+			while (!blnDone)
 			{
-				num = 0;
-				while (!flag)
+				intCopyRow++;
+				int chanTop = Module1.InsertChanTop(ref strGroupID, TopSort: false);
+				if (chanTop == -1)
 				{
-					num = checked(num + 1);
-					int chanTop = Module1.InsertChanTop(ref text, TopSort: false);
-					if (chanTop == -1)
-					{
-						int num5 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-						flag = true;
-						continue;
-					}
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					blnDone = true;
+					continue;
+				}
 
-					int num6 = 0;
-					do
-					{
-						Module1.ChanInfo[chanTop, num6] = Module1.ChanCopy[num, num6];
-						num6 = checked(num6 + 1);
-					}
-					while (num6 <= 30);
-					Module1.ChanInfo[chanTop, 10] = text;
-					if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 10], "", TextCompare: false) == 0)
-					{
-						flag = true;
-					}
+				int intField = 0;
+				do
+				{
+					Module1.ChanInfo[chanTop, intField] = Module1.ChanCopy[intCopyRow, intField];
+					intField++;
+				}
+				while (intField <= 30);
+				Module1.ChanInfo[chanTop, 10] = strGroupID;
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 10], "", TextCompare: false) == 0)
+				{
+					blnDone = true;
 				}
 			}
 			LoadTrunkChanGrid();
-			text4 = Conversions.ToString(num) + " channel(s) pasted from buffer.";
-			DispStat(ref text4);
+			strText = Conversions.ToString(intCopyRow) + " channel(s) pasted from buffer.";
+			DispStat(ref strText);
 		}
 
 		else if (grdTrunkFreq.Visible && Operators.CompareString(Module1.ChanCopy[0, 0], "TRN", TextCompare: false) == 0)
 		{
-			text = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
-			while (!flag)
+			strGroupID = Module1.varSite[Module1.intCurrentSys, Module1.intCurrentGroup, 0, 10];
+			while (!blnDone)
 			{
-				num = checked(num + 1);
-				int num7 = Module1.InsertTrunkFreq(ref text);
-				if (num7 == -1)
+				intCopyRow++;
+				int intFreq = Module1.InsertTrunkFreq(ref strGroupID);
+				if (intFreq == -1)
 				{
-					int num8 = (int)Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
-					flag = true;
+					Interaction.MsgBox("Insufficient memory resources to create any more channels. Delete some and try again.");
+					blnDone = true;
 					continue;
 				}
 
-				Module1.strTrunkFreq[num7, 0] = Module1.ChanCopy[num, 1];
-				Module1.strTrunkFreq[num7, 1] = Module1.ChanCopy[num, 2];
-				Module1.strTrunkFreq[num7, 2] = text;
-				Module1.strTrunkFreq[num7, 3] = Module1.ChanCopy[num, 3];
-				Module1.strTrunkFreq[num7, 4] = Module1.ChanCopy[num, 4];
-				Module1.strTrunkFreq[num7, 5] = Module1.ChanCopy[num, 5];
-				if (Operators.CompareString(Module1.ChanCopy[checked(num + 1), 1], "", TextCompare: false) == 0)
+				Module1.strTrunkFreq[intFreq, 0] = Module1.ChanCopy[intCopyRow, 1];
+				Module1.strTrunkFreq[intFreq, 1] = Module1.ChanCopy[intCopyRow, 2];
+				Module1.strTrunkFreq[intFreq, 2] = strGroupID;
+				Module1.strTrunkFreq[intFreq, 3] = Module1.ChanCopy[intCopyRow, 3];
+				Module1.strTrunkFreq[intFreq, 4] = Module1.ChanCopy[intCopyRow, 4];
+				Module1.strTrunkFreq[intFreq, 5] = Module1.ChanCopy[intCopyRow, 5];
+				if (Operators.CompareString(Module1.ChanCopy[intCopyRow + 1, 1], "", TextCompare: false) == 0)
 				{
-					flag = true;
+					blnDone = true;
 				}
 			}
-			text4 = "TrunkFreq";
-			LoadData(ref text4);
-			text4 = Conversions.ToString(num) + " trunk frequencies pasted from buffer.";
-			DispStat(ref text4);
+			strText = "TrunkFreq";
+			LoadData(ref strText);
+			strText = Conversions.ToString(intCopyRow) + " trunk frequencies pasted from buffer.";
+			DispStat(ref strText);
 		}
 		else if (Operators.CompareString(Module1.ChanCopy[0, 0], "SYSTEM", TextCompare: false) == 0)
 		{
-			int num9;
-			int num2 = 0;
+			int intSys;
+			int intSlot = 0;
 			if (Conversion.Val(Module1.RadioSetting[20]) == 0.0)
 			{
-				Module1.RadioSetting[20] = Conversions.ToString(1);
+				Module1.RadioSetting[20] = "1";
 				Module1.intCurrentSys = 1;
-				num9 = 1;
+				intSys = 1;
 				Module1.intCurrentGroup = 0;
 				Module1.intCurrentChannel = 0;
 			}
 			else
 			{
-				num9 = 1;
-				while (!flag && num9 != 700)
+				intSys = 1;
+				while (!blnDone && intSys != Module1.MaxSys)
 				{
-					if (Conversion.Val(Module1.varSite[num9, 0, 0, 3]) == 0.0)
+					if (Conversion.Val(Module1.varSite[intSys, 0, 0, 3]) == 0.0)
 					{
-						flag = true;
-						num9 = checked(num9 - 1);
+						blnDone = true;
+						intSys--;
 					}
-					num9 = checked(num9 + 1);
+					intSys++;
 				}
-				if (num9 == 700)
+				if (intSys == Module1.MaxSys)
 				{
-					Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(700) + " system limit reached. No more systems can be created.");
+					Interaction.MsgBox("CRITICAL ERROR: " + Conversions.ToString(Module1.MaxSys) + " system limit reached. No more systems can be created.");
 					return;
 				}
 
 				Module1.RadioSetting[20] = Conversions.ToString(Conversion.Val(Module1.RadioSetting[20]) + 1.0);
 			}
-			Module1.intCurrentSys = num9;
+			Module1.intCurrentSys = intSys;
 			Module1.intCurrentGroup = 0;
 			Module1.intCurrentChannel = 0;
-			int num10 = 0;
+			int intField = 0;
 			do
 			{
-				Module1.varSite[Module1.intCurrentSys, 0, 0, num10] = Module1.strSysCopy[0, num10];
-				num10 = checked(num10 + 1);
+				Module1.varSite[Module1.intCurrentSys, 0, 0, intField] = Module1.strSysCopy[0, intField];
+				intField++;
 			}
-			while (num10 <= 62);
-			string[] array = new string[278];
-			num9 = 1;
+			while (intField <= Module1.MaxField);
+			string[] strOldIDs = new string[Module1.MaxGroup + 1];
+			int intGroup = 1;
 			do
 			{
-				if (Strings.Len(Module1.strSysCopy[num9, 10]) == 16)
+				if (Strings.Len(Module1.strSysCopy[intGroup, 10]) == 16)
 				{
-					num10 = 0;
+					intField = 0;
 					do
 					{
-						Module1.varSite[Module1.intCurrentSys, num9, 0, num10] = Module1.strSysCopy[num9, num10];
-						num10 = checked(num10 + 1);
+						Module1.varSite[Module1.intCurrentSys, intGroup, 0, intField] = Module1.strSysCopy[intGroup, intField];
+						intField++;
 					}
-					while (num10 <= 62);
-					array[num9] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
-					Module1.varSite[Module1.intCurrentSys, num9, 0, 10] = Module1.CreateGroupID();
-					if (num2 != -1)
+					while (intField <= Module1.MaxField);
+					strOldIDs[intGroup] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
+					Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10] = Module1.CreateGroupID();
+					if (intSlot != -1)
 					{
-						if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "3", TextCompare: false) == 0)
+						if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "3", TextCompare: false) == 0)
 						{
-							string text2 = array[num9];
-							int num11 = 1;
-							int num12 = Information.UBound((Array)Module1.ChanCopy, 1);
-							for (num = num11; num <= num12; num = checked(num + 1))
+							string strOldID = strOldIDs[intGroup];
+							for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 							{
-								if (Operators.CompareString(Module1.ChanCopy[num, 2], text2, TextCompare: false) != 0)
+								if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 2], strOldID, TextCompare: false) != 0)
 								{
 									continue;
 								}
 
-								num2 = Module1.InsertTrunkFreq(ref text2);
-								if (num2 > 0)
+								intSlot = Module1.InsertTrunkFreq(ref strOldID);
+								if (intSlot > 0)
 								{
-									Module1.strTrunkFreq[num2, 0] = Module1.ChanCopy[num, 0];
-									Module1.strTrunkFreq[num2, 1] = Module1.ChanCopy[num, 1];
-									Module1.strTrunkFreq[num2, 2] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
+									Module1.strTrunkFreq[intSlot, 0] = Module1.ChanCopy[intCopyRow, 0];
+									Module1.strTrunkFreq[intSlot, 1] = Module1.ChanCopy[intCopyRow, 1];
+									Module1.strTrunkFreq[intSlot, 2] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 								}
 							}
 						}
-						else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "", TextCompare: false) != 0)
+						else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "", TextCompare: false) != 0)
 						{
-							string text3 = array[num9];
-							int num13 = 1;
-							int num14 = Information.UBound((Array)Module1.ChanCopy, 1);
-							for (num = num13; num <= num14; num = checked(num + 1))
+							string strOldID = strOldIDs[intGroup];
+							for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 							{
-								if (Operators.CompareString(Module1.ChanCopy[num, 10], text3, TextCompare: false) != 0)
+								if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 10], strOldID, TextCompare: false) != 0)
 								{
 									continue;
 								}
 
-								num2 = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num9, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: false) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num9, 0, 10], TopSort: true));
-								if (num2 > 0)
+								intSlot = ((Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "1", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: false) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: true));
+								if (intSlot > 0)
 								{
-									num10 = 0;
+									intField = 0;
 									do
 									{
-										Module1.ChanInfo[num2, num10] = Module1.ChanCopy[num, num10];
-										num10 = checked(num10 + 1);
+										Module1.ChanInfo[intSlot, intField] = Module1.ChanCopy[intCopyRow, intField];
+										intField++;
 									}
-									while (num10 <= 30);
-									Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num9, 0, 10];
+									while (intField <= 30);
+									Module1.ChanInfo[intSlot, 10] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 								}
 							}
 						}
 					}
 				}
-				num9 = checked(num9 + 1);
+				intGroup++;
 			}
-			while (num9 <= 277);
-			if (num2 == -1)
+			while (intGroup <= Module1.MaxGroup);
+			if (intSlot == -1)
 			{
-				int num15 = (int)Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
+				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.",MsgBoxStyle.Critical, "Out of memory");
 			}
 			Module1.varSite[Module1.intCurrentSys, 0, 0, 23] = Module1.CreateGroupID();
 			Module1.MarkChange();
@@ -375,95 +364,90 @@ internal partial class frmSystemEditor : Form
 		{
 			if (Operators.CompareString(Module1.ChanCopy[0, 0], "CONVGROUP", TextCompare: false) == 0 && Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) != 0)
 			{
-				int num16 = (int)Interaction.MsgBox("Please select a conventional system prior to pasting this group.");
+				Interaction.MsgBox("Please select a conventional system prior to pasting this group.");
 				return;
 			}
 
 			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, 0, 0, 3], "1", TextCompare: false) == 0 && Operators.CompareString(Module1.ChanCopy[0, 0], "CONVGROUP", TextCompare: false) != 0)
 			{
-				int num17 = (int)Interaction.MsgBox("You cannot paste a trunk group or site into a conventional system.");
+				Interaction.MsgBox("You cannot paste a trunk group or site into a conventional system.");
 				return;
 			}
 
-			int num2 = -1;
-			int num18 = 1;
+			int intSlot = -1;
+			int i = 1;
 			do
 			{
-				if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num18, 0, 10], "", TextCompare: false) == 0)
+				if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, i, 0, 10], "", TextCompare: false) == 0)
 				{
-					num2 = num18;
-					num18 = 277;
+					intSlot = i;
+					i = Module1.MaxGroup;
 				}
-				num18 = checked(num18 + 1);
+				i++;
 			}
-			while (num18 <= 277);
-			if (num2 == -1)
+			while (i <= Module1.MaxGroup);
+			if (intSlot == -1)
 			{
-				int num19 = (int)Interaction.MsgBox("This system cannot hold any more groups or sites.");
+				Interaction.MsgBox("This system cannot hold any more groups or sites.");
 				return;
 			}
 
-			Module1.intCurrentGroup = num2;
-			int num20 = num2;
-			int num21 = num2;
-			int num22 = 0;
+			Module1.intCurrentGroup = intSlot;
+			int intGroup = intSlot;
+			int intField = 0;
 			do
 			{
-				Module1.varSite[Module1.intCurrentSys, num20, 0, num22] = Module1.strSysCopy[0, num22];
-				num22 = checked(num22 + 1);
+				Module1.varSite[Module1.intCurrentSys, intGroup, 0, intField] = Module1.strSysCopy[0, intField];
+				intField++;
 			}
-			while (num22 <= 62);
-			text = Module1.varSite[Module1.intCurrentSys, num21, 0, 10];
-			Module1.varSite[Module1.intCurrentSys, num21, 0, 10] = Module1.CreateGroupID();
-			num2 = 0;
-			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "3", TextCompare: false) == 0)
+			while (intField <= Module1.MaxField);
+			strGroupID = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
+			Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10] = Module1.CreateGroupID();
+			intSlot = 0;
+			if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "3", TextCompare: false) == 0)
 			{
-				int num23 = 1;
-				int num24 = Information.UBound((Array)Module1.ChanCopy, 1);
-				for (num = num23; num <= num24; num = checked(num + 1))
+				for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 				{
-					if (Operators.CompareString(Module1.ChanCopy[num, 2], text, TextCompare: false) != 0)
+					if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 2], strGroupID, TextCompare: false) != 0)
 					{
 						continue;
 					}
 
-					num2 = Module1.InsertTrunkFreq(ref text);
-					if (num2 > 0)
+					intSlot = Module1.InsertTrunkFreq(ref strGroupID);
+					if (intSlot > 0)
 					{
-						Module1.strTrunkFreq[num2, 0] = Module1.ChanCopy[num, 0];
-						Module1.strTrunkFreq[num2, 1] = Module1.ChanCopy[num, 1];
-						Module1.strTrunkFreq[num2, 2] = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
+						Module1.strTrunkFreq[intSlot, 0] = Module1.ChanCopy[intCopyRow, 0];
+						Module1.strTrunkFreq[intSlot, 1] = Module1.ChanCopy[intCopyRow, 1];
+						Module1.strTrunkFreq[intSlot, 2] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 					}
 				}
 			}
-			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, num20, 0, 5], "", TextCompare: false) != 0)
+			else if (Operators.CompareString(Module1.varSite[Module1.intCurrentSys, intGroup, 0, 5], "", TextCompare: false) != 0)
 			{
-				int num25 = 1;
-				int num26 = Information.UBound((Array)Module1.ChanCopy, 1);
-				for (num = num25; num <= num26; num = checked(num + 1))
+				for (intCopyRow = 1; intCopyRow <= Information.UBound(Module1.ChanCopy, 1); intCopyRow++)
 				{
-					if (Operators.CompareString(Module1.ChanCopy[num, 10], text, TextCompare: false) != 0)
+					if (Operators.CompareString(Module1.ChanCopy[intCopyRow, 10], strGroupID, TextCompare: false) != 0)
 					{
 						continue;
 					}
 
-					num2 = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: true) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, num20, 0, 10], TopSort: false));
-					if (num2 > 0)
+					intSlot = ((Operators.CompareString(Module1.ChanCopy[0, 0], "TRUNKGROUP", TextCompare: false) != 0) ? Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: true) : Module1.InsertChan(ref Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10], TopSort: false));
+					if (intSlot > 0)
 					{
-						num22 = 0;
+						intField = 0;
 						do
 						{
-							Module1.ChanInfo[num2, num22] = Module1.ChanCopy[num, num22];
-							num22 = checked(num22 + 1);
+							Module1.ChanInfo[intSlot, intField] = Module1.ChanCopy[intCopyRow, intField];
+							intField++;
 						}
-						while (num22 <= 30);
-						Module1.ChanInfo[num2, 10] = Module1.varSite[Module1.intCurrentSys, num20, 0, 10];
+						while (intField <= 30);
+						Module1.ChanInfo[intSlot, 10] = Module1.varSite[Module1.intCurrentSys, intGroup, 0, 10];
 					}
 				}
 			}
-			if (num2 == -1)
+			if (intSlot == -1)
 			{
-				int num27 = (int)Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.", MsgBoxStyle.Critical, "Out of memory");
+				Interaction.MsgBox("Insufficient memory available to copy all channels and/or trunked frequencies. As a result, some may be lost.", MsgBoxStyle.Critical, "Out of memory");
 			}
 			Module1.MarkChange();
 			if (!blnSkipRedraw)
@@ -473,7 +457,7 @@ internal partial class frmSystemEditor : Form
 		}
 		else if (Operators.CompareString(Module1.ChanCopy[0, 0], "", TextCompare: false) == 0)
 		{
-			int num28 = (int)Interaction.MsgBox("Nothing in clipboard",MsgBoxStyle.Exclamation,"Cannot Paste");
+			Interaction.MsgBox("Nothing in clipboard",MsgBoxStyle.Exclamation,"Cannot Paste");
 			return;
 		}
 		UpdateViewMode();
@@ -513,61 +497,53 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuQuickDrawAUto_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawAUto;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawAUto.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawAUto.Checked = true;
 			mnuQuickDrawOn.Checked = false;
 			mnuQuickDrawOff.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawAUto.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "2");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuQuickDrawOff_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawOff;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawOff.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawOff.Checked = true;
 			mnuQuickDrawOn.Checked = false;
 			mnuQuickDrawAUto.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawOff.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "0");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuQuickDrawOn_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuQuickDrawOn;
-		if (!toolStripMenuItem.Checked)
+		if (!mnuQuickDrawOn.Checked)
 		{
-			toolStripMenuItem.Checked = true;
+			mnuQuickDrawOn.Checked = true;
 			mnuQuickDrawOff.Checked = false;
 			mnuQuickDrawAUto.Checked = false;
 		}
 		else
 		{
-			toolStripMenuItem.Checked = false;
+			mnuQuickDrawOn.Checked = false;
 		}
 		Interaction.SaveSetting("FreeSCAN", "Settings", "QuickDraw", "1");
-		toolStripMenuItem = null;
 	}
 
 	public void mnuShowQK_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuShowQK;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuShowQK", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuShowQK.Checked = !mnuShowQK.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "mnuShowQK", Conversions.ToString(mnuShowQK.Checked));
 		DrawSystemTree();
 	}
 
@@ -579,10 +555,8 @@ internal partial class frmSystemEditor : Form
 
 	public void mnuShowSysType_Click(object eventSender, EventArgs eventArgs)
 	{
-		ToolStripMenuItem toolStripMenuItem = mnuShowSysType;
-		toolStripMenuItem.Checked = !toolStripMenuItem.Checked;
-		Interaction.SaveSetting("FreeSCAN", "Settings", "ShowSysType", Conversions.ToString(toolStripMenuItem.Checked));
-		toolStripMenuItem = null;
+		mnuShowSysType.Checked = !mnuShowSysType.Checked;
+		Interaction.SaveSetting("FreeSCAN", "Settings", "ShowSysType", Conversions.ToString(mnuShowSysType.Checked));
 		DrawSystemTree();
 	}
 
@@ -590,23 +564,21 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int rowCount = grdConvChan.RowCount;
-			if (rowCount > 1)
+			if (grdConvChan.RowCount > 1)
 			{
-				string text = "FREQ";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "FREQ";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
 		else if (grdTGID.Visible)
 		{
-			int rowCount2 = grdTGID.RowCount;
-			if (rowCount2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGID";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "TGID";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -616,23 +588,21 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
-				string text = "FREQ";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "FREQ";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGID";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "TGID";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -642,23 +612,21 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
-				string text = "CONVNAME";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "CONVNAME";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGIDNAME";
-				string text2 = "ASC";
-				SortIt(ref text, ref text2);
+				string strField = "TGIDNAME";
+				string strDirection = "ASC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -668,23 +636,21 @@ internal partial class frmSystemEditor : Form
 	{
 		if (grdConvChan.Visible)
 		{
-			int num = grdConvChan.RowCount;
-			if (num > 1)
+			if (grdConvChan.RowCount > 1)
 			{
-				string text = "CONVNAME";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "CONVNAME";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadConvChanGrid();
 			}
 		}
 		else if (grdTGID.Visible)
 		{
-			int num2 = grdTGID.RowCount;
-			if (num2 > 1)
+			if (grdTGID.RowCount > 1)
 			{
-				string text = "TGIDNAME";
-				string text2 = "DESC";
-				SortIt(ref text, ref text2);
+				string strField = "TGIDNAME";
+				string strDirection = "DESC";
+				SortIt(ref strField, ref strDirection);
 				LoadTrunkChanGrid();
 			}
 		}
@@ -751,17 +717,17 @@ internal partial class frmSystemEditor : Form
 			return;
 		}
 
-		int num = 0;
+		int i = 0;
 		do
 		{
-			if (optConvTapeOut[checked((short)num)].Checked)
+			if (optConvTapeOut[(short)i].Checked)
 			{
-				Module1.varSite[Module1.intCurrentSys, 0, 0, 24] = Conversions.ToString(num);
-				num = 2;
+				Module1.varSite[Module1.intCurrentSys, 0, 0, 24] = Conversions.ToString(i);
+				i = 2;
 			}
-			num = checked(num + 1);
+			i++;
 		}
-		while (num <= 2);
+		while (i <= 2);
 		Module1.MarkChange();
 	}
 
@@ -769,8 +735,8 @@ internal partial class frmSystemEditor : Form
 	{
 		if (!blnBusy && Conversions.ToBoolean(NewLateBinding.LateGet(eventSender, null, "Checked", new object[0], null, null, null)))
 		{
-			string text = Conversions.ToString(optEDACSIDAFS.Checked);
-			Module1.varSite[Module1.intCurrentSys, 0, 0, 14] = Conversions.ToString(Module1.MakeBinary(ref text));
+			string strChecked = Conversions.ToString(optEDACSIDAFS.Checked);
+			Module1.varSite[Module1.intCurrentSys, 0, 0, 14] = Conversions.ToString(Module1.MakeBinary(ref strChecked));
 			Module1.MarkChange();
 		}
 	}
