@@ -117,7 +117,7 @@ namespace FreeSCAN
 		}
 
 		// The answer's fields from position start on (before its last `links` indexes), one to each listed field; an
-		// empty or missing one stays Nothing.
+		// empty or missing one stays null.
 		static void Fill(string[] rec, int start, int links, int[] fields, Action<int, string> set)
 		{
 			for (int i = 0; i < fields.Length && start + i < rec.Length - links; i++)

@@ -353,7 +353,7 @@ namespace FreeSCAN
 
 		static bool Bool(int intChan, int intField) => Conversion.Val(Module1.ChanInfo[intChan, intField]) != 0.0;
 
-		// The selected rows of the visible grid, lowest first, in intGridSel (Nothing when none).
+		// The selected rows of the visible grid, lowest first, in intGridSel (null when none).
 		public void BuildGridArray()
 		{
 			DataGridView grid = grdTrunkFreq.Visible ? grdTrunkFreq : grdTGID.Visible ? grdTGID : grdConvChan;

@@ -218,7 +218,7 @@ namespace FreeSCAN
 			return true;
 		}
 
-		// The rows of a .996 file, or Nothing when there is none or it is no such file.
+		// The rows of a .996 file, or null when there is none or it is no such file.
 		internal static List<string[]> ReadMyFile(string strFileName)
 		{
 			if (string.IsNullOrEmpty(strFileName))

@@ -65,7 +65,7 @@ namespace FreeSCAN
 			DispStat(ref text);
 		}
 
-		// The scanner's GLG answer when it shows a frequency, or Nothing once the user is told why not.
+		// The scanner's GLG answer when it shows a frequency, or null once the user is told why not.
 		string[] ScannerFreq()
 		{
 			string[] glg = ScannerReception();
@@ -113,7 +113,7 @@ namespace FreeSCAN
 			DispStat(ref text);
 		}
 
-		// The scanner's GLG answer (through the remote control window's port while it is connected), or Nothing after an error.
+		// The scanner's GLG answer (through the remote control window's port while it is connected), or null after an error.
 		string[] ScannerReception()
 		{
 			try
